@@ -1,0 +1,4 @@
+Partial Class Penjualan_Inden
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class Retur_Pembelian
+    Inherits System.Windows.Forms.Form
+
+End Class

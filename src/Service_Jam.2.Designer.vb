@@ -1,0 +1,53 @@
+Partial Class Service_Jam
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TglFaktur As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TxtNoFaktur As System.Windows.Forms.TextBox
+    Friend WithEvents TxtHP As System.Windows.Forms.TextBox
+    Friend WithEvents TglLahir As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TxtKota As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAlamat As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TxtAcc As System.Windows.Forms.TextBox
+    Friend WithEvents CmbKCust As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtNamaCust As System.Windows.Forms.TextBox
+    Friend WithEvents TxtKdCust As System.Windows.Forms.TextBox
+    Friend WithEvents CmbMerk As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents CmbJenis As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtKdBarang As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtWarnaDial As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtWarnaTali As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TxtGaransi As System.Windows.Forms.TextBox
+    Friend WithEvents CmbGaransi As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TxtKondisi As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents CmbTeknisi As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TxtPermintaan As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents picCapture As System.Windows.Forms.PictureBox
+    Friend WithEvents BtnAdd As System.Windows.Forms.Button
+    Friend WithEvents LvFoto As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents BtnStop As System.Windows.Forms.Button
+    Friend WithEvents BtnCapture As System.Windows.Forms.Button
+    Friend WithEvents BtnStart As System.Windows.Forms.Button
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents TxtKdJenis As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents TxtKodeJasa As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class Service_Jam_Ditinggal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtNoFaktur As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TglFaktur As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LCustomer As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader20 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtKdCust As System.Windows.Forms.TextBox
+    Friend WithEvents TxtNamaCust As System.Windows.Forms.TextBox
+    Friend WithEvents TxtHP As System.Windows.Forms.TextBox
+    Friend WithEvents CmbKCust As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbJenisTali As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtMerkLain As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPermintaan As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TxtKondisi As System.Windows.Forms.TextBox
+    Friend WithEvents TxtKdBarang As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents CmbTeknisi As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbMerk As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TxtWarnaDial As System.Windows.Forms.TextBox
+    Friend WithEvents CmbJenis As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtWarnaTali As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents LvJam As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents RBNew As System.Windows.Forms.RadioButton
+    Friend WithEvents RBOld As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnExit As System.Windows.Forms.Button
+    Friend WithEvents BtnRefresh As System.Windows.Forms.Button
+    Friend WithEvents BtnHapus As System.Windows.Forms.Button
+    Friend WithEvents BtnSimpan As System.Windows.Forms.Button
+End Class
