@@ -3,7 +3,6 @@ Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility
 Module General_Module
 
     Public NamaPerusahaan, PrinterName, SQL As String
-    Public KodePerusahaan, UserID, xPThermal As String
 
 
     Sub Cetak_Batal_Service(ByVal Nomor_Faktur As String)

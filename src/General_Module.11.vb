@@ -15,10 +15,10 @@ Partial Module General_Module
     Public KodePerusahaan As String = "001"
     Public FlagDiskonJual As String
     Public FlagDiskonBeli As String
-    Public CServer As String = "sqlserver.example"
-    Public CDatabase As String = "app_database"
-    Public CUserId As String = "app_user"
-    Public CPassword As String = "YOUR_PASSWORD"
+    Public CServer As String = My.Settings.CServer
+    Public CDatabase As String = My.Settings.CDatabase
+    Public CUserId As String = My.Settings.CUserId
+    Public CPassword As String = My.Settings.CPassword
 
 
     Public UserName As String
@@ -63,7 +63,7 @@ Partial Module General_Module
     Public xPLaporan As String = ""
 
     Public Judul As String = "Stock With Accounting Application"
-    Public EncryptKey As String = "YOUR_ENCRYPT_KEY"
+    Public EncryptKey As String = My.Settings.EncryptKey
     Public AppName As String = ""
     Public OtoID As String = ""
     Public OtoNoFak As String = ""

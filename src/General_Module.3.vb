@@ -10,10 +10,6 @@ Partial Module General_Module
     Public Cn As SqlConnection
     Public Cmd As SqlCommand
     Public CRSF As String
-    Public CServer As String
-    Public CDatabase As String
-    Public CUserId As String
-    Public CPassword As String
 
     ''' <summary>
     ''' Rebuilds this user's Cetak_QR_Baterai rows for the invoice in one transaction, attaches the

@@ -10,8 +10,6 @@ Imports System.Security.Cryptography
 Partial Module General_Module
 
     Private _imgToPrint As Image
-    Public OtoID As String
-    Public OtoNoFak As String
 
     Public Sub Cetak_Pemakaian_Alat_Garansi(ByVal Nomor_Faktur As String)
         Dim defaultPrinter As String

@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 Partial Module General_Module
 
-    Public SQL, KodePerusahaan, PrinterName As String
 
     Public Function GetGalo2(ByVal Urutan As Integer) As String
         SQL = "Select * from purchase_details where urut = '" & Urutan & "'"

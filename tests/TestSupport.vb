@@ -1,0 +1,104 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: the database they run on, logging in as a user does, and the message
+''' boxes and dialogs a screen opens while a test drives it.
+''' </summary>
+Friend Module TestSupport
+
+    ''' <summary>
+    ''' Points the program's connection settings at the SQL Server stand-in that ./run started for
+    ''' the tests (IXSADEX_SQL holds "127.0.0.1,port").
+    ''' </summary>
+    Public Sub UseTestServer()
+        Dim Server As String = Environment.GetEnvironmentVariable("IXSADEX_SQL")
+        If Not String.IsNullOrEmpty(Server) Then CServer = Server
+    End Sub
+
+    ''' <summary>
+    ''' Logs in through Login_System as a user does (the first company, user ID, password, Login)
+    ''' and returns the messages it showed. On success the program's globals are set and
+    ''' Dynamic_Menu is open.
+    ''' </summary>
+    Public Function Login(Optional ByVal User As String = "admin", Optional ByVal Password As String = "admin") As List(Of String)
+        UseTestServer()
+        Dim Form As New Login_System
+        Return Dialogs(Sub()
+                           Form.Show()
+                           Form.TxtUserID.Text = User
+                           Form.TxtPass.Text = Password
+                           Form.BtnLogin.PerformClick()
+                       End Sub)
+    End Function
+
+    ''' <summary>
+    ''' Opens a screen as Dynamic_Menu does (an MDI child of the menu), after logging in once.
+    ''' </summary>
+    Public Function OpenScreen(Of T As {Form, New})() As T
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Screen As New T
+        Screen.MdiParent = Dynamic_Menu
+        Dialogs(Sub() Screen.Show())
+        Return Screen
+    End Function
+
+    ''' <summary>
+    ''' Runs Action while a timer answers each message box it opens, in turn with Answers (then
+    ''' OK or Yes), and hands any other modal form to OnForm. Returns the message boxes' texts.
+    ''' </summary>
+    Public Function Dialogs(ByVal Action As Action, Optional ByVal Answers As DialogResult() = Nothing, Optional ByVal OnForm As Action(Of Form) = Nothing) As List(Of String)
+        Dim Seen As New List(Of String)
+        Dim Pending As New Queue(Of DialogResult)(If(Answers, New DialogResult() {}))
+        Dim Handled As New HashSet(Of Form)
+        Dim Ticker As New Timer With {.Interval = 50}
+        AddHandler Ticker.Tick, Sub()
+                                    For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If Not Open.Modal OrElse Handled.Contains(Open) Then Continue For
+                                        If Open.GetType().Name = "MessageBoxForm" Then
+                                            Seen.Add(CStr(Field(Open, "msgbox_text")))
+                                            Dim Buttons As MessageBoxButtons = Field(Open, "msgbox_buttons")
+                                            Dim Answer As DialogResult = If(Buttons = MessageBoxButtons.YesNo OrElse Buttons = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK)
+                                            If Pending.Count > 0 Then Answer = Pending.Dequeue()
+                                            Open.DialogResult = Answer
+                                        ElseIf OnForm IsNot Nothing Then
+                                            Handled.Add(Open)
+                                            OnForm(Open)
+                                        End If
+                                    Next
+                                End Sub
+        Ticker.Start()
+        Try
+            Action()
+            Application.DoEvents()
+        Finally
+            Ticker.Dispose()
+        End Try
+        Return Seen
+    End Function
+
+    Private Function Field(ByVal Target As Object, ByVal Name As String) As Object
+        Return Target.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target)
+    End Function
+
+    ''' <summary>
+    ''' Rows read straight from the test database, to check what a job wrote.
+    ''' </summary>
+    Public Function Rows(ByVal Query As String) As DataTable
+        Rows = New DataTable
+        Using Adapter As New SqlDataAdapter(Query, "Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
+            Adapter.Fill(Rows)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The first column of the first row of Query, or Nothing.
+    ''' </summary>
+    Public Function Scalar(ByVal Query As String) As Object
+        Dim Table As DataTable = Rows(Query)
+        If Table.Rows.Count = 0 Then Return Nothing
+        Return Table.Rows(0)(0)
+    End Function
+End Module
