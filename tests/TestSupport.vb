@@ -40,7 +40,7 @@ Friend Module TestSupport
     Public Function OpenScreen(Of T As {Form, New})() As T
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Screen As New T
-        Screen.MdiParent = Dynamic_Menu
+        Screen.MdiParent = IxsaDex.My.MyProject.Forms.Dynamic_Menu
         Dialogs(Sub() Screen.Show())
         Return Screen
     End Function
