@@ -32,7 +32,7 @@ fi
 # Start the scheduler when it is not running (no systemd here; cupsd forks into the background).
 if ! lpstat -r 2>/dev/null | grep -q "is running"; then
     mkdir -p /run/cups /var/spool/cups/tmp
-    cupsd
+    cupsd </dev/null >/dev/null 2>&1
     for _ in $(seq 1 50); do
         lpstat -r 2>/dev/null | grep -q "is running" && break
         sleep 0.2
