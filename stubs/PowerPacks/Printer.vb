@@ -24,7 +24,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         Private ReadOnly Pages As New List(Of List(Of Action(Of Graphics)))
         Private Paper As PaperSize
 
-        ''' <summary>Horizontal position of the next Print or PaintPicture, in twips.</summary>
+        ''' <summary>Horizontal position of the next Print, in twips.</summary>
         Public Property CurrentX As Single
         ''' <summary>Vertical position of the next Print, in twips.</summary>
         Public Property CurrentY As Single
