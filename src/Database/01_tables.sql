@@ -1249,6 +1249,7 @@ CREATE TABLE Purchase_PreOrder (
 GO
 
 CREATE TABLE Purchase_PreOrder_Details (
+    urut int IDENTITY(1,1) NOT NULL,
     kode_perusahaan varchar(50) NULL,
     no_faktur varchar(50) NULL,
     kode_stock_owner varchar(50) NULL,
@@ -1262,7 +1263,8 @@ CREATE TABLE Purchase_PreOrder_Details (
     harga money NULL,
     harga_jual money NULL,
     total money NULL,
-    stock int NULL
+    stock int NULL,
+    PRIMARY KEY (urut)
 )
 GO
 
