@@ -502,6 +502,31 @@ Friend Module Translator
             t.InsertRange(k, New List(Of Tok) From {W("LIMIT")}.Concat(limit))
             t.RemoveRange(j, valEnd - j)
         Next
+        ' select-list columns written as a.col get "AS col", so that ORDER BY col names the result
+        ' column as on SQL Server (SQLite would call an ORDER BY col ambiguous when the join has two)
+        For s = t.Count - 1 To 0 Step -1
+            If Not t(s).IsWord("select") Then Continue For
+            Dim k = s + 1
+            If k < t.Count AndAlso t(k).IsWord("distinct", "all") Then k += 1
+            Dim depth = 0
+            Dim itemStart = k
+            While k <= t.Count
+                Dim atEnd = k = t.Count
+                If Not atEnd AndAlso t(k).IsOp("(") Then
+                    depth += 1
+                ElseIf Not atEnd AndAlso t(k).IsOp(")") AndAlso depth > 0 Then
+                    depth -= 1
+                ElseIf atEnd OrElse (depth = 0 AndAlso (t(k).IsOp(",") OrElse t(k).IsOp(")") OrElse t(k).IsWord("from", "into", "where", "group", "order", "union", "except", "intersect", "limit", "having"))) Then
+                    If k - itemStart = 3 AndAlso t(itemStart).IsName AndAlso t(itemStart + 1).IsOp(".") AndAlso t(itemStart + 2).IsName Then
+                        t.InsertRange(k, {W("AS"), New Tok(TokKind.Quoted, t(itemStart + 2).Text)})
+                        k += 2
+                    End If
+                    If atEnd OrElse Not t(k).IsOp(",") Then Exit While
+                    itemStart = k + 1
+                End If
+                k += 1
+            End While
+        Next
         Dim r As New List(Of Tok)
         Dim i = 0
         While i < t.Count
