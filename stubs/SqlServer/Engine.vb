@@ -128,8 +128,9 @@ Friend Class Session
     Public Sub ExecuteBatch(sql As String, params As Dictionary(Of String, Object), results As List(Of Outcome), Optional allowBareProc As Boolean = True)
         Try
             Dim stmts = SplitStatements(Tokenize(sql))
+            Dim textVars As New HashSet(Of String)(params.Where(Function(p) TypeOf p.Value Is String).Select(Function(p) p.Key), StringComparer.OrdinalIgnoreCase)
             For k = 0 To stmts.Count - 1
-                RunStatement(Translate(stmts(k), allowBareProc AndAlso k = 0), params, results)
+                RunStatement(Translate(stmts(k), allowBareProc AndAlso k = 0, textVars), params, results)
             Next
         Catch ex As Exception
             Throw ErrorOf(ex)

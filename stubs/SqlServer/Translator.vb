@@ -373,8 +373,15 @@ Friend Module Translator
         Return True
     End Function
 
-    ''' <summary>Translates one statement. firstInBatch allows a bare procedure call (ProcName 'a','b').</summary>
-    Public Function Translate(t As List(Of Tok), firstInBatch As Boolean) As TStmt
+    ''' <summary>Parameters of the running request or procedure that hold text (their + is concatenation).</summary>
+    <ThreadStatic> Private TextVars As ICollection(Of String)
+
+    ''' <summary>
+    ''' Translates one statement. firstInBatch allows a bare procedure call (ProcName 'a','b');
+    ''' textVars names the parameters that hold text.
+    ''' </summary>
+    Public Function Translate(t As List(Of Tok), firstInBatch As Boolean, Optional textVars As ICollection(Of String) = Nothing) As TStmt
+        TextVars = textVars
         Dim s As New TStmt
         t = Clean(t)
         If t.Count = 0 Then
@@ -541,6 +548,9 @@ Friend Module Translator
                     t.Insert(i + 5, New Tok(TokKind.Num, "1"))
                     t.Insert(i + 5, O(","))
                 End If
+            ElseIf x.IsOp("+") AndAlso i > 0 AndAlso i + 1 < t.Count AndAlso (IsText(t(i - 1)) OrElse IsText(t(i + 1))) Then
+                ' + next to text joins strings in T-SQL
+                r.Add(O("||"))
             ElseIf x.Kind = TokKind.Str AndAlso NumericLiteral.IsMatch(x.Text) AndAlso ComparedWithNumber(t, i) Then
                 r.Add(New Tok(TokKind.Num, Decimal.Parse(x.Text.Trim(), NumberStyles.Float, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)))
             ElseIf x.Kind = TokKind.Str Then
@@ -574,6 +584,10 @@ Friend Module Translator
             Next
         End If
         Return i + 3 < t.Count AndAlso IsComparison(t(i + 1)) AndAlso t(i + 2).IsWord(NumberFunctions) AndAlso t(i + 3).IsOp("(")
+    End Function
+
+    Private Function IsText(x As Tok) As Boolean
+        Return x.Kind = TokKind.Str OrElse (x.Kind = TokKind.Var AndAlso TextVars IsNot Nothing AndAlso TextVars.Contains(x.Text))
     End Function
 
     Private Function IsComparison(x As Tok) As Boolean
