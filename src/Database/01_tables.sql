@@ -189,8 +189,8 @@ GO
 
 CREATE TABLE customers (
     kode_perusahaan varchar(50) NOT NULL,
+    kode_kategori varchar(50) NOT NULL,
     kode_customer varchar(50) NOT NULL,
-    kode_kategori varchar(50) NULL,
     nama varchar(255) NULL,
     alamat varchar(500) NULL,
     kota varchar(255) NULL,
@@ -203,7 +203,7 @@ CREATE TABLE customers (
     blacklist char(1) NULL,
     tgl_input datetime NULL,
     saldo money NULL,
-    PRIMARY KEY (kode_perusahaan, kode_customer)
+    PRIMARY KEY (kode_perusahaan, kode_kategori, kode_customer)
 )
 GO
 
@@ -1554,11 +1554,11 @@ CREATE TABLE service_bttj_detail (
 GO
 
 CREATE TABLE service_bttj_header (
+    id varchar(50) NOT NULL,
     batal char(1) NULL,
     flag_pakai char(1) NULL,
     foto varchar(max) NULL,
     hp_customer varchar(255) NULL,
-    id varchar(50) NULL,
     jenis_customer varchar(255) NULL,
     kode_customer varchar(50) NULL,
     kode_service varchar(50) NULL,
@@ -1567,7 +1567,8 @@ CREATE TABLE service_bttj_header (
     nama_customer varchar(255) NULL,
     no_faktur varchar(50) NULL,
     tanggal datetime NULL,
-    total_biaya money NULL
+    total_biaya money NULL,
+    PRIMARY KEY (id)
 )
 GO
 
@@ -1579,11 +1580,11 @@ CREATE TABLE service_cepat_detail (
 GO
 
 CREATE TABLE service_cepat_header (
+    id varchar(50) NOT NULL,
     batal char(1) NULL,
     flag_pakai char(1) NULL,
     foto varchar(max) NULL,
     hp varchar(255) NULL,
-    id varchar(50) NULL,
     jenis_customer varchar(255) NULL,
     kode_customer varchar(50) NULL,
     kode_so varchar(50) NULL,
@@ -1591,7 +1592,8 @@ CREATE TABLE service_cepat_header (
     nama varchar(255) NULL,
     no_faktur varchar(50) NULL,
     permintaan varchar(500) NULL,
-    tanggal datetime NULL
+    tanggal datetime NULL,
+    PRIMARY KEY (id)
 )
 GO
 
@@ -1818,11 +1820,11 @@ CREATE TABLE service_umum_detail (
 GO
 
 CREATE TABLE service_umum_header (
+    id varchar(50) NOT NULL,
     batal char(1) NULL,
     flag_pakai char(1) NULL,
     foto varchar(max) NULL,
     hp_customer varchar(255) NULL,
-    id varchar(50) NULL,
     jenis_customer varchar(255) NULL,
     jenis_tali varchar(255) NULL,
     kode_barang varchar(50) NULL,
@@ -1837,7 +1839,8 @@ CREATE TABLE service_umum_header (
     permintaan varchar(500) NULL,
     tanggal datetime NULL,
     warna_dial varchar(255) NULL,
-    warna_tali varchar(255) NULL
+    warna_tali varchar(255) NULL,
+    PRIMARY KEY (id)
 )
 GO
 
