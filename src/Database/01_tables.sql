@@ -1997,7 +1997,7 @@ CREATE TABLE users (
     kode_perusahaan varchar(50) NOT NULL,
     userid varchar(50) NOT NULL,
     username varchar(255) NULL,
-    pass varbinary(max) NULL,
+    pass varchar(50) NULL,
     userlevel varchar(5) NULL,
     kode_account varchar(50) NULL,
     Computer_ID varchar(50) NULL,
