@@ -555,6 +555,8 @@ Friend Class Session
                 If r = Math.Truncate(r) AndAlso Math.Abs(r) < 1000000000000000000D Then Return CLng(r)
                 Return CDbl(r)
             Case "char", "nchar", "varchar", "nvarchar"
+                ' binary (HASHBYTES) kept as bytes: it still compares equal with HASHBYTES and reads back as text
+                If TypeOf v Is Byte() Then Return v
                 Dim s = AsText(v)
                 Dim m = Regex.Match(t, "\((\d+)\)")
                 Dim n = If(m.Success, CInt(m.Groups(1).Value), 1)
