@@ -835,7 +835,7 @@ Friend Module Translator
 
     Private Sub TranslateCreate(t As List(Of Tok), s As TStmt)
         Dim what = t(1)
-        If what.IsWord("table") Then
+        If what.IsWord("table") AndAlso t(0).IsWord("create") Then
             TranslateCreateTable(t, s)
         ElseIf what.IsWord("view") Then
             Dim asIdx = FindWord(t, 2, "as")
@@ -867,7 +867,7 @@ Friend Module Translator
                 body = Slice(body, 1, body.Count - 1)
             End If
             s.ProcBody = EmitTsql(body)
-        ElseIf what.IsWord("index", "unique", "clustered", "nonclustered") Then
+        ElseIf what.IsWord("index", "unique", "clustered", "nonclustered") AndAlso t(0).IsWord("create") Then
             Dim r As New List(Of Tok)
             For Each x In t
                 If x.IsWord("clustered", "nonclustered") Then Continue For
@@ -876,7 +876,7 @@ Friend Module Translator
             Next
             s.Sqls.Add(Emit(r))
         Else
-            Throw New TsqlError(102, "CREATE " & what.Text & " is not supported by the SQL Server stand-in.")
+            Throw New TsqlError(102, t(0).Text.ToUpperInvariant() & " " & what.Text & " is not supported by the SQL Server stand-in.")
         End If
     End Sub
 
