@@ -168,7 +168,7 @@ Public Class Master_Customers
                 End If
                 TxtHP.Text = DR("HP")
                 TxtEmail.Text = DR("email")
-                TxtLimit.Text = DR("limit_kredit")
+                TxtLimit.Text = ChangeDotToNothing(DR("limit_kredit"))
                 TxtJT.Text = DR("lama_jt")
                 ' The account match is case-sensitive. If no entry matches, the earlier selection
                 ' stays in place.
