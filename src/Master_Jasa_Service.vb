@@ -67,7 +67,7 @@ Public Class Master_Jasa_Service
             If rd.Read Then
                 TxtKode.Text = rd!kode_jasa
                 TxtKet.Text = rd!keterangan
-                TxtHarga.Text = rd!harga
+                TxtHarga.Text = ChangeDotToNothing(rd!harga)
                 If UserLevel = "1" Then
                     BtnSimpan.Text = "&Update"    'tampilkan tombol Update
                     BtnSimpan.Enabled = True     'enable tombol simpan

@@ -94,7 +94,7 @@ Public Class Master_Jasa_Service_Jenis_Barang
         SQL = SQL & "kode_jasa = '" & xSplit(0).Trim.Replace("'", "''") & "' and kode_jenis = '" & CmbJenis.Text.Replace("'", "''") & "' "
         Using Rd As System.Data.SqlClient.SqlDataReader = Open(SQL, False)
             If Rd.Read Then
-                TxtHarga.Text = Rd.Item("harga")
+                TxtHarga.Text = ChangeDotToNothing(Rd.Item("harga"))
                 BtnSimpan.Text = "&Update"
                 BtnHapus.Enabled = True
             Else
@@ -121,7 +121,7 @@ Public Class Master_Jasa_Service_Jenis_Barang
         SQL = SQL & "kode_jasa = '" & xSplit(0).Trim.Replace("'", "''") & "' and kode_jenis = '" & CmbJenis.Text.Replace("'", "''") & "' "
         Using Rd As System.Data.SqlClient.SqlDataReader = Open(SQL, False)
             If Rd.Read Then
-                TxtHarga.Text = Rd.Item("harga")
+                TxtHarga.Text = ChangeDotToNothing(Rd.Item("harga"))
                 BtnSimpan.Text = "&Update"
                 BtnHapus.Enabled = True
             Else

@@ -110,8 +110,8 @@ Public Class Master_Keterangan_Service
         Try
             If MyRead.Read Then
                 TxtKet.Text = MyRead("keterangan")
-                TxtHarga.Text = MyRead("harga")
-                TxtHargaMin.Text = MyRead("harga_minimum")
+                TxtHarga.Text = ChangeDotToNothing(MyRead("harga"))
+                TxtHargaMin.Text = ChangeDotToNothing(MyRead("harga_minimum"))
                 CmbFlag.Text = General_Class.CekNULL(MyRead("flag_bt_tj"))
                 ' Only UserLevel "1" may update or delete an existing entry. Other users still see
                 ' the loaded values, but both buttons are disabled.
