@@ -228,7 +228,7 @@ Baris:
             MyTable = MyData.Tables("MyTable")
             If MyTable.Rows.Count <> 0 Then
                 For i = 0 To MyTable.Rows.Count - 1
-                    SQL = "Update barang set kode_modal = '" & Dekripsi(EncryptKey, MyTable.Rows(i).Item("harga_beli")) & "' "
+                    SQL = "Update barang set kode_modal = '" & Dekripsi(EncryptKey, Val(MyTable.Rows(i).Item("harga_beli"))) & "' "
                     SQL &= "where urut = '" & MyTable.Rows(i).Item("urut") & "'"
                     Execute(SQL, False)
                 Next

@@ -112,17 +112,17 @@ Partial Public Class Master_Barang
             "' and kode_supplier = '" & Kode_Supplier & "'"
         Using RS2 As SqlDataReader = Open(SQL, False)
             If RS2.Read Then
-                TxtHBeli1.Text = RS2.Item("Harga_Beli_Awal")
-                TxtD1.Text = RS2.Item("disc1")
+                TxtHBeli1.Text = ChangeDotToNothing(RS2.Item("Harga_Beli_Awal"))
+                TxtD1.Text = ChangeCommaToDot(RS2.Item("disc1"))
                 TxtRp1.Text = RS2.Item("rp_disc1")
-                TxtD2.Text = RS2.Item("disc2")
+                TxtD2.Text = ChangeCommaToDot(RS2.Item("disc2"))
                 TxtRp2.Text = RS2.Item("rp_disc2")
-                TxtD3.Text = RS2.Item("disc3")
+                TxtD3.Text = ChangeCommaToDot(RS2.Item("disc3"))
                 TxtRp3.Text = RS2.Item("rp_disc3")
-                TxtD4.Text = RS2.Item("disc4")
+                TxtD4.Text = ChangeCommaToDot(RS2.Item("disc4"))
                 TxtRp4.Text = RS2.Item("rp_disc4")
                 TxtSatuan.Text = RS2.Item("satuan")
-                TxtHJual.Text = RS2.Item("harga_jual")
+                TxtHJual.Text = ChangeDotToNothing(RS2.Item("harga_jual"))
                 If RS2.Item("aktif") = "Y" Then
                     ChkAktif.Checked = True
                 Else

@@ -398,6 +398,11 @@ Partial Public Class Master_Barang
         If e.KeyChar = Chr(13) Then TxtModalNV.Focus()
     End Sub
 
+    Private Sub TxtModalNV_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtModalNV.KeyPress
+        If e.KeyChar = Chr(13) Then BtnSimpan.Focus()
+        If Not ((e.KeyChar >= "0"c And e.KeyChar <= "9"c) Or (e.KeyChar = Chr(8))) Then e.KeyChar = Chr(0)
+    End Sub
+
     Private Sub TxtGrsBat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtGrsBat.KeyPress
         If e.KeyChar = Chr(13) Then ChkAktif.Focus()
         If Not ((e.KeyChar >= "0"c And e.KeyChar <= "9"c) Or (e.KeyChar = Chr(8))) Then e.KeyChar = Chr(0)
