@@ -211,19 +211,22 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Friend Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+            ' The page's bounds are in 1/100 inch; Mono's printing Graphics draws in points (1/72 inch).
+            Dim scale As Single = If(Type.GetType("Mono.Runtime") Is Nothing, 1.0F, 0.72F)
+            Dim area As New RectangleF(e.MarginBounds.Left * scale, e.MarginBounds.Top * scale, e.MarginBounds.Width * scale, e.MarginBounds.Height * scale)
             Using font As New Font(FontFamily.GenericMonospace, 9.0F)
                 Dim lineHeight = font.GetHeight(e.Graphics)
-                Dim perPage = Math.Max(1, CInt(Math.Floor(e.MarginBounds.Height / lineHeight)))
+                Dim perPage = Math.Max(1, CInt(Math.Floor(area.Height / lineHeight)))
                 If _pageLines Is Nothing Then
                     Dim charWidth = e.Graphics.MeasureString(New String("M"c, 20), font).Width / 20
-                    _pageLines = Wrap(Math.Max(20, CInt(Math.Floor(e.MarginBounds.Width / charWidth))))
+                    _pageLines = Wrap(Math.Max(20, CInt(Math.Floor(area.Width / charWidth))))
                     _page = _firstPage
                     _next = Math.Min(_pageLines.Count, (_page - 1) * perPage)
                 End If
-                Dim y As Single = e.MarginBounds.Top
+                Dim y As Single = area.Top
                 For i = 1 To perPage
                     If _next >= _pageLines.Count Then Exit For
-                    e.Graphics.DrawString(_pageLines(_next), font, Brushes.Black, e.MarginBounds.Left, y)
+                    e.Graphics.DrawString(_pageLines(_next), font, Brushes.Black, area.Left, y)
                     y += lineHeight
                     _next += 1
                 Next
