@@ -63,10 +63,11 @@ Public Class ReportTests
 
         Assert.Empty(Dialogs(Sub() Cetak_Order_PO(Invoice, "Y")))
 
-        Dim Text As String = PrintedText(Before, Invoice)
+        ' Long lines wrap at the page edge; joined again they read as printed.
+        Dim Text As String = PrintedText(Before, Invoice).Replace(vbLf, "")
         Assert.Contains("Report: Service_Jam_Nota_Order_PO", Text)
         Assert.Contains("Title: ORDER FORM (PO SPAREPART)", Text)
-        Assert.Contains("{service_jam.pre_order} = 'Y'", Text)
+        Assert.Contains("Record selection formula: {Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & Invoice & "' and {service_jam.pre_order} = 'Y'", Text)
     End Sub
 
     Private Shared Function PdfFiles() As String()
