@@ -63,11 +63,11 @@ Public Class ReportTests
 
         Assert.Empty(Dialogs(Sub() Cetak_Order_PO(Invoice, "Y")))
 
-        ' Long lines wrap at the page edge; joined again they read as printed.
-        Dim Text As String = PrintedText(Before, Invoice).Replace(vbLf, "")
-        Assert.Contains("Report: Service_Jam_Nota_Order_PO", Text)
-        Assert.Contains("Title: ORDER FORM (PO SPAREPART)", Text)
-        Assert.Contains("Record selection formula: {Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & Invoice & "' and {service_jam.pre_order} = 'Y'", Text)
+        ' Long lines wrap at the page edge, so the text is compared without its spaces and line ends.
+        Dim Text As String = Squeezed(PrintedText(Before, Invoice))
+        Assert.Contains(Squeezed("Report: Service_Jam_Nota_Order_PO"), Text)
+        Assert.Contains(Squeezed("Title: ORDER FORM (PO SPAREPART)"), Text)
+        Assert.Contains(Squeezed("Record selection formula: {Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & Invoice & "' and {service_jam.pre_order} = 'Y'"), Text)
     End Sub
 
     Private Shared Function PdfFiles() As String()
@@ -90,6 +90,10 @@ Public Class ReportTests
             Threading.Thread.Sleep(250)
         Loop While DateTime.Now < Limit
         Throw New TimeoutException("No PDF showing " & Marker)
+    End Function
+
+    Private Shared Function Squeezed(ByVal Text As String) As String
+        Return String.Concat(Text.Where(Function(C) Not Char.IsWhiteSpace(C)))
     End Function
 
     Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
