@@ -47,7 +47,7 @@ Partial Public Class Pelunasan_Penjualan
             If LPembayaran.Items.Count = 0 Then
                 KodeVoucher = ""
             Else
-                KodeVoucher = GetLastNumber(Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+                KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
             End If
         Else
             Using Rs As SqlDataReader = Open("select * From Jurnal Where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & TxtNoVal.Text & "'", False)
@@ -59,14 +59,14 @@ Partial Public Class Pelunasan_Penjualan
                         If LPembayaran.Items.Count = 0 Then
                             KodeVoucher = GetLastNumber(Format(TglVal.Value, "yyyyMM"), "JE01", KodePerusahaan)
                         Else
-                            KodeVoucher = GetLastNumber(Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+                            KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
                         End If
                     End If
                 Else
                     If LPembayaran.Items.Count = 0 Then
                         KodeVoucher = GetLastNumber(Format(TglVal.Value, "yyyyMM"), "JE01", KodePerusahaan)
                     Else
-                        KodeVoucher = GetLastNumber(Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+                        KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
                     End If
                 End If
             End Using

@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Penjualan
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         ' Reprinting needs the permission checked by Grant_Oto; without it nothing else in this
         ' handler runs.
         If Not General_Module.Grant_Oto("CETAK ULANG FAKTUR PENJUALAN", True) Then Exit Sub
@@ -82,7 +82,7 @@ Partial Public Class Penjualan
         End If
     End Sub
 
-    Private Sub TxtCharge_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtCharge_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCharge.KeyPress
         Dim ans As String
         Dim i As Integer
 
@@ -158,7 +158,7 @@ Partial Public Class Penjualan
         End If
     End Sub
 
-    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNominal.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtKet.Focus()
         End If
@@ -168,23 +168,23 @@ Partial Public Class Penjualan
         End If
     End Sub
 
-    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNominal.Leave
         If TxtNominal.Text.Trim.Length = 0 Then
             TxtNominal.Text = "0"
         End If
     End Sub
 
-    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtNominal.TextChanged
         HitungAll()
     End Sub
 
-    Private Sub CmbSales_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbSales_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbSales.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbTeknisi.Focus()
         End If
     End Sub
 
-    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCB.SelectedIndexChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
         ' CmbCB text is "cara_bayar | kode_account | charge", as built in
         ' CmbGCB_SelectedIndexChanged. The charge is rate percent times amount, rounded to 2
@@ -381,7 +381,7 @@ Partial Public Class Penjualan
         End If
     End Sub
 
-    Private Sub TxtCBJlh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtCBJlh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtCBJlh.TextChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
         General_Module.xSplit = CmbCB.Text.Split("|")
         TxtCharge.Text = Math.Round(ChangeDotToComma(xSplit(2).Trim) * ChangeDotToNothing(TxtCBJlh.Text) / 100, 2)

@@ -214,7 +214,7 @@ Partial Public Class Penjualan
 
     End Sub
 
-    Private Sub TxtKet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKet.KeyPress
 
         If e.KeyChar = Chr(13) Then
             CmbGCB.Focus()
@@ -228,7 +228,7 @@ Partial Public Class Penjualan
 
     End Sub
 
-    Private Sub TxtPDiskon_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtPDiskon_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPDiskon.KeyPress
         ' Enter moves focus first. After that, anything other than a digit, backspace or dot is
         ' replaced, and that includes the Enter key itself.
         If e.KeyChar = Chr(13) Then TxtNominal.Focus()
@@ -243,7 +243,7 @@ Partial Public Class Penjualan
         HitungAll()
     End Sub
 
-    Private Sub TxtPDiskon_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtPDiskon_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPDiskon.Leave
         ' A blank discount is replaced with "0" when focus leaves the field.
         If TxtPDiskon.Text.Trim.Length = 0 Then TxtPDiskon.Text = "0"
     End Sub
@@ -255,7 +255,7 @@ Partial Public Class Penjualan
         HitungAll()
     End Sub
 
-    Private Sub TxtPDiskon_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtPDiskon_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPDiskon.TextChanged
         HitungAll()
     End Sub
 

@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Penjualan
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSimpan.Click
         If TxtNoFaktur.Text.Trim.Length = 0 Then
             MessageBox.Show("No faktur harus diisi . . ! !", Judul, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TxtNoFaktur.Focus()

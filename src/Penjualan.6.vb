@@ -324,7 +324,7 @@ Partial Public Class Penjualan
     ''' Enter moves focus to TxtCharge. Any key other than a digit or Backspace, including Enter
     ''' itself, is discarded by setting KeyChar to Nothing.
     ''' </summary>
-    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCBJlh.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtCharge.Focus()
         End If

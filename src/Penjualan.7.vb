@@ -1,7 +1,7 @@
 Partial Public Class Penjualan
     Inherits System.Windows.Forms.Form
 
-    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCB.DoubleClick
         If LCB.Items.Count = 0 Then Exit Sub
         For i = 0 To CmbGCB.Items.Count - 1
             ' The group matches column 5 case-insensitively; with no match, the current selection
@@ -21,7 +21,7 @@ Partial Public Class Penjualan
         CmbCB.Focus()
     End Sub
 
-    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbCB.KeyPress
         If e.KeyChar = Chr(Keys.Enter) Then TxtCBJlh.Focus()
     End Sub
 

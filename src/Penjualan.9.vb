@@ -6,7 +6,7 @@ Imports System.Drawing.Bitmap
 Partial Public Class Penjualan
     Inherits System.Windows.Forms.Form
 
-    Private Sub LJual_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LJual_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles LJual.DoubleClick
         If LJual.Items.Count = 0 Then
             Exit Sub
         End If
@@ -63,7 +63,7 @@ Partial Public Class Penjualan
         TxtKdBarang.Focus()
         HitungAll()
     End Sub
-    Private Sub BtnHapus_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BtnHapus_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnHapus.Click
         Dim xMessaging As String
         Dim TglServer As Date
         Dim SisaBayar, SisaStockBeli, JlhTerima, Jlh As Double

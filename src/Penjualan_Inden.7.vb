@@ -276,7 +276,7 @@ Partial Public Class Penjualan_Inden
         TxtCharge.Text = Math.Round(ChangeDotToComma(xSplit(2).Trim) * ChangeDotToNothing(TxtCBJlh.Text) / 100)
     End Sub
 
-    Private Sub TxtScan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtScan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtScan.KeyPress
         If e.KeyChar = Chr(13) Then
             OpenConn()
             SQL = "Select a.*,b.harga_jual as HJ "
@@ -319,31 +319,31 @@ Partial Public Class Penjualan_Inden
 
     End Sub
 
-    Private Sub TxtAlamat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtAlamat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtAlamat.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtKota.Focus()
         End If
     End Sub
 
-    Private Sub TxtKota_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKota_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKota.KeyPress
         If e.KeyChar = Chr(13) Then
             TglLahir.Focus()
         End If
     End Sub
 
-    Private Sub TglLahir_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TglLahir_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TglLahir.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtHP.Focus()
         End If
     End Sub
 
-    Private Sub TxtHP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtHP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtHP.KeyDown
         If e.KeyCode = Keys.Down Then
             LCustomer.Focus()
         End If
     End Sub
 
-    Private Sub TxtHP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtHP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtHP.KeyPress
         ' Enter without picking a listed customer makes the buyer a walk-in "UMUM" customer, with
         ' a new code built from the letter "U".
         If e.KeyChar = Chr(13) Then
@@ -363,7 +363,7 @@ Partial Public Class Penjualan_Inden
         End If
     End Sub
 
-    Private Sub TxtHP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtHP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtHP.TextChanged
         x.X = 117
         x.Y = 109
         LCustomer.Location = x
@@ -402,13 +402,13 @@ Partial Public Class Penjualan_Inden
         TxtCharge.Text = Math.Round(ChangeDotToComma(xSplit(2).Trim) * ChangeDotToNothing(TxtCBJlh.Text) / 100)
     End Sub
 
-    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbGCB.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbCB.Focus()
         End If
     End Sub
 
-    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGCB.SelectedIndexChanged
         OpenConn()
         CmbCB.Items.Clear()
         SQL = "Select a.* "
@@ -432,7 +432,7 @@ Partial Public Class Penjualan_Inden
         CloseConn()
     End Sub
 
-    Private Sub ChkDisc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkDisc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkDisc.KeyPress
         If e.KeyChar = Chr(13) Then
             ' Enter on an unticked discount box goes to ASK. A ticked box moves on to the nominal
             ' discount field.
@@ -444,7 +444,7 @@ Partial Public Class Penjualan_Inden
         End If
     End Sub
 
-    Private Sub ChkDisc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkDisc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkDisc.CheckedChanged
         HitungAll()
     End Sub
 

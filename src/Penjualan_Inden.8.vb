@@ -6,7 +6,7 @@ Partial Public Class Penjualan_Inden
         If e.KeyChar = Chr(13) Then BtnSimpan.Focus()
     End Sub
 
-    Private Sub TxtDiscN_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtDiscN_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDiscN.KeyPress
         If e.KeyChar = Chr(13) Then
             ' A zero or blank discount keeps focus here and skips ASK.
             If TxtDiscN.Text.Trim.Length = 0 Or Val(TxtDiscN.Text) = 0 Then
@@ -23,7 +23,7 @@ Partial Public Class Penjualan_Inden
         End If
     End Sub
 
-    Private Sub TxtDiscN_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscN_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscN.TextChanged
         Call HitungAll()
     End Sub
 

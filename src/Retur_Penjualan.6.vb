@@ -366,7 +366,7 @@ Partial Public Class Retur_Penjualan
     ''' recalculated. Stock is left blank because the list does not hold it. Columns 7 to 18 are
     ''' price, quantity, total, four pairs of discounts and nominal.
     ''' </summary>
-    Private Sub LvItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvItems.DoubleClick
         If LvItems.Items.Count = 0 Then Exit Sub
         TxtKdBarang.Text = LvItems.FocusedItem.Text
         TxtSO.Text = LvItems.FocusedItem.SubItems(1).Text
@@ -423,13 +423,13 @@ Partial Public Class Retur_Penjualan
 
 #Region "Kode Barang"
 
-    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtKdBarang.KeyDown
         If e.KeyCode = Keys.Down Then
             LBarang.Focus()
         End If
     End Sub
 
-    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdBarang.KeyPress
         If e.KeyChar = Chr(13) Then
             ' Enter on an empty code skips straight to the price field.
             If TxtKdBarang.Text.Trim.Length = 0 Then TxtHJual.Focus()

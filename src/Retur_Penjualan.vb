@@ -81,7 +81,7 @@ Partial Public Class Retur_Penjualan
     ''' The steps run in order: place the two controls, call Kosong, then give TxtNamaCust focus so
     ''' entry starts with the customer.
     ''' </summary>
-    Private Sub Retur_Penjualan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Retur_Penjualan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Point values are pixels relative to the client area of each control's parent. They are
         ' set here at load time, so they override any position the designer gives LCustomer and
         ' LBarang.

@@ -159,13 +159,13 @@ Public Class Retur_Penjualan_Display
         If ChkParam1.Checked = True Then
             ' The base clause always ends in a company condition, so the text never ends in "WHERE
             ' " and "AND " is always added.
-            If Right(UCase(SQL), 6) <> "WHERE " Then SQL += "AND "
+            If Microsoft.VisualBasic.Right(UCase(SQL), 6) <> "WHERE " Then SQL += "AND "
             ' Dates go in as yyyy-MM-dd literals, so 5 to 7 March becomes between '2024-03-05' and
             ' '2024-03-07'.
             SQL += Arr1.Item(CmbTgl.SelectedIndex) & " between '" & Format(Tgl1.Value, "yyyy-MM-dd") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd") & "' "
         End If
         If ChkParam2.Checked = True Then
-            If Right(UCase(SQL), 6) <> "WHERE " Then SQL += "AND "
+            If Microsoft.VisualBasic.Right(UCase(SQL), 6) <> "WHERE " Then SQL += "AND "
             ' Only quotes are doubled, so a % or _ typed by the user still acts as a wildcard.
             SQL += Arr2.Item(CmbParam.SelectedIndex) & " like '%" & TxtValue.Text.Replace("'", "''") & "%' "
         End If
