@@ -47,6 +47,11 @@ INSERT INTO interfacing (kode_perusahaan, persediaan, ppn_masukan, retur_pembeli
     ('001', '110400', '110500', '510200', '510300', '610100', '430100', '410100', '410200', '410300', '410400', '110300', '510100', '420100', '420200')
 GO
 
+-- Customer categories: UMUM is the walk-in category the sales screens give a new customer.
+INSERT INTO kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) VALUES
+    ('001', 'UMUM', 'UMUM', 'U')
+GO
+
 -- Payment-method groups.
 INSERT INTO cara_bayar_group (kode_perusahaan, kode_group) VALUES
     ('001', 'TUNAI'),

@@ -1,0 +1,180 @@
+Imports System.Data.SqlClient
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Sales and receivables, driven from the menu as a user does: counter sales, pre-orders, customer
+''' returns, collecting receivables and moving card/transfer receipts to the bank.
+''' </summary>
+Public Class SalesTests
+
+    ''' <summary>
+    ''' Faktur Penjualan: two items from two lots (one picked from the list, one scanned), paid in
+    ''' cash. Stock and lots go down, the receipt and a balanced journal are posted and the slip
+    ''' prints with both items.
+    ''' </summary>
+    <Fact>
+    Public Sub SaleOfTwoItemsFromLotsPostsStockReceiptJournalAndSlip()
+        Dim Kode As String = Unik("J")
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+
+        Jual(Screen, "BUDI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
+        Assert.Equal("360.000", Screen.TxtGrandTotal.Text)
+        Bayar(Screen, "TUNAI")
+        Screen.CmbJPenj.SelectedItem = "TOKO"
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?"}, Messages.ToArray())
+        Dim Faktur As String = CStr(Scalar("select no_faktur from penjualan_details where kode_barang = '" & Kode & "A'"))
+        Assert.Equal(360000D, CDec(Scalar("select gtotal from penjualan where no_faktur = '" & Faktur & "'")))
+        Assert.Equal("Y", Scalar("select flag_lunas from penjualan where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(3, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
+        Assert.Equal(3, CInt(Scalar("select sisa from purchase_details where urut = " & Lot1)))
+        Assert.Equal(2, CInt(Scalar("select sisa from purchase_details where urut = " & Lot2)))
+        Assert.Equal(360000D, CDec(Scalar("select sum(b.total) from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'")))
+        AssertJurnal(Faktur, 360000D + 360000D + 240000D)
+        Dim Slip As String = PrintedText(Before, Kode & "A")
+        Assert.Contains(Kode & "B", Slip)
+        Assert.Contains("360.000", Slip)
+        Assert.Equal(0, Screen.LJual.Items.Count)
+        Screen.Close()
+    End Sub
+
+#Region "Helpers"
+    ''' <summary>A code no other test run has used (letters first, as item codes are).</summary>
+    Private Shared Function Unik(ByVal Awal As String) As String
+        Return Awal & DateTime.Now.ToString("HHmmssfff")
+    End Function
+
+    ''' <summary>
+    ''' An item of branch PST (type JAM, brand CASIO) bought this month in one lot of Jumlah pieces
+    ''' at Harga, sold at HargaJual; returns the lot's serial (purchase_details.urut). The rows a
+    ''' sale reads around it (type, sales person, kind of sale) are made when missing.
+    ''' </summary>
+    Private Shared Function Lot(ByVal Kode As String, ByVal Jumlah As Integer, ByVal Harga As Decimal, ByVal HargaJual As Decimal) As Integer
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Modal As String = Dekripsi(EncryptKey, CStr(Harga))
+        Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PI" & Kode
+        Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value, aktif) select '001', 'JAM', 'JAM TANGAN', 'Y', 'Y' where not exists (select 1 from jenis_barang where kode_perusahaan = '001' and kode_jenis = 'JAM')")
+        Execute("insert into sales (kode_perusahaan, kode_sales, nama, aktif) select '001', 'SLS1', 'SALES SATU', 'Y' where not exists (select 1 from sales where kode_perusahaan = '001' and kode_sales = 'SLS1')")
+        Execute("insert into jenis_penjualan (kode_perusahaan, jenis_penjualan) select '001', 'TOKO' where not exists (select 1 from jenis_penjualan where kode_perusahaan = '001' and jenis_penjualan = 'TOKO')")
+        Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Faktur))
+        Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, harga_beli, harga_jual, stock, aktif, garansi, garansi_baterai) " &
+                "values ('001', 'PST', 'JAM', 'CASIO', 'PRIA', @k, @m, 'SUP', @h, @hj, @j, 'Y', '0', '0')",
+                New SqlParameter("@k", Kode), New SqlParameter("@m", Modal), New SqlParameter("@h", Harga), New SqlParameter("@hj", HargaJual), New SqlParameter("@j", Jumlah))
+        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli, counter) " &
+                "values ('001', @f, 'PST', 'JAM', 'CASIO', 'PRIA', @k, @m, 'SUP', @j, @h, @hj, @j, getdate(), 0)",
+                New SqlParameter("@f", Faktur), New SqlParameter("@k", Kode), New SqlParameter("@m", Modal), New SqlParameter("@h", Harga), New SqlParameter("@hj", HargaJual), New SqlParameter("@j", Jumlah))
+        Return CInt(Scalar("select urut from purchase_details where kode_barang = '" & Kode & "'"))
+    End Function
+
+    ''' <summary>
+    ''' Opens a screen as a user does after logging in: the top menu, then its entry.
+    ''' </summary>
+    Private Shared Function FromMenu(Of T As Form)(ByVal Menu As String, ByVal Entry As String) As T
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Main As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
+        Dim Strip As MenuStrip = Main.Controls.OfType(Of MenuStrip)().First()
+        Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(I) I.Text = Menu)
+        Top.PerformClick()
+        Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(I) I.Text = Entry)
+        Dialogs(Sub() Item.PerformClick())
+        Top.HideDropDown()
+        Return Main.MdiChildren.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>
+    ''' The counter entry of a sale: the customer's name (Enter makes a walk-in customer), then per
+    ''' item its code picked from the lot list or its lot serial scanned, the quantity and the sales
+    ''' person, Enter on the discount box adding the line.
+    ''' </summary>
+    Private Shared Sub Jual(ByVal Screen As Form, ByVal Nama As String, ByVal Kode1 As String, ByVal Lot1 As Integer, ByVal Jumlah1 As Integer, ByVal Kode2 As String, ByVal Lot2 As Integer, ByVal Jumlah2 As Integer)
+        C(Screen, "TxtNamaCust").Text = Nama
+        Press(C(Screen, "TxtNamaCust"), Chr(13))
+        C(Screen, "TxtKdBarang").Text = Kode1
+        Dim Lv As ListView = C(Screen, "LBarang")
+        Lv.Items.Cast(Of ListViewItem)().First(Function(I) I.SubItems(10).Text = CStr(Lot1)).Focused = True
+        Raise(Lv, "OnDoubleClick", EventArgs.Empty)
+        Baris(Screen, Jumlah1)
+        C(Screen, "TxtScan").Text = CStr(Lot2)
+        Press(C(Screen, "TxtScan"), Chr(13))
+        Assert.Equal(Kode2, C(Screen, "TxtKdBarang").Text)
+        Baris(Screen, Jumlah2)
+    End Sub
+
+    Private Shared Sub Baris(ByVal Screen As Form, ByVal Jumlah As Integer)
+        C(Screen, "TxtJlh").Text = CStr(Jumlah)
+        DirectCast(C(Screen, "CmbSales"), ComboBox).SelectedItem = "SLS1"
+        Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(C(Screen, "ChkDisc"), Chr(13))).ToArray())
+    End Sub
+
+    ''' <summary>What is left to pay, paid in the first way of a payment group.</summary>
+    Private Shared Sub Bayar(ByVal Screen As Form, ByVal Group As String)
+        DirectCast(C(Screen, "CmbGCB"), ComboBox).SelectedItem = Group
+        DirectCast(C(Screen, "CmbCB"), ComboBox).SelectedIndex = 0
+        Assert.Equal(New String() {"Input cara bayar lain ? ?"}, Dialogs(Sub() Press(C(Screen, "TxtCharge"), Chr(13)), {DialogResult.No}).ToArray())
+    End Sub
+
+    ''' <summary>A control of a screen by its name.</summary>
+    Private Shared Function C(ByVal Screen As Form, ByVal Name As String) As Control
+        Return Screen.Controls.Find(Name, True)(0)
+    End Function
+
+    ''' <summary>The journal of Ref is posted and balances at Total on each side.</summary>
+    Private Shared Sub AssertJurnal(ByVal Ref As String, ByVal Total As Decimal)
+        Dim Sums As DataTable = Rows("select sum(b.debit) as d, sum(b.kredit) as k from jurnal as a inner join detail_jurnal as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_voucher = b.kode_voucher where a.ref_no = '" & Ref & "'")
+        Assert.Equal(Total, CDec(Sums.Rows(0)("d")))
+        Assert.Equal(Total, CDec(Sums.Rows(0)("k")))
+    End Sub
+
+    ''' <summary>A key typed into a control, through its KeyPress handlers.</summary>
+    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
+        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's action does (OnLeave, OnDoubleClick...).</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+    End Sub
+
+    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
+        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
+            Connection.Open()
+            Using Command As New SqlCommand(Statement, Connection)
+                Command.Parameters.AddRange(Parameters)
+                Command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Function PdfFolder() As String
+        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
+        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
+    End Function
+
+    Private Shared Function PdfFiles() As String()
+        Return If(Directory.Exists(PdfFolder()), Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
+    End Function
+
+    ''' <summary>The text of the PDF printed after Before that shows Marker (waits up to a minute).</summary>
+    Private Shared Function PrintedText(ByVal Before As String(), ByVal Marker As String) As String
+        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
+        Do
+            For Each Pdf As String In PdfFiles().Except(Before)
+                Dim Start As New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Using Tool As Process = Process.Start(Start)
+                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
+                    Tool.WaitForExit()
+                    If Text.Contains(Marker) Then Return Text
+                End Using
+            Next
+            Threading.Thread.Sleep(250)
+        Loop While DateTime.Now < Limit
+        Throw New TimeoutException("No PDF showing " & Marker & " arrived in " & PdfFolder())
+    End Function
+#End Region
+End Class
