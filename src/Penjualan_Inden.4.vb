@@ -28,7 +28,7 @@ Partial Public Class Penjualan_Inden
             If DS.Tables("MyTable").Rows.Count Then
                 For I = 0 To DS.Tables("MyTable").Rows.Count - 1
                     Bayar = 0
-                    SQL = "Select isnull(sum(bayar),0) as bayar from Pelunasan_Penjualan_Inden_Details "
+                    SQL = "Select isnull(sum(bayar),0) as bayar from Pelunasan_Penjualan_Details "
                     SQL = SQL & "Where Kode_perusahaan = '" & KodePerusahaan & "' and "
                     SQL = SQL & "no_faktur_jual = '" & DS.Tables("MyTable").Rows(I)("no_faktur") & "'"
                     Using RS As DataSet = Binding(SQL, False)
@@ -254,7 +254,7 @@ Partial Public Class Penjualan_Inden
                 'CEK NO PELUNASAN DALAM DETAIL
                 '-------------------------------------------------------------------------
                 GetNoVal = ""
-                SQL = "Select no_pelunasan From Pelunasan_Penjualan_Inden_Details "
+                SQL = "Select no_pelunasan From Pelunasan_Penjualan_Details "
                 SQL = SQL & "Where Kode_Perusahaan = '" & KodePerusahaan & "' and "
                 SQL = SQL & "no_faktur_jual = '" & Replace(TxtNoFaktur.Text, "'", "''") & "' and urutan = '1'"
                 Using dr_drd As SqlDataReader = OpenTrans(SQL, False)
@@ -268,11 +268,11 @@ Partial Public Class Penjualan_Inden
                 End Using
 
 
-                SQL = "Delete from pelunasan_penjualan_Inden where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
+                SQL = "Delete from pelunasan_penjualan where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
                 ExecuteTrans(SQL, False, -1, "")
-                SQL = "Delete from pelunasan_penjualan_Inden_details where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
+                SQL = "Delete from pelunasan_penjualan_details where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
                 ExecuteTrans(SQL, False, -1, "")
-                SQL = "Delete from pelunasan_penjualan_Inden_bayar where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
+                SQL = "Delete from pelunasan_penjualan_bayar where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & GetNoVal & "'"
                 ExecuteTrans(SQL, False, -1, "")
 
                 ExecuteTrans("delete from penjualan_inden_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & Replace(TxtNoFaktur.Text.ToUpper, "'", "''") & "'", False, -1, "")

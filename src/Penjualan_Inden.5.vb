@@ -130,7 +130,7 @@ Partial Public Class Penjualan_Inden
                         SQL = "select b.Cara_Bayar,b.total "
                         ' This lists every payment line of every settlement that references this
                         ' invoice. With none, the payment section is left out.
-                        SQL = SQL & "from pelunasan_penjualan_inden_details as a inner join pelunasan_penjualan_inden_bayar as b on a.kode_perusahaan = b.kode_perusahaan and "
+                        SQL = SQL & "from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.kode_perusahaan = b.kode_perusahaan and "
                         SQL = SQL & "a.No_Pelunasan = b.No_Pelunasan "
                         SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan.Replace("'", "''") & "' and a.no_faktur_jual = '" & TxtNoFaktur.Text.Trim.Replace("'", "''") & "'"
                         Using rs1 As DataSet = Binding(SQL, False)

@@ -144,7 +144,7 @@ Partial Public Class Penjualan_Inden
             OpenConn()
             ' Reset so a settlement number from a previously loaded invoice is not reused.
             GetNoVal = ""
-            SQL = "Select no_pelunasan from pelunasan_penjualan_inden_details where kode_perusahaan = '" & KodePerusahaan & "' and "
+            SQL = "Select no_pelunasan from pelunasan_penjualan_details where kode_perusahaan = '" & KodePerusahaan & "' and "
             ' Only the settlement detail with urutan 1 is looked up, so payments from any other
             ' settlement are not listed.
             SQL = SQL & "no_faktur_jual = '" & Replace(TxtNoFaktur.Text, "'", "''") & "' and urutan = '1'"
@@ -157,7 +157,7 @@ Partial Public Class Penjualan_Inden
             ' when none are found.
             LCB.Items.Clear()
             SQL = "select a.cara_bayar,a.total,a.persen_charge,a.charge,a.kode_account,b.kode_group "
-            SQL &= "from pelunasan_penjualan_inden_bayar as a inner join cara_bayar as b on a.kode_perusahaan = b.kode_perusahaan and a.cara_bayar = b.cara_bayar "
+            SQL &= "from pelunasan_penjualan_bayar as a inner join cara_bayar as b on a.kode_perusahaan = b.kode_perusahaan and a.cara_bayar = b.cara_bayar "
             SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.no_pelunasan = '" & Replace(GetNoVal, "'", "''") & "'"
             Using srs As SqlDataReader = Open(SQL, False)
                 While srs.Read

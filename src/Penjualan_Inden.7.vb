@@ -81,7 +81,7 @@ Partial Public Class Penjualan_Inden
 
             ' Only the first payment number read is used. The three payment deletes below all key
             ' on it.
-            SQL = "Select no_pelunasan From Pelunasan_Penjualan_Inden_Details "
+            SQL = "Select no_pelunasan From Pelunasan_Penjualan_Details "
             SQL = SQL + "Where Kode_Perusahaan = '" & KodePerusahaan & "' and "
             SQL = SQL + "no_faktur_jual = '" & TxtNoFaktur.Text.Replace("'", "''") & "'"
 

@@ -44,7 +44,127 @@ Public Class SalesTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Daftar Penjualan: the day's sales list shows the invoice and its lines; a double-click opens
+    ''' it in Faktur Penjualan, and Cetak Ulang prints its slip again.
+    ''' </summary>
+    <Fact>
+    Public Sub SaleIsListedOpensFromTheListAndIsReprinted()
+        Dim Kode As String = Unik("D")
+        Dim Faktur As String = Terjual(Kode, True)
+        Izin("CETAK ULANG FAKTUR PENJUALAN")
+        Dim List As Penjualan_Display = FromMenu(Of Penjualan_Display)("Penjualan", "Daftar Penjualan")
+
+        List.BtnCari.PerformClick()
+        Dim Row As ListViewItem = List.LJual.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Faktur)
+        Row.Focused = True
+        Raise(List.LJual, "OnClick", EventArgs.Empty)
+        Assert.Equal(2, List.LDetail.Items.Count)
+        Raise(List.LJual, "OnDoubleClick", EventArgs.Empty)
+        Dim Screen As Penjualan = IxsaDex.My.MyProject.Forms.Penjualan
+        Assert.Equal(Faktur, Screen.TxtNoFaktur.Text)
+        Assert.Equal(2, Screen.LJual.Items.Count)
+        Assert.Equal("&Update", Screen.BtnSimpan.Text)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnCetak.PerformClick())
+
+        Assert.Equal(New String() {"Cetak ulang faktur . . ? ?"}, Messages.ToArray())
+        Dim Slip As String = PrintedText(Before, Kode & "A")
+        Assert.Contains(Microsoft.VisualBasic.Right(Faktur, 4), Slip)
+        Assert.Equal(0, Screen.LJual.Items.Count)
+        Screen.Close()
+        List.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Hapus: an unpaid (credit) invoice opened by its number is deleted; its lines, header and
+    ''' journal are gone and the stock and lots are back.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingAnUnpaidSaleGivesStockBackAndRemovesItsJournal()
+        Dim Kode As String = Unik("H")
+        Dim Faktur As String = Terjual(Kode, False)
+        Assert.Equal(3, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
+        Izin("HAPUS DATA PENJUALAN")
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.True(Screen.BtnHapus.Enabled)
+
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnHapus.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan hapus data ini?"}, Messages.ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from penjualan where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from penjualan_details where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from jurnal where ref_no = '" & Faktur & "'")))
+        Assert.Equal(5, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
+        Assert.Equal(5, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & Kode & "A'")))
+        Assert.Equal(3, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & Kode & "B'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Penjualan Inden: a pre-order of two items with a down payment; the order, its lines, the
+    ''' payment and a balanced journal of the payment are posted, the stock stays, and the down
+    ''' payment note (NOTA PANJAR) prints with the payment.
+    ''' </summary>
+    <Fact>
+    Public Sub PreOrderWithDownPaymentPostsPaymentAndPrintsItsNote()
+        Dim Kode As String = Unik("I")
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
+        Dim Screen As Penjualan_Inden = FromMenu(Of Penjualan_Inden)("Penjualan", "Penjualan Inden")
+
+        Jual(Screen, "SITI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
+        Screen.CmbGCB.SelectedItem = "TUNAI"
+        Screen.CmbCB.SelectedIndex = 0
+        Screen.TxtCBJlh.Text = "100000"
+        Assert.Equal(New String() {"Input cara bayar lain ? ?"}, Dialogs(Sub() Press(Screen.TxtCharge, Chr(13)), {DialogResult.No}).ToArray())
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?"}, Messages.ToArray())
+        Dim Faktur As String = CStr(Scalar("select no_faktur from penjualan_inden_details where kode_barang = '" & Kode & "A'"))
+        Assert.Equal(2, CInt(Scalar("select count(*) from penjualan_inden_details where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(360000D, CDec(Scalar("select gtotal from penjualan_inden where no_faktur = '" & Faktur & "'")))
+        Assert.Equal("T", Scalar("select flag_lunas from penjualan_inden where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(100000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
+        AssertJurnal(Faktur, 100000D)
+        Assert.Equal(5, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
+        Dim Note As String = PrintedText(Before, Kode & "B")
+        Assert.Contains("NOTA PANJAR", Note)
+        Assert.Contains("360.000", Note)
+        Assert.Matches("TUNAI +100\.000", Note)
+        Screen.Close()
+    End Sub
+
 #Region "Helpers"
+    ''' <summary>
+    ''' A sale made on Faktur Penjualan of 2 pieces of Kode A (lot of 5) and 1 of Kode B (lot of 3)
+    ''' to a new walk-in customer, paid in cash or left on credit; returns its number.
+    ''' </summary>
+    Private Shared Function Terjual(ByVal Kode As String, ByVal Tunai As Boolean) As String
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+        Jual(Screen, "ANI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
+        If Tunai Then
+            Bayar(Screen, "TUNAI")
+        Else
+            Screen.CmbJTrans.SelectedIndex = 1
+            Screen.CmbJT.SelectedIndex = 30
+        End If
+        Screen.CmbJPenj.SelectedItem = "TOKO"
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        Screen.Close()
+        Return CStr(Scalar("select no_faktur from penjualan_details where kode_barang = '" & Kode & "A'"))
+    End Function
+
+    ''' <summary>Grants the logged-in user (ADMIN) a permission that Grant_Oto checks.</summary>
+    Private Shared Sub Izin(ByVal Nama As String)
+        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) select '001', 'ADMIN', 'PENJUALAN', @n where not exists (select 1 from auth_center where kode_perusahaan = '001' and userid = 'ADMIN' and auth_name = @n)", New SqlParameter("@n", Nama))
+    End Sub
+
     ''' <summary>A code no other test run has used (letters first, as item codes are).</summary>
     Private Shared Function Unik(ByVal Awal As String) As String
         Return Awal & DateTime.Now.ToString("HHmmssfff")
@@ -77,6 +197,10 @@ Public Class SalesTests
     ''' </summary>
     Private Shared Function FromMenu(Of T As Form)(ByVal Menu As String, ByVal Entry As String) As T
         If String.IsNullOrEmpty(UserName) Then Login()
+        ' The program runs on the one thread whose culture Dynamic_Menu made Indonesian at login;
+        ' a test may run on another.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("id-ID")
         Dim Main As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
         Dim Strip As MenuStrip = Main.Controls.OfType(Of MenuStrip)().First()
         Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(I) I.Text = Menu)
