@@ -137,17 +137,67 @@ Public Class SalesTests
         Assert.Matches("TUNAI +100\.000", Note)
         Screen.Close()
     End Sub
+    ''' <summary>
+    ''' Retur Penjualan: the customer takes back both items of an invoice; stock and lots go up, the
+    ''' return and a balanced journal (stock against cost, return against receivable) are posted and
+    ''' the return slip prints.
+    ''' </summary>
+    <Fact>
+    Public Sub CustomerReturnAgainstAnInvoiceGivesStockBackPostsJournalAndPrints()
+        Dim Kode As String = Unik("R")
+        Dim Faktur As String = Terjual(Kode, True, 1)
+        Dim Customer As String = CStr(Scalar("select kode_customer from penjualan where no_faktur = '" & Faktur & "'"))
+        Dim Screen As Retur_Penjualan = FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan")
+
+        Screen.TxtKdCust.Text = Customer
+        Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
+        Assert.Equal("ANI " & Kode, Screen.TxtNamaCust.Text)
+        Assert.Equal("UMUM", Screen.TxtKategori.Text)
+        Screen.TxtKet.Text = "RUSAK"
+        Screen.TxtNoFak.Text = Faktur
+        Kembali(Screen, Kode & "A")
+        Kembali(Screen, Kode & "B")
+        Assert.Equal("210.000", Screen.TxtGrandTotal.Text)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?"}, Messages.ToArray())
+        Dim Retur As String = CStr(Scalar("select no_retur_jual from retur_penjualan where no_faktur_jual = '" & Faktur & "'"))
+        Assert.Equal(210000D, CDec(Scalar("select gtotal from retur_penjualan where no_retur_jual = '" & Retur & "'")))
+        Assert.Equal(2, CInt(Scalar("select count(*) from retur_penjualan_details where no_retur_jual = '" & Retur & "'")))
+        Assert.Equal(5, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
+        Assert.Equal(5, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & Kode & "A'")))
+        Assert.Equal(3, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & Kode & "B'")))
+        AssertJurnal(Retur, 140000D + 210000D)
+        Dim Slip As String = PrintedText(Before, Retur)
+        Assert.Contains("RETUR PENJUALAN", Slip)
+        Assert.Contains(Kode & "B", Slip)
+        Assert.Equal(0, Screen.LvItems.Items.Count)
+        Screen.Close()
+    End Sub
 
 #Region "Helpers"
     ''' <summary>
-    ''' A sale made on Faktur Penjualan of 2 pieces of Kode A (lot of 5) and 1 of Kode B (lot of 3)
+    ''' One item of the invoice back: its code brings up the invoice's lines, the line is picked,
+    ''' one piece, Enter on the nominal discount adds it.
+    ''' </summary>
+    Private Shared Sub Kembali(ByVal Screen As Retur_Penjualan, ByVal Kode As String)
+        Screen.TxtKdBarang.Text = Kode
+        Screen.LBarang.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Kode).Focused = True
+        Raise(Screen.LBarang, "OnDoubleClick", EventArgs.Empty)
+        Screen.TxtJlh.Text = "1"
+        Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A sale made on Faktur Penjualan of Jumlah1 pieces of Kode A (lot of 5) and 1 of Kode B (lot of 3)
     ''' to a new walk-in customer, paid in cash or left on credit; returns its number.
     ''' </summary>
-    Private Shared Function Terjual(ByVal Kode As String, ByVal Tunai As Boolean) As String
+    Private Shared Function Terjual(ByVal Kode As String, ByVal Tunai As Boolean, Optional ByVal Jumlah1 As Integer = 2) As String
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
         Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
-        Jual(Screen, "ANI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
+        Jual(Screen, "ANI " & Kode, Kode & "A", Lot1, Jumlah1, Kode & "B", Lot2, 1)
         If Tunai Then
             Bayar(Screen, "TUNAI")
         Else
