@@ -175,6 +175,78 @@ Public Class SalesTests
         Assert.Equal(0, Screen.LvItems.Items.Count)
         Screen.Close()
     End Sub
+    ''' <summary>
+    ''' Pelunasan Penjualan: a credit invoice is collected in full in cash; the invoice is marked
+    ''' paid, the settlement and its payment are posted and the journal takes the cash against the
+    ''' receivable.
+    ''' </summary>
+    <Fact>
+    Public Sub CollectingACreditInvoiceMarksItPaidAndPostsCashAgainstReceivable()
+        Dim Kode As String = Unik("P")
+        Dim Faktur As String = Terjual(Kode, False)
+        Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
+
+        Screen.TxtKeterangan.Text = "PELUNASAN " & Kode
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal("360.000", Screen.TxtNilai.Text)
+        Assert.Equal(New String() {"Input faktur lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13)), {DialogResult.No}).ToArray())
+        Screen.CmbCB.SelectedIndex = Screen.CmbCB.FindString("TUNAI")
+        Screen.TxtJumlah.Text = "360000"
+        Screen.TxtKet.Text = "CASH"
+        Assert.Equal(New String() {"Input cara bayar lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtKet, Chr(13)), {DialogResult.No}).ToArray())
+        Dim Pelunasan As String = Screen.TxtNoVal.Text
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan simpan data pelunasan ini . . ? ?"}, Messages.ToArray())
+        Assert.Equal("Y", Scalar("select flag_lunas from penjualan where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(360000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_pelunasan = '" & Pelunasan & "' and no_faktur_jual = '" & Faktur & "'")))
+        Assert.Equal("TUNAI", Scalar("select cara_bayar from pelunasan_penjualan_bayar where no_pelunasan = '" & Pelunasan & "'"))
+        AssertJurnal(Pelunasan, 360000D)
+        Assert.Equal(360000D, CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pelunasan & "' and b.kode_account = '110100'")))
+        Assert.Equal(0, Screen.LFaktur.Items.Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Jurnal Pemindahan Dana: a card (EDC) receipt of the day is found for the branch and group,
+    ''' ticked and moved to the bank; the receipt is marked moved and the journal puts the amount
+    ''' less the card charge in the bank and the charge in its cost account.
+    ''' </summary>
+    <Fact>
+    Public Sub CardReceiptIsMovedToTheBankLessItsCharge()
+        Dim Kode As String = Unik("E")
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
+        Execute("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
+        Dim Sale As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+        Jual(Sale, "EDI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
+        Bayar(Sale, "EDC")
+        Sale.CmbJPenj.SelectedItem = "TOKO"
+        Dialogs(Sub() Sale.BtnSimpan.PerformClick())
+        Sale.Close()
+        Dim Faktur As String = CStr(Scalar("select no_faktur from penjualan_details where kode_barang = '" & Kode & "A'"))
+        Dim Screen As Jurnal_Pemindahan_Dana = FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana")
+
+        Screen.CmbSO.SelectedItem = "PST"
+        Screen.CmbGCB.SelectedItem = "EDC"
+        Screen.BtnCari.PerformClick()
+        Screen.Lv1.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text.Contains(Faktur)).Checked = True
+        Assert.Equal("356.400,00", Screen.TxtGT.Text)
+        Screen.CmbAcc.SelectedIndex = Screen.CmbAcc.FindString("110200")
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan simpan jurnal ini?"}, Messages.ToArray())
+        Dim Terima As DataTable = Rows("select b.kode_pindah, b.ka_tujuan from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'")
+        Dim Pindah As String = CStr(Terima.Rows(0)("kode_pindah"))
+        Assert.Equal("110200", Terima.Rows(0)("ka_tujuan"))
+        AssertJurnal(Pindah, 360000D)
+        Dim Debit As DataTable = Rows("select b.kode_account, b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pindah & "' and b.debit <> 0 order by b.kode_account")
+        Assert.Equal(356400D, CDec(Debit.Rows(0)("debit")))
+        Assert.Equal("610100", Debit.Rows(1)("kode_account"))
+        Assert.Equal(3600D, CDec(Debit.Rows(1)("debit")))
+        Screen.Close()
+    End Sub
 
 #Region "Helpers"
     ''' <summary>
