@@ -68,4 +68,13 @@ Public Class Pendapatan_Lain
         TxtKdCust.Focus()
     End Sub
 
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
+        Kosong()
+        TxtKdCust.Focus()
+    End Sub
+
+    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
+
 End Class

@@ -3,7 +3,7 @@ Partial Public Class Retur_Penjualan
 
     Private Sub TxtKdBarang_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKdBarang.TextChanged
         ' An item search needs the invoice number, so the code box is cleared and focus sent back.
-        If TxtNoFak.Text.Trim.Length = 0 Then
+        If TxtNoFak.Text.Trim.Length = 0 AndAlso TxtKdBarang.Text.Length <> 0 Then
             MessageBox.Show("Nomor faktur penjualan harus diisi terlebih dahulu.", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TxtKdBarang.Text = ""
             TxtNoFak.Focus()

@@ -2,6 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Sales and receivables, driven from the menu as a user does: counter sales, pre-orders, customer
@@ -69,8 +70,8 @@ Public Class SalesTests
         Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnCetak.PerformClick())
 
         Assert.Equal(New String() {"Cetak ulang faktur . . ? ?"}, Messages.ToArray())
-        Dim Slip As String = PrintedText(Before, Kode & "A")
-        Assert.Contains(Microsoft.VisualBasic.Right(Faktur, 4), Slip)
+        Dim Slip As String = PrintedText(Before, "(?m)^" & Microsoft.VisualBasic.Right(Faktur, 4) & " +\d")
+        Assert.Contains(Kode & "A", Slip)
         Assert.Equal(0, Screen.LJual.Items.Count)
         Screen.Close()
         List.Close()
@@ -247,6 +248,158 @@ Public Class SalesTests
         Assert.Equal(3600D, CDec(Debit.Rows(1)("debit")))
         Screen.Close()
     End Sub
+    ''' <summary>
+    ''' Every screen of the Penjualan menu opens from its entry without a message, and the lists of
+    ''' pre-orders and returns search the day.
+    ''' </summary>
+    <Fact>
+    Public Sub EverySalesScreenOpensFromItsMenu()
+        Dim Screens As New List(Of Form) From {
+            FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan"),
+            FromMenu(Of Penjualan_Display)("Penjualan", "Daftar Penjualan"),
+            FromMenu(Of Penjualan_Inden)("Penjualan", "Penjualan Inden"),
+            FromMenu(Of Penjualan_Inden_Display)("Penjualan", "Daftar Penjualan Inden"),
+            FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan"),
+            FromMenu(Of Retur_Penjualan_Display)("Penjualan", "Daftar Retur Penjualan"),
+            FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan"),
+            FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana"),
+            FromMenu(Of Pendapatan_Lain)("Penjualan", "Pendapatan Lain")}
+
+        Assert.All(Screens, Sub(F) Assert.True(F.Visible))
+        Assert.Empty(Dialogs(Sub() DirectCast(Screens(3), Penjualan_Inden_Display).BtnCari.PerformClick()))
+        Assert.Empty(Dialogs(Sub() DirectCast(Screens(5), Retur_Penjualan_Display).BtnCari.PerformClick()))
+        Screens.ForEach(Sub(F) F.Close())
+    End Sub
+
+    ''' <summary>
+    ''' The entry checks of a sale and a pre-order: no items, a quantity past the lot's stock, a
+    ''' cash sale not paid in full, a pre-order without a customer; nothing is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SalesAndPreOrdersRefuseIncompleteEntries()
+        Dim Kode As String = Unik("K")
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+        Screen.TxtNamaCust.Text = "KURANG " & Kode
+        Press(Screen.TxtNamaCust, Chr(13))
+        Screen.CmbJPenj.SelectedItem = "TOKO"
+        Assert.Equal(New String() {"Item yang dibeli belum diisi . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+
+        Screen.TxtScan.Text = CStr(Lot1)
+        Press(Screen.TxtScan, Chr(13))
+        Screen.TxtJlh.Text = "6"
+        Assert.Equal(New String() {"Stock tidak mencukupi . . ! !"}, Dialogs(Sub() Raise(Screen.TxtJlh, "OnLeave", EventArgs.Empty)).ToArray())
+        Assert.Equal("0", Screen.TxtJlh.Text)
+        Baris(Screen, 2)
+        Screen.CmbGCB.SelectedItem = "TUNAI"
+        Screen.CmbCB.SelectedIndex = 0
+        Screen.TxtCBJlh.Text = "100000"
+        Dialogs(Sub() Press(Screen.TxtCharge, Chr(13)), {DialogResult.No})
+        Assert.Equal(New String() {"Jumlah bayar tidak sama dengan grand total . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from penjualan_details where kode_barang = '" & Kode & "A'")))
+        Screen.Close()
+
+        Dim Inden As Penjualan_Inden = FromMenu(Of Penjualan_Inden)("Penjualan", "Penjualan Inden")
+        Assert.Equal(New String() {"Customer harus diisi . . ! !"}, Dialogs(Sub() Inden.BtnSimpan.PerformClick()).ToArray())
+        Inden.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A paid invoice is not deleted (its settlement goes first), and deleting needs the
+    ''' permission.
+    ''' </summary>
+    <Fact>
+    Public Sub PaidSaleIsNotDeletedAndDeletingNeedsThePermission()
+        Dim Kode As String = Unik("L")
+        Dim Faktur As String = Terjual(Kode, True)
+        Izin("HAPUS DATA PENJUALAN")
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+
+        Assert.Equal(New String() {"Faktur ini sudah lunas, batalkan dahulu pelunasannya" & Chr(13) & "setelah itu faktur baru dapat dihapus."}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = 'HAPUS DATA PENJUALAN'")
+        Try
+            Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "HAPUS DATA PENJUALAN!"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Finally
+            Izin("HAPUS DATA PENJUALAN")
+        End Try
+        Assert.Equal(2, CInt(Scalar("select count(*) from penjualan_details where no_faktur = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A return needs a known customer, the invoice number before the item, an item of that
+    ''' customer's invoice, and an invoice not returned before.
+    ''' </summary>
+    <Fact>
+    Public Sub ReturnNeedsAKnownCustomerAnItemOfTheirInvoiceAndOneReturnPerInvoice()
+        Dim Kode As String = Unik("M")
+        Dim Faktur As String = Terjual(Kode, True, 1)
+        Dim Customer As String = CStr(Scalar("select kode_customer from penjualan where no_faktur = '" & Faktur & "'"))
+        Dim Screen As Retur_Penjualan = FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan")
+
+        Screen.TxtKdCust.Text = "TIDAKADA"
+        Assert.Equal(New String() {"Kode customer tidak ditemukan . . ! !"}, Dialogs(Sub() Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)).ToArray())
+        Assert.Equal("", Screen.TxtKdCust.Text)
+        Assert.Equal(New String() {"Nomor faktur penjualan harus diisi terlebih dahulu."}, Dialogs(Sub() Screen.TxtKdBarang.Text = Kode & "A").ToArray())
+
+        Screen.TxtKdCust.Text = CStr(Scalar("select top 1 kode_customer from customers where kode_customer <> '" & Customer & "' order by kode_customer"))
+        Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
+        Screen.TxtNoFak.Text = Faktur
+        Screen.TxtKdBarang.Text = Kode & "A"
+        Screen.LBarang.Items(0).Focused = True
+        Raise(Screen.LBarang, "OnDoubleClick", EventArgs.Empty)
+        Screen.TxtJlh.Text = "1"
+        Assert.Equal(New String() {"Barang yang anda input tidak ada " & Chr(13) & "di dalam faktur penjualan . . ! !"}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
+
+        Screen.TxtKdCust.Text = Customer
+        Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
+        Execute("insert into retur_penjualan (kode_perusahaan, no_retur_jual, no_faktur_jual) values ('001', @r, @f)", New SqlParameter("@r", "X" & Kode), New SqlParameter("@f", Faktur))
+        Assert.Equal(New String() {"Nomor faktur penjualan sudah pernah dilakukan retur."}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
+        Assert.Equal(0, Screen.LvItems.Items.Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Collecting refuses an unknown invoice and a payment above what is owed, and saves only when
+    ''' the payments equal what is collected.
+    ''' </summary>
+    <Fact>
+    Public Sub CollectingRefusesOverpaymentAndPaymentsUnequalToTheInvoices()
+        Dim Kode As String = Unik("N")
+        Dim Faktur As String = Terjual(Kode, False)
+        Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
+
+        Screen.TxtNoFaktur.Text = "TIDAKADA"
+        Assert.Equal(New String() {"No faktur tidak ditemukan . . ! !"}, Dialogs(Sub() Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)).ToArray())
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Screen.TxtBayar.Text = "400000"
+        Assert.Equal(New String() {"Jumlah bayar anda tidak boleh lebih dari nilai piutang . . ! !"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13))).ToArray())
+        Screen.TxtBayar.Text = "200000"
+        Assert.Equal(New String() {"Input faktur lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13)), {DialogResult.No}).ToArray())
+        Screen.CmbCB.SelectedIndex = Screen.CmbCB.FindString("TUNAI")
+        Screen.TxtJumlah.Text = "100000"
+        Dialogs(Sub() Press(Screen.TxtKet, Chr(13)), {DialogResult.No})
+
+        Assert.Equal(New String() {"Total nilai faktur yang dilunasi dengan pembayaran tidak sama . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("T", Scalar("select flag_lunas from penjualan where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>Moving funds needs the bank account and at least one ticked receipt.</summary>
+    <Fact>
+    Public Sub MovingFundsNeedsTheBankAccountAndATickedReceipt()
+        Dim Screen As Jurnal_Pemindahan_Dana = FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana")
+        Assert.Equal(New String() {"Kode account tujuan harus diisi . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Execute("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
+        Screen.BtnRefresh.PerformClick()
+        Screen.CmbAcc.SelectedIndex = Screen.CmbAcc.FindString("110200")
+        Assert.Equal(New String() {"Data item yang dipindah jurnal belum dicetang ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Screen.Close()
+    End Sub
 
 #Region "Helpers"
     ''' <summary>
@@ -328,7 +481,7 @@ Public Class SalesTests
         Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(I) I.Text = Menu)
         Top.PerformClick()
         Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(I) I.Text = Entry)
-        Dialogs(Sub() Item.PerformClick())
+        Assert.Empty(Dialogs(Sub() Item.PerformClick()))
         Top.HideDropDown()
         Return Main.MdiChildren.OfType(Of T)().Last()
     End Function
@@ -406,8 +559,8 @@ Public Class SalesTests
         Return If(Directory.Exists(PdfFolder()), Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
     End Function
 
-    ''' <summary>The text of the PDF printed after Before that shows Marker (waits up to a minute).</summary>
-    Private Shared Function PrintedText(ByVal Before As String(), ByVal Marker As String) As String
+    ''' <summary>The text of the PDF printed after Before that matches Pattern (waits up to a minute).</summary>
+    Private Shared Function PrintedText(ByVal Before As String(), ByVal Pattern As String) As String
         Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
         Do
             For Each Pdf As String In PdfFiles().Except(Before)
@@ -415,12 +568,12 @@ Public Class SalesTests
                 Using Tool As Process = Process.Start(Start)
                     Dim Text As String = Tool.StandardOutput.ReadToEnd()
                     Tool.WaitForExit()
-                    If Text.Contains(Marker) Then Return Text
+                    If Regex.IsMatch(Text, Pattern) Then Return Text
                 End Using
             Next
             Threading.Thread.Sleep(250)
         Loop While DateTime.Now < Limit
-        Throw New TimeoutException("No PDF showing " & Marker & " arrived in " & PdfFolder())
+        Throw New TimeoutException("No PDF showing " & Pattern & " arrived in " & PdfFolder())
     End Function
 #End Region
 End Class
