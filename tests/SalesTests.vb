@@ -344,7 +344,8 @@ Public Class SalesTests
         Assert.Equal("", Screen.TxtKdCust.Text)
         Assert.Equal(New String() {"Nomor faktur penjualan harus diisi terlebih dahulu."}, Dialogs(Sub() Screen.TxtKdBarang.Text = Kode & "A").ToArray())
 
-        Screen.TxtKdCust.Text = CStr(Scalar("select top 1 kode_customer from customers where kode_customer <> '" & Customer & "' order by kode_customer"))
+        Execute("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, kode_account_piutang, blacklist) values ('001', 'UMUM', @k, 'PELANGGAN LAIN', '110300', 'T')", New SqlParameter("@k", "C" & Kode))
+        Screen.TxtKdCust.Text = "C" & Kode
         Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
         Screen.TxtNoFak.Text = Faktur
         Screen.TxtKdBarang.Text = Kode & "A"
