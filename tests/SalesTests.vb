@@ -469,25 +469,6 @@ Public Class SalesTests
     End Function
 
     ''' <summary>
-    ''' Opens a screen as a user does after logging in: the top menu, then its entry.
-    ''' </summary>
-    Private Shared Function FromMenu(Of T As Form)(ByVal Menu As String, ByVal Entry As String) As T
-        If String.IsNullOrEmpty(UserName) Then Login()
-        ' The program runs on the one thread whose culture Dynamic_Menu made Indonesian at login;
-        ' a test may run on another.
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
-        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("id-ID")
-        Dim Main As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
-        Dim Strip As MenuStrip = Main.Controls.OfType(Of MenuStrip)().First()
-        Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(I) I.Text = Menu)
-        Top.PerformClick()
-        Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(I) I.Text = Entry)
-        Assert.Empty(Dialogs(Sub() Item.PerformClick()))
-        Top.HideDropDown()
-        Return Main.MdiChildren.OfType(Of T)().Last()
-    End Function
-
-    ''' <summary>
     ''' The counter entry of a sale: the customer's name (Enter makes a walk-in customer), then per
     ''' item its code picked from the lot list or its lot serial scanned, the quantity and the sales
     ''' person, Enter on the discount box adding the line.

@@ -35,10 +35,35 @@ Friend Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Logs in once per test run. The program runs on the one thread whose culture Dynamic_Menu
+    ''' made Indonesian at login; a test may run on another, so it gets the same culture.
+    ''' </summary>
+    Private Sub LoggedIn()
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("id-ID")
+    End Sub
+
+    ''' <summary>
+    ''' Opens a screen as a user does after logging in: the top menu, then its entry.
+    ''' </summary>
+    Public Function FromMenu(Of T As Form)(ByVal Menu As String, ByVal Entry As String) As T
+        LoggedIn()
+        Dim Main As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
+        Dim Strip As MenuStrip = Main.Controls.OfType(Of MenuStrip)().First()
+        Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(I) I.Text = Menu)
+        Top.PerformClick()
+        Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(I) I.Text = Entry)
+        Assert.Empty(Dialogs(Sub() Item.PerformClick()))
+        Top.HideDropDown()
+        Return Main.MdiChildren.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>
     ''' Opens a screen as Dynamic_Menu does (an MDI child of the menu), after logging in once.
     ''' </summary>
     Public Function OpenScreen(Of T As {Form, New})() As T
-        If String.IsNullOrEmpty(UserName) Then Login()
+        LoggedIn()
         Dim Screen As New T
         Screen.MdiParent = IxsaDex.My.MyProject.Forms.Dynamic_Menu
         Dialogs(Sub() Screen.Show())
