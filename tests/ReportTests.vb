@@ -16,7 +16,7 @@ Public Class ReportTests
     ''' </summary>
     <Fact>
     Public Sub AdjustmentReportHandsTheViewerItsRowsAndFilters()
-        Dim Screen As L_Adjustment = OpenScreen(Of L_Adjustment)()
+        Dim Screen As L_Adjustment = FromMenu(Of L_Adjustment)("Laporan", "Laporan Adjustment Stock")
         Dim Code As String = "ADJ" & DateTime.Now.ToString("HHmmssfff")
         Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value) values (@p, @k, 'Jam value', 'Y')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Code))
@@ -35,7 +35,7 @@ Public Class ReportTests
         Dim Viewer As Print_Form = IxsaDex.My.MyProject.Forms.Print_Form
         Dim Report As L_Adjustment_Detail = Assert.IsType(Of L_Adjustment_Detail)(Viewer.CrystalReportViewer1.ReportSource)
         Assert.Equal(Code, Report.DataSource.Tables("MyTable").Rows(0)("Kode_Adjustment"))
-        Assert.Equal("{Adjustment.Tanggal} >= #2025-03-15 00:00:00# and {Adjustment.Tanggal} <= #2025-03-15 23:59:59# " &
+        Assert.Equal("{Adjustment.Tanggal} >= #" & Format(Screen.Tgl1.Value, "yyyy-MM-dd 00:00:00") & "# and {Adjustment.Tanggal} <= #" & Format(Screen.Tgl2.Value, "yyyy-MM-dd 23:59:59") & "# " &
                      "AND {Adjustment_Details.Kode_Stock_Owner} = 'PST' AND {Jenis_Barang.Flag_Value} = 'Y' ", Report.RecordSelectionFormula)
         Assert.StartsWith("Stock Owner : PST" & vbCr & "Periode : ", Report.SummaryInfo.ReportTitle)
         Assert.Equal("Detail Adjustment", Viewer.Text)
