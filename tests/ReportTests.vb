@@ -18,11 +18,11 @@ Public Class ReportTests
     Public Sub AdjustmentReportHandsTheViewerItsRowsAndFilters()
         Dim Screen As L_Adjustment = FromMenu(Of L_Adjustment)("Laporan", "Laporan Adjustment Stock")
         Dim Code As String = "ADJ" & DateTime.Now.ToString("HHmmssfff")
-        Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value) values (@p, @k, 'Jam value', 'Y')",
+        ExecuteSql("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value) values (@p, @k, 'Jam value', 'Y')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Code))
-        Execute("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, '2025-03-15 10:00:00', 'test', 'admin')",
+        ExecuteSql("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, '2025-03-15 10:00:00', 'test', 'admin')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Code))
-        Execute("insert into adjustment_details (kode_perusahaan, kode_adjustment, kode_stock_owner, kode_jenis, kode_barang, jumlah) values (@p, @k, 'PST', @k, 'B1', 1)",
+        ExecuteSql("insert into adjustment_details (kode_perusahaan, kode_adjustment, kode_stock_owner, kode_jenis, kode_barang, jumlah) values (@p, @k, 'PST', @k, 'B1', 1)",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Code))
 
         Screen.Tgl1.Value = New Date(2025, 3, 15)
@@ -57,7 +57,7 @@ Public Class ReportTests
     Public Sub OrderFormOfAPreOrderServicePrintsOnTheDefaultPrinter()
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Invoice As String = "SJ" & DateTime.Now.ToString("HHmmssfff")
-        Execute("insert into service_jam (kode_perusahaan, no_faktur, jenis_service, pre_order) values (@p, @f, '0', 'Y')",
+        ExecuteSql("insert into service_jam (kode_perusahaan, no_faktur, jenis_service, pre_order) values (@p, @f, '0', 'Y')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Invoice))
         Dim Before As String() = PdfFiles()
 
@@ -70,39 +70,8 @@ Public Class ReportTests
         Assert.Contains(Squeezed("Record selection formula: {Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & Invoice & "' and {service_jam.pre_order} = 'Y'"), Text)
     End Sub
 
-    Private Shared Function PdfFiles() As String()
-        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
-        If String.IsNullOrEmpty(Folder) Then Folder = "/tmp/ixsadex-pdf"
-        Return If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf"), New String() {})
-    End Function
-
-    ''' <summary>The text of the new PDF that shows Marker; the queue writes it on its own time (a minute at most).</summary>
-    Private Shared Function PrintedText(ByVal Before As String(), ByVal Marker As String) As String
-        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
-        Do
-            For Each Pdf As String In PdfFiles().Except(Before)
-                Using Tool As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
-                    Tool.WaitForExit()
-                    If Text.Contains(Marker) Then Return Text
-                End Using
-            Next
-            Threading.Thread.Sleep(250)
-        Loop While DateTime.Now < Limit
-        Throw New TimeoutException("No PDF showing " & Marker)
-    End Function
-
     Private Shared Function Squeezed(ByVal Text As String) As String
         Return String.Concat(Text.Where(Function(C) Not Char.IsWhiteSpace(C)))
     End Function
 
-    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                Command.Parameters.AddRange(Parameters)
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
 End Class

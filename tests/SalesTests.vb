@@ -219,7 +219,7 @@ Public Class SalesTests
         Dim Kode As String = Unik("E")
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
-        Execute("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
+        ExecuteSql("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
         Dim Sale As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
         Jual(Sale, "EDI " & Kode, Kode & "A", Lot1, 2, Kode & "B", Lot2, 1)
         Bayar(Sale, "EDC")
@@ -318,7 +318,7 @@ Public Class SalesTests
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
 
         Assert.Equal(New String() {"Faktur ini sudah lunas, batalkan dahulu pelunasannya" & Chr(13) & "setelah itu faktur baru dapat dihapus."}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
-        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = 'HAPUS DATA PENJUALAN'")
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = 'HAPUS DATA PENJUALAN'")
         Try
             Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "HAPUS DATA PENJUALAN!"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
         Finally
@@ -344,7 +344,7 @@ Public Class SalesTests
         Assert.Equal("", Screen.TxtKdCust.Text)
         Assert.Equal(New String() {"Nomor faktur penjualan harus diisi terlebih dahulu."}, Dialogs(Sub() Screen.TxtKdBarang.Text = Kode & "A").ToArray())
 
-        Execute("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, kode_account_piutang, blacklist) values ('001', 'UMUM', @k, 'PELANGGAN LAIN', '110300', 'T')", New SqlParameter("@k", "C" & Kode))
+        ExecuteSql("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, kode_account_piutang, blacklist) values ('001', 'UMUM', @k, 'PELANGGAN LAIN', '110300', 'T')", New SqlParameter("@k", "C" & Kode))
         Screen.TxtKdCust.Text = "C" & Kode
         Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
         Screen.TxtNoFak.Text = Faktur
@@ -356,7 +356,7 @@ Public Class SalesTests
 
         Screen.TxtKdCust.Text = Customer
         Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
-        Execute("insert into retur_penjualan (kode_perusahaan, no_retur_jual, no_faktur_jual) values ('001', @r, @f)", New SqlParameter("@r", "X" & Kode), New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into retur_penjualan (kode_perusahaan, no_retur_jual, no_faktur_jual) values ('001', @r, @f)", New SqlParameter("@r", "X" & Kode), New SqlParameter("@f", Faktur))
         Assert.Equal(New String() {"Nomor faktur penjualan sudah pernah dilakukan retur."}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
         Assert.Equal(0, Screen.LvItems.Items.Count)
         Screen.Close()
@@ -395,7 +395,7 @@ Public Class SalesTests
     Public Sub MovingFundsNeedsTheBankAccountAndATickedReceipt()
         Dim Screen As Jurnal_Pemindahan_Dana = FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana")
         Assert.Equal(New String() {"Kode account tujuan harus diisi . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
-        Execute("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
+        ExecuteSql("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
         Screen.BtnRefresh.PerformClick()
         Screen.CmbAcc.SelectedIndex = Screen.CmbAcc.FindString("110200")
         Assert.Equal(New String() {"Data item yang dipindah jurnal belum dicetang ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
@@ -438,7 +438,7 @@ Public Class SalesTests
 
     ''' <summary>Grants the logged-in user (ADMIN) a permission that Grant_Oto checks.</summary>
     Private Shared Sub Izin(ByVal Nama As String)
-        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) select '001', 'ADMIN', 'PENJUALAN', @n where not exists (select 1 from auth_center where kode_perusahaan = '001' and userid = 'ADMIN' and auth_name = @n)", New SqlParameter("@n", Nama))
+        ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) select '001', 'ADMIN', 'PENJUALAN', @n where not exists (select 1 from auth_center where kode_perusahaan = '001' and userid = 'ADMIN' and auth_name = @n)", New SqlParameter("@n", Nama))
     End Sub
 
     ''' <summary>A code no other test run has used (letters first, as item codes are).</summary>
@@ -455,14 +455,14 @@ Public Class SalesTests
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Modal As String = Dekripsi(EncryptKey, CStr(Harga))
         Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PI" & Kode
-        Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value, aktif) select '001', 'JAM', 'JAM TANGAN', 'Y', 'Y' where not exists (select 1 from jenis_barang where kode_perusahaan = '001' and kode_jenis = 'JAM')")
-        Execute("insert into sales (kode_perusahaan, kode_sales, nama, aktif) select '001', 'SLS1', 'SALES SATU', 'Y' where not exists (select 1 from sales where kode_perusahaan = '001' and kode_sales = 'SLS1')")
-        Execute("insert into jenis_penjualan (kode_perusahaan, jenis_penjualan) select '001', 'TOKO' where not exists (select 1 from jenis_penjualan where kode_perusahaan = '001' and jenis_penjualan = 'TOKO')")
-        Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Faktur))
-        Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, harga_beli, harga_jual, stock, aktif, garansi, garansi_baterai) " &
+        ExecuteSql("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, flag_value, aktif) select '001', 'JAM', 'JAM TANGAN', 'Y', 'Y' where not exists (select 1 from jenis_barang where kode_perusahaan = '001' and kode_jenis = 'JAM')")
+        ExecuteSql("insert into sales (kode_perusahaan, kode_sales, nama, aktif) select '001', 'SLS1', 'SALES SATU', 'Y' where not exists (select 1 from sales where kode_perusahaan = '001' and kode_sales = 'SLS1')")
+        ExecuteSql("insert into jenis_penjualan (kode_perusahaan, jenis_penjualan) select '001', 'TOKO' where not exists (select 1 from jenis_penjualan where kode_perusahaan = '001' and jenis_penjualan = 'TOKO')")
+        ExecuteSql("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, harga_beli, harga_jual, stock, aktif, garansi, garansi_baterai) " &
                 "values ('001', 'PST', 'JAM', 'CASIO', 'PRIA', @k, @m, 'SUP', @h, @hj, @j, 'Y', '0', '0')",
                 New SqlParameter("@k", Kode), New SqlParameter("@m", Modal), New SqlParameter("@h", Harga), New SqlParameter("@hj", HargaJual), New SqlParameter("@j", Jumlah))
-        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli, counter) " &
+        ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli, counter) " &
                 "values ('001', @f, 'PST', 'JAM', 'CASIO', 'PRIA', @k, @m, 'SUP', @j, @h, @hj, @j, getdate(), 0)",
                 New SqlParameter("@f", Faktur), New SqlParameter("@k", Kode), New SqlParameter("@m", Modal), New SqlParameter("@h", Harga), New SqlParameter("@hj", HargaJual), New SqlParameter("@j", Jumlah))
         Return CInt(Scalar("select urut from purchase_details where kode_barang = '" & Kode & "'"))
@@ -522,40 +522,5 @@ Public Class SalesTests
         Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
     End Sub
 
-    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                Command.Parameters.AddRange(Parameters)
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Shared Function PdfFolder() As String
-        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
-        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
-    End Function
-
-    Private Shared Function PdfFiles() As String()
-        Return If(Directory.Exists(PdfFolder()), Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
-    End Function
-
-    ''' <summary>The text of the PDF printed after Before that matches Pattern (waits up to a minute).</summary>
-    Private Shared Function PrintedText(ByVal Before As String(), ByVal Pattern As String) As String
-        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
-        Do
-            For Each Pdf As String In PdfFiles().Except(Before)
-                Dim Start As New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                Using Tool As Process = Process.Start(Start)
-                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
-                    Tool.WaitForExit()
-                    If Regex.IsMatch(Text, Pattern) Then Return Text
-                End Using
-            Next
-            Threading.Thread.Sleep(250)
-        Loop While DateTime.Now < Limit
-        Throw New TimeoutException("No PDF showing " & Pattern & " arrived in " & PdfFolder())
-    End Function
 #End Region
 End Class

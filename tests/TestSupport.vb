@@ -1,5 +1,7 @@
 Imports System.Data.SqlClient
+Imports System.Diagnostics
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -125,5 +127,48 @@ Friend Module TestSupport
         Dim Table As DataTable = Rows(Query)
         If Table.Rows.Count = 0 Then Return Nothing
         Return Table.Rows(0)(0)
+    End Function
+
+    ''' <summary>
+    ''' Runs a statement on the test database, to make the rows a job needs before a test drives
+    ''' its screen.
+    ''' </summary>
+    Public Sub ExecuteSql(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
+        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
+            Connection.Open()
+            Using Command As New SqlCommand(Statement, Connection)
+                Command.Parameters.AddRange(Parameters)
+                Command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The PDFs the printer queue has written so far (IXSADEX_PDF_DIR, as stubs/printer/setup.sh has it).
+    ''' </summary>
+    Public Function PdfFiles() As String()
+        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
+        If String.IsNullOrEmpty(Folder) Then Folder = "/tmp/ixsadex-pdf"
+        Return If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), New String() {})
+    End Function
+
+    ''' <summary>
+    ''' The text (pdftotext -layout) of the PDF written after the files in Before that matches
+    ''' Pattern; the queue turns a job into a PDF in its own time, so this waits (a minute at most).
+    ''' </summary>
+    Public Function PrintedText(ByVal Before As String(), ByVal Pattern As String) As String
+        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
+        Do
+            For Each Pdf As String In PdfFiles().Except(Before)
+                Dim Start As New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Using Tool As Process = Process.Start(Start)
+                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
+                    Tool.WaitForExit()
+                    If Regex.IsMatch(Text, Pattern) Then Return Text
+                End Using
+            Next
+            Threading.Thread.Sleep(250)
+        Loop While DateTime.Now < Limit
+        Throw New TimeoutException("No PDF showing " & Pattern & " arrived")
     End Function
 End Module
