@@ -11,6 +11,11 @@ Partial Public Class Opname
         Return Convert.ToString(Value).Replace("'", "''")
     End Function
 
+    Private Sub Opname_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Kosong(True)
+        TglOpname.Focus()
+    End Sub
+
     ''' <summary>
     ''' Resets the screen for a new session. Exception=True also resets the reload options: all
     ''' rows, top 5, ascending.
@@ -101,33 +106,33 @@ Partial Public Class Opname
         TxtKdBrg.ReadOnly = True
     End Sub
 
-    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
         Kosong(False)
         TglOpname.Focus()
     End Sub
 
-    Private Sub TglOpname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TglOpname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TglOpname.KeyPress
         If e.KeyChar = Chr(13) Then TxtKdOp.Focus()
     End Sub
 
-    Private Sub TglOpname_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TglOpname_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TglOpname.ValueChanged
         ' Skip is set while an existing session is shown, so loading its stored date does not
         ' overwrite the loaded code.
         If Skip Then Exit Sub
         TxtKdOp.Text = Format(TglOpname.Value, "yyMMdd") & "OP" & General_Class.Get_Last_Number("opname", "kode_opname", 2, "Kode_perusahaan", KodePerusahaan, "And", "Left(kode_opname,8)", Format(TglOpname.Value, "yyMMdd") & "OP")
     End Sub
 
-    Private Sub TxtKdOp_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKdOp_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdOp.KeyPress
         If e.KeyChar = Chr(13) Then TxtKet.Focus()
     End Sub
 
-    Private Sub TxtKet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKet.KeyPress
         If e.KeyChar = Chr(13) Then TxtScan.Focus()
         ' Apostrophes are blocked in the remark at entry.
         If e.KeyChar = "'" Then e.KeyChar = ""
     End Sub
 
-    Private Sub TxtScan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtScan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtScan.KeyPress
         If e.KeyChar = Chr(13) Then
             ' A scan cannot be saved without a session code, because every detail row is keyed by
             ' it.
@@ -252,7 +257,7 @@ Partial Public Class Opname
     ''' Loads an existing session and its scans. An unknown code resets the whole form, and a fresh
     ''' code replaces the typed one.
     ''' </summary>
-    Private Sub TxtKdOp_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtKdOp_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtKdOp.Leave
         If TxtKdOp.Text.Trim.Length = 0 Then Exit Sub
         If Skip Then Exit Sub
 
@@ -352,7 +357,7 @@ Partial Public Class Opname
     ''' <summary>
     ''' Deletes the focused row by session, serial and the scan-time text in column 12.
     ''' </summary>
-    Private Sub HapusToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HapusToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HapusToolStripMenuItem.Click
         Dim Y As String
         Y = MessageBox.Show("Hapus data " & L1.FocusedItem.SubItems(4).Text & " " & "(" & L1.FocusedItem.SubItems(7).Text & ")" & " ?", "Hapus data", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Y = vbYes Then

@@ -8,7 +8,7 @@ Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
  
-    Private Sub TxtBerapa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtBerapa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBerapa.KeyPress
         If e.KeyChar = ChrW(13) Then
             CmbUrut.Focus()
         End If
@@ -24,7 +24,7 @@ Partial Public Class Opname
     ''' Prints the detailed count report from Opname joined to opname_details for the chosen period
     ''' and filters.
     ''' </summary>
-    Private Sub BtnCDetail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCDetail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCDetail.Click
         ' An inverted range resets both dates to today and stops without printing.
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -134,7 +134,7 @@ Partial Public Class Opname
     ''' <summary>
     ''' Prints the summary count report from vw_Opname, using the same filters as the detail report.
     ''' </summary>
-    Private Sub BtnCRekap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCRekap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCRekap.Click
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Tgl1.Value = Now.Date
@@ -227,7 +227,7 @@ Partial Public Class Opname
     ''' Enter lists the lines of the typed count whose product code contains TxtKdBrg, in scan
     ''' order.
     ''' </summary>
-    Private Sub TxtKdBrg_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) 
+    Private Sub TxtKdBrg_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdBrg.KeyPress
         If e.KeyChar = Chr(13) Then
             ' Nothing is searched until a count code has been typed.
             If TxtKdOp.Text.Trim.Length = 0 Then Exit Sub

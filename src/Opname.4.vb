@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnCBanding_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnCBanding_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCBanding.Click
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Tgl1.Value = Now.Date
@@ -178,42 +178,42 @@ Partial Public Class Opname
         Return Replace(Convert.ToString(Value), "'", "''")
     End Function
 
-    Private Sub CmbSO_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbSO_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbSO.KeyPress
         ' Enter moves focus along the filter fields: owner, type, brands, dates, then the button.
         If e.KeyChar = Chr(13) Then
             CmbJenis.Focus()
         End If
     End Sub
 
-    Private Sub CmbJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJenis.KeyPress
         If e.KeyChar = Chr(13) Then
             LvMerk.Focus()
         End If
     End Sub
 
-    Private Sub LvMerk_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub LvMerk_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LvMerk.KeyPress
         If e.KeyChar = Chr(13) Then
             Tgl1.Focus()
         End If
     End Sub
 
-    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl1.KeyPress
         If e.KeyChar = Chr(13) Then
             Tgl2.Focus()
         End If
     End Sub
 
-    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl2.KeyPress
         If e.KeyChar = Chr(13) Then
             BtnCRekap.Focus()
         End If
     End Sub
 
-    Private Sub CmbJenis_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbJenis_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbJenis.SelectedIndexChanged
 
     End Sub
 
-    Private Sub ChkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkAll.CheckedChanged
         ' Sets every brand's check state to match the box. It does nothing when the list is empty.
         If LvMerk.Items.Count = 0 Then Exit Sub
         For Idx = 0 To LvMerk.Items.Count - 1
@@ -225,7 +225,7 @@ Partial Public Class Opname
         Next
     End Sub
 
-    Private Sub BtnCetak_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnCetak_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         ' Same range check as the period report. Both pickers are reset to today so the next
         ' attempt starts valid.
         If Tgl1.Value > Tgl2.Value Then

@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnCBandingS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCBandingS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCBandingS.Click
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Tgl1.Value = Now.Date
@@ -156,9 +156,5 @@ Partial Public Class Opname
         End Using
         CloseConn()
     End Sub
-
-    Private Function SqlText(ByVal Nilai As Object) As String
-        Return Replace(Convert.ToString(Nilai), "'", "''")
-    End Function
 
 End Class
