@@ -359,7 +359,7 @@ Partial Class Adjustment_Stock
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(10, 13)
+        Me.Label5.Location = New System.Drawing.Point(10, 15)
         Me.Label5.Name = "Label5"
         Me.Label5.TabIndex = 0
         Me.Label5.Text = "Kode Barang"
@@ -367,7 +367,7 @@ Partial Class Adjustment_Stock
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(150, 13)
+        Me.Label6.Location = New System.Drawing.Point(150, 15)
         Me.Label6.Name = "Label6"
         Me.Label6.TabIndex = 1
         Me.Label6.Text = "Nama Barang"
@@ -375,7 +375,7 @@ Partial Class Adjustment_Stock
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(550, 13)
+        Me.Label7.Location = New System.Drawing.Point(550, 15)
         Me.Label7.Name = "Label7"
         Me.Label7.TabIndex = 2
         Me.Label7.Text = "Stock"
@@ -383,7 +383,7 @@ Partial Class Adjustment_Stock
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(610, 13)
+        Me.Label8.Location = New System.Drawing.Point(610, 15)
         Me.Label8.Name = "Label8"
         Me.Label8.TabIndex = 3
         Me.Label8.Text = "H.Beli"
@@ -391,7 +391,7 @@ Partial Class Adjustment_Stock
         'Label20
         '
         Me.Label20.AutoSize = True
-        Me.Label20.Location = New System.Drawing.Point(705, 13)
+        Me.Label20.Location = New System.Drawing.Point(705, 15)
         Me.Label20.Name = "Label20"
         Me.Label20.TabIndex = 4
         Me.Label20.Text = "H.Jual"
@@ -399,7 +399,7 @@ Partial Class Adjustment_Stock
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(800, 13)
+        Me.Label9.Location = New System.Drawing.Point(800, 15)
         Me.Label9.Name = "Label9"
         Me.Label9.TabIndex = 5
         Me.Label9.Text = "Jumlah"
@@ -407,21 +407,21 @@ Partial Class Adjustment_Stock
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(860, 13)
+        Me.Label10.Location = New System.Drawing.Point(860, 15)
         Me.Label10.Name = "Label10"
         Me.Label10.TabIndex = 6
         Me.Label10.Text = "Total"
         '
         'TxtKdBarang1
         '
-        Me.TxtKdBarang1.Location = New System.Drawing.Point(10, 31)
+        Me.TxtKdBarang1.Location = New System.Drawing.Point(10, 32)
         Me.TxtKdBarang1.Name = "TxtKdBarang1"
         Me.TxtKdBarang1.Size = New System.Drawing.Size(140, 23)
         Me.TxtKdBarang1.TabIndex = 7
         '
         'TxtNama1
         '
-        Me.TxtNama1.Location = New System.Drawing.Point(150, 31)
+        Me.TxtNama1.Location = New System.Drawing.Point(150, 32)
         Me.TxtNama1.Name = "TxtNama1"
         Me.TxtNama1.ReadOnly = True
         Me.TxtNama1.Size = New System.Drawing.Size(400, 23)
@@ -429,7 +429,7 @@ Partial Class Adjustment_Stock
         '
         'TxtStock1
         '
-        Me.TxtStock1.Location = New System.Drawing.Point(550, 31)
+        Me.TxtStock1.Location = New System.Drawing.Point(550, 32)
         Me.TxtStock1.Name = "TxtStock1"
         Me.TxtStock1.ReadOnly = True
         Me.TxtStock1.Size = New System.Drawing.Size(60, 23)
@@ -438,7 +438,7 @@ Partial Class Adjustment_Stock
         '
         'TxtHBeli1
         '
-        Me.TxtHBeli1.Location = New System.Drawing.Point(610, 31)
+        Me.TxtHBeli1.Location = New System.Drawing.Point(610, 32)
         Me.TxtHBeli1.Name = "TxtHBeli1"
         Me.TxtHBeli1.Size = New System.Drawing.Size(95, 23)
         Me.TxtHBeli1.TabIndex = 10
@@ -446,7 +446,7 @@ Partial Class Adjustment_Stock
         '
         'TxtHJual1
         '
-        Me.TxtHJual1.Location = New System.Drawing.Point(705, 31)
+        Me.TxtHJual1.Location = New System.Drawing.Point(705, 32)
         Me.TxtHJual1.Name = "TxtHJual1"
         Me.TxtHJual1.Size = New System.Drawing.Size(95, 23)
         Me.TxtHJual1.TabIndex = 11
@@ -454,7 +454,7 @@ Partial Class Adjustment_Stock
         '
         'TxtJlh1
         '
-        Me.TxtJlh1.Location = New System.Drawing.Point(800, 31)
+        Me.TxtJlh1.Location = New System.Drawing.Point(800, 32)
         Me.TxtJlh1.Name = "TxtJlh1"
         Me.TxtJlh1.Size = New System.Drawing.Size(60, 23)
         Me.TxtJlh1.TabIndex = 12
@@ -462,7 +462,7 @@ Partial Class Adjustment_Stock
         '
         'TxtTotal1
         '
-        Me.TxtTotal1.Location = New System.Drawing.Point(860, 31)
+        Me.TxtTotal1.Location = New System.Drawing.Point(860, 32)
         Me.TxtTotal1.Name = "TxtTotal1"
         Me.TxtTotal1.ReadOnly = True
         Me.TxtTotal1.Size = New System.Drawing.Size(105, 23)
@@ -471,7 +471,7 @@ Partial Class Adjustment_Stock
         '
         'TxtTglBeli1
         '
-        Me.TxtTglBeli1.Location = New System.Drawing.Point(965, 31)
+        Me.TxtTglBeli1.Location = New System.Drawing.Point(965, 32)
         Me.TxtTglBeli1.Name = "TxtTglBeli1"
         Me.TxtTglBeli1.ReadOnly = True
         Me.TxtTglBeli1.Size = New System.Drawing.Size(100, 23)
@@ -558,7 +558,7 @@ Partial Class Adjustment_Stock
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(10, 13)
+        Me.Label13.Location = New System.Drawing.Point(10, 15)
         Me.Label13.Name = "Label13"
         Me.Label13.TabIndex = 0
         Me.Label13.Text = "Kode Barang"
@@ -566,7 +566,7 @@ Partial Class Adjustment_Stock
         'Label14
         '
         Me.Label14.AutoSize = True
-        Me.Label14.Location = New System.Drawing.Point(150, 13)
+        Me.Label14.Location = New System.Drawing.Point(150, 15)
         Me.Label14.Name = "Label14"
         Me.Label14.TabIndex = 1
         Me.Label14.Text = "Nama Barang"
@@ -574,7 +574,7 @@ Partial Class Adjustment_Stock
         'Label15
         '
         Me.Label15.AutoSize = True
-        Me.Label15.Location = New System.Drawing.Point(550, 13)
+        Me.Label15.Location = New System.Drawing.Point(550, 15)
         Me.Label15.Name = "Label15"
         Me.Label15.TabIndex = 2
         Me.Label15.Text = "Stock"
@@ -582,7 +582,7 @@ Partial Class Adjustment_Stock
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.Location = New System.Drawing.Point(610, 13)
+        Me.Label16.Location = New System.Drawing.Point(610, 15)
         Me.Label16.Name = "Label16"
         Me.Label16.TabIndex = 3
         Me.Label16.Text = "H.Beli"
@@ -590,7 +590,7 @@ Partial Class Adjustment_Stock
         'Label21
         '
         Me.Label21.AutoSize = True
-        Me.Label21.Location = New System.Drawing.Point(705, 13)
+        Me.Label21.Location = New System.Drawing.Point(705, 15)
         Me.Label21.Name = "Label21"
         Me.Label21.TabIndex = 4
         Me.Label21.Text = "H.Jual"
@@ -598,7 +598,7 @@ Partial Class Adjustment_Stock
         'Label17
         '
         Me.Label17.AutoSize = True
-        Me.Label17.Location = New System.Drawing.Point(800, 13)
+        Me.Label17.Location = New System.Drawing.Point(800, 15)
         Me.Label17.Name = "Label17"
         Me.Label17.TabIndex = 5
         Me.Label17.Text = "Jumlah"
@@ -606,21 +606,21 @@ Partial Class Adjustment_Stock
         'Label18
         '
         Me.Label18.AutoSize = True
-        Me.Label18.Location = New System.Drawing.Point(860, 13)
+        Me.Label18.Location = New System.Drawing.Point(860, 15)
         Me.Label18.Name = "Label18"
         Me.Label18.TabIndex = 6
         Me.Label18.Text = "Total"
         '
         'TxtKdBarang2
         '
-        Me.TxtKdBarang2.Location = New System.Drawing.Point(10, 31)
+        Me.TxtKdBarang2.Location = New System.Drawing.Point(10, 32)
         Me.TxtKdBarang2.Name = "TxtKdBarang2"
         Me.TxtKdBarang2.Size = New System.Drawing.Size(140, 23)
         Me.TxtKdBarang2.TabIndex = 7
         '
         'TxtNama2
         '
-        Me.TxtNama2.Location = New System.Drawing.Point(150, 31)
+        Me.TxtNama2.Location = New System.Drawing.Point(150, 32)
         Me.TxtNama2.Name = "TxtNama2"
         Me.TxtNama2.ReadOnly = True
         Me.TxtNama2.Size = New System.Drawing.Size(400, 23)
@@ -628,7 +628,7 @@ Partial Class Adjustment_Stock
         '
         'TxtStock2
         '
-        Me.TxtStock2.Location = New System.Drawing.Point(550, 31)
+        Me.TxtStock2.Location = New System.Drawing.Point(550, 32)
         Me.TxtStock2.Name = "TxtStock2"
         Me.TxtStock2.ReadOnly = True
         Me.TxtStock2.Size = New System.Drawing.Size(60, 23)
@@ -637,7 +637,7 @@ Partial Class Adjustment_Stock
         '
         'TxtHBeli2
         '
-        Me.TxtHBeli2.Location = New System.Drawing.Point(610, 31)
+        Me.TxtHBeli2.Location = New System.Drawing.Point(610, 32)
         Me.TxtHBeli2.Name = "TxtHBeli2"
         Me.TxtHBeli2.ReadOnly = True
         Me.TxtHBeli2.Size = New System.Drawing.Size(95, 23)
@@ -646,7 +646,7 @@ Partial Class Adjustment_Stock
         '
         'TxtHJual2
         '
-        Me.TxtHJual2.Location = New System.Drawing.Point(705, 31)
+        Me.TxtHJual2.Location = New System.Drawing.Point(705, 32)
         Me.TxtHJual2.Name = "TxtHJual2"
         Me.TxtHJual2.ReadOnly = True
         Me.TxtHJual2.Size = New System.Drawing.Size(95, 23)
@@ -655,7 +655,7 @@ Partial Class Adjustment_Stock
         '
         'TxtJlh2
         '
-        Me.TxtJlh2.Location = New System.Drawing.Point(800, 31)
+        Me.TxtJlh2.Location = New System.Drawing.Point(800, 32)
         Me.TxtJlh2.Name = "TxtJlh2"
         Me.TxtJlh2.Size = New System.Drawing.Size(60, 23)
         Me.TxtJlh2.TabIndex = 12
@@ -663,7 +663,7 @@ Partial Class Adjustment_Stock
         '
         'TxtTotal2
         '
-        Me.TxtTotal2.Location = New System.Drawing.Point(860, 31)
+        Me.TxtTotal2.Location = New System.Drawing.Point(860, 32)
         Me.TxtTotal2.Name = "TxtTotal2"
         Me.TxtTotal2.ReadOnly = True
         Me.TxtTotal2.Size = New System.Drawing.Size(105, 23)
@@ -672,7 +672,7 @@ Partial Class Adjustment_Stock
         '
         'TxtNFP
         '
-        Me.TxtNFP.Location = New System.Drawing.Point(965, 31)
+        Me.TxtNFP.Location = New System.Drawing.Point(965, 32)
         Me.TxtNFP.Name = "TxtNFP"
         Me.TxtNFP.ReadOnly = True
         Me.TxtNFP.Size = New System.Drawing.Size(100, 23)
@@ -681,7 +681,7 @@ Partial Class Adjustment_Stock
         '
         'TxtTglBeli2
         '
-        Me.TxtTglBeli2.Location = New System.Drawing.Point(965, 31)
+        Me.TxtTglBeli2.Location = New System.Drawing.Point(965, 32)
         Me.TxtTglBeli2.Name = "TxtTglBeli2"
         Me.TxtTglBeli2.ReadOnly = True
         Me.TxtTglBeli2.Size = New System.Drawing.Size(100, 23)
