@@ -105,7 +105,7 @@ Partial Public Class Transfer_Stock1
                     SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                     SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
                     SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','"
-                    SQL = SQL & xGalo(8).Trim & "','" & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
+                    SQL = SQL & ChangeDotToNothing(xGalo(8).Trim) & "','" & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
                     SQL = SQL & ChangeDotToNothing(xGalo(8).Trim) * ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','"
 
                     SQL = SQL & L1.Items.Item(i).SubItems(6).Text & "','" & L1.Items.Item(i).SubItems(7).Text & "','"
@@ -122,7 +122,7 @@ Partial Public Class Transfer_Stock1
                     SQL = SQL & EscapeQuote(CmbTransit.Text) & "','" & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                     SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
 
-                    SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','" & xGalo(8).Trim & "','"
+                    SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','" & ChangeDotToNothing(xGalo(8).Trim) & "','"
                     SQL = SQL & "0','0','0','0','0','0','0','0','0','"
                     SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) * ChangeDotToNothing(xGalo(8).Trim) & "','"
                     SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
@@ -140,7 +140,7 @@ Partial Public Class Transfer_Stock1
                     SQL = SQL & "Values ('" & KodePerusahaan & "','" & EscapeQuote(TxtNoFaktur.Text.ToUpper) & "','"
                     SQL = SQL & EscapeQuote(CmbTujuan.Text) & "','" & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                     SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
-                    SQL = SQL & "0','" & xGalo(8).Trim & "','"
+                    SQL = SQL & "0','" & ChangeDotToNothing(xGalo(8).Trim) & "','"
                     SQL = SQL & "0','0','0','0','0','0','0','0','0','"
                     SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) * ChangeDotToNothing(xGalo(8).Trim) & "','"
                     SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
@@ -357,7 +357,7 @@ Partial Public Class Transfer_Stock1
                                 SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                                 SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
                                 SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','"
-                                SQL = SQL & xGalo(8).Trim & "','" & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
+                                SQL = SQL & ChangeDotToNothing(xGalo(8).Trim) & "','" & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
                                 SQL = SQL & ChangeDotToNothing(xGalo(8).Trim) * ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','"
 
                                 SQL = SQL & L1.Items.Item(i).SubItems(6).Text & "','" & L1.Items.Item(i).SubItems(7).Text & "','"
@@ -374,7 +374,7 @@ Partial Public Class Transfer_Stock1
                                 SQL = SQL & EscapeQuote(CmbTransit.Text) & "','" & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                                 SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
 
-                                SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','" & xGalo(8).Trim & "','"
+                                SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) & "','" & ChangeDotToNothing(xGalo(8).Trim) & "','"
                                 SQL = SQL & "0','0','0','0','0','0','0','0','0','"
                                 SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) * ChangeDotToNothing(xGalo(8).Trim) & "','"
                                 SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"
@@ -392,7 +392,7 @@ Partial Public Class Transfer_Stock1
                                 SQL = SQL & "Values ('" & KodePerusahaan & "','" & EscapeQuote(TxtNoFaktur.Text.ToUpper) & "','"
                                 SQL = SQL & EscapeQuote(CmbTujuan.Text) & "','" & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                                 SQL = SQL & xSplit(4).Trim & "','" & xGalo(5).Trim & "','" & xSplit(6).Trim & "','"
-                                SQL = SQL & "0','" & xGalo(8).Trim & "','"
+                                SQL = SQL & "0','" & ChangeDotToNothing(xGalo(8).Trim) & "','"
                                 SQL = SQL & "0','0','0','0','0','0','0','0','0','"
                                 SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(2).Text) * ChangeDotToNothing(xGalo(8).Trim) & "','"
                                 SQL = SQL & ChangeDotToNothing(L1.Items.Item(i).SubItems(4).Text) & "','"

@@ -57,13 +57,118 @@ Public Class StockTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Transfer Stock: two items of branch CBG, one picked by its code and one by scanning its lot,
+    ''' go to PST through TRANSIT: the branch's lots and stock go down, transit holds them as a lot
+    ''' of the transfer, the receiving branch gets an empty lot awaiting them, and the slip shows.
+    ''' A quantity above the lot's stock is cut back first.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferBetweenBranchesGoesThroughTransitAndPrints()
+        Dim ItemA As String = NewItem("CBG", 3, 100000)
+        Dim ItemB As String = NewItem("CBG", 2, 40000)
+        Dim LotB As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemB & "'"))
+        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf("CBG")
+        Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf("PST")
+        Assert.Equal("TRANSIT", Screen.CmbTransit.Text)
+        Screen.TxtKet.Text = "kirim ke pusat"
+
+        Screen.TxtKdBarang.Text = ItemA
+        Pick(Screen.LBarang, 0)
+        Screen.TxtJlh.Text = "9"
+        Assert.Equal(New String() {"Stock tidak cukup . . ! !"}, Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13))).ToArray())
+        Assert.Equal("3", Screen.TxtJlh.Text)
+        Screen.TxtJlh.Text = "2"
+        Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.Yes})
+        Screen.TxtScan.Text = LotB
+        Press(Screen.TxtScan, ChrW(13))
+        Assert.Equal(ItemB, Screen.TxtKdBarang.Text)
+        Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.No})
+        Assert.Equal("4", Screen.TxtTotJlh.Text)
+
+        Assert.Empty(Dialogs(Sub() Screen.BtnSimpan.PerformClick()))
+
+        Dim Faktur As String = CStr(Scalar("select no_faktur from transfer_stock_details where kode_barang = '" & ItemA & "'"))
+        Assert.Equal("CBG TRANSIT PST Y KIRIM KE PUSAT", String.Join(" ", Rows("select gudang_asal, gudang_transit, gudang_tujuan, on_transit, keterangan from transfer_stock where no_faktur = '" & Faktur & "'").Rows(0).ItemArray))
+        Assert.Equal("1 0", StockOf(ItemA, "CBG") & " " & StockOf(ItemB, "CBG"))
+        Assert.Equal("2 2", StockOf(ItemA, "TRANSIT") & " " & StockOf(ItemB, "TRANSIT"))
+        Assert.Equal("1 0", Scalar("select sisa from purchase_details where kode_barang = '" & ItemA & "' and kode_stock_owner = 'CBG'") & " " & Scalar("select sisa from purchase_details where urut = " & LotB))
+        Assert.Equal("2 2", String.Join(" ", Rows("select jumlah, sisa from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'TRANSIT' and kode_barang = '" & ItemA & "'").Rows(0).ItemArray))
+        Assert.Equal("0 0 2", String.Join(" ", Rows("select jumlah, sisa, jlh_ts from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'PST' and kode_barang = '" & ItemA & "'").Rows(0).ItemArray))
+        Dim Report As Object = Viewer().CrystalReportViewer1.ReportSource
+        Assert.Equal("Transfer_Stock_Faktur", Report.GetType().Name)
+        Assert.Contains("{Transfer_Stock.No_faktur} = '" & Faktur & "'", CStr(Report.RecordSelectionFormula))
+        Assert.Equal(0, Screen.L1.Items.Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Daftar Transfer Stock: the day's transfers list with their lines; reprinting the slip needs
+    ''' its permission, refused first without it.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferDisplayListsItsLinesAndReprintsWithPermission()
+        Dim Item As String = NewItem("CBG", 2, 100000)
+        Dim Faktur As String = SendTransfer("CBG", "PST", Item, 2)
+        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = 'CETAK ULANG FAKTUR TRANSFER STOCK'")
+        Dim Screen As Transfer_Stock_Display = FromMenu("Daftar Transfer Stock")
+
+        Screen.BtnCari.PerformClick()
+        Dim Row As ListViewItem = Screen.LTs.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Faktur)
+        Assert.Equal("CBG TRANSIT PST Y", String.Join(" ", Enumerable.Range(2, 3).Select(Function(C) Row.SubItems(C).Text)) & " " & Row.SubItems(7).Text)
+        Row.Selected = True
+        Row.Focused = True
+        Invoke(Screen.LTs, "OnClick", EventArgs.Empty)
+        Assert.Equal(Item, Screen.LDetail.Items(0).SubItems(1).Text)
+        Assert.Equal("2", Screen.LDetail.Items(0).SubItems(2).Text)
+
+        Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK ULANG FAKTUR TRANSFER STOCK!"},
+                     Dialogs(Sub() Screen.CetakUlangFakturTransferStockToolStripMenuItem.PerformClick()).ToArray())
+        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', 'CETAK ULANG FAKTUR TRANSFER STOCK')", New SqlParameter("@p", KodePerusahaan))
+        Viewer().CrystalReportViewer1.ReportSource = Nothing
+        Assert.Empty(Dialogs(Sub() Screen.CetakUlangFakturTransferStockToolStripMenuItem.PerformClick()))
+        Assert.Contains("{Transfer_Stock.No_faktur} = '" & Faktur & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Terima Transfer Stock: the user's branch (PST) sees the transfer on its way and takes it in:
+    ''' transit gives the items up, the branch's lot of the transfer and its stock get them, and the
+    ''' transfer is marked received. Saving with no transfer chosen is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceivingATransferMovesItFromTransitIntoTheBranch()
+        Dim Item As String = NewItem("CBG", 3, 100000)
+        Dim Faktur As String = SendTransfer("CBG", "PST", Item, 3)
+        Dim Screen As Transfer_Stock_Terima = FromMenu("Terima Transfer Stock")
+        Assert.Equal(New String() {"Belum ada faktur yang dipilih."}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+
+        Screen.LvOnTrans.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Faktur).Selected = True
+        Assert.Equal(Item, Screen.LvDetails.Items(0).SubItems(1).Text)
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan proses terima TS ini . . ? ?"}, Messages.ToArray())
+        Assert.Equal("T", Scalar("select on_transit from transfer_stock where no_faktur = '" & Faktur & "'"))
+        Assert.Equal("Y", Scalar("select terima from transfer_stock_details where no_faktur = '" & Faktur & "'"))
+        Assert.Equal("0 3", StockOf(Item, "TRANSIT") & " " & StockOf(Item, "PST"))
+        Assert.Equal("3 3", String.Join(" ", Rows("select jumlah, sisa from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'PST'").Rows(0).ItemArray))
+        Assert.Equal(0, CInt(Scalar("select sisa from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'TRANSIT'")))
+        Assert.DoesNotContain(Screen.LvOnTrans.Items.Cast(Of ListViewItem)(), Function(I) I.Text = Faktur)
+        Screen.Close()
+    End Sub
+
     ' ---- what the tests share: the menu, the user's keys and clicks, items with lots ----
 
     ''' <summary>
-    ''' Opens a screen as a user does: the menu "Stock" of Dynamic_Menu, then the entry Caption.
+    ''' Opens a screen as a user does: the menu "Stock" of Dynamic_Menu, then the entry Caption. The
+    ''' program runs every screen on the thread whose culture the menu set to id-ID when it opened;
+    ''' a test may run on another thread, which is given the same culture.
     ''' </summary>
     Private Shared Function FromMenu(ByVal Caption As String) As Form
         If String.IsNullOrEmpty(UserName) Then Login()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("id-ID")
         Dim Menu As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
         Dim Before As Form() = Menu.MdiChildren
         Dim Top As ToolStripMenuItem = Menu.Controls.OfType(Of MenuStrip)().SelectMany(Function(S) S.Items.OfType(Of ToolStripMenuItem)()).First(Function(I) I.Text = "Stock")
@@ -72,6 +177,29 @@ Public Class StockTests
         Top.HideDropDown()
         Dialogs(Sub() Entry.PerformClick())
         Return Menu.MdiChildren.Except(Before).Single()
+    End Function
+
+    ''' <summary>
+    ''' Sends Quantity of Item from branch From to branch To through Transfer Stock, as a user does;
+    ''' returns the transfer's number.
+    ''' </summary>
+    Private Shared Function SendTransfer(ByVal From As String, ByVal [To] As String, ByVal Item As String, ByVal Quantity As Integer) As String
+        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf(From)
+        Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf([To])
+        Screen.TxtKet.Text = "transfer"
+        Screen.TxtKdBarang.Text = Item
+        Pick(Screen.LBarang, 0)
+        Screen.TxtJlh.Text = CStr(Quantity)
+        Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.No})
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        Screen.Close()
+        Return CStr(Scalar("select no_faktur from transfer_stock_details where kode_barang = '" & Item & "'"))
+    End Function
+
+    ''' <summary>The stock of Item at branch SO.</summary>
+    Private Shared Function StockOf(ByVal Item As String, ByVal SO As String) As Integer
+        Return CInt(Scalar("select stock from barang where kode_barang = '" & Item & "' and kode_stock_owner = '" & SO & "'"))
     End Function
 
     ''' <summary>The report viewer the program shows its prints in.</summary>
