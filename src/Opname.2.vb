@@ -6,9 +6,10 @@ Partial Public Class Opname
     ''' <summary>
     ''' Doubles single quotes so the value can sit inside a quoted SQL literal. Nothing and DBNull
     ''' become an empty string.
+    ''' Numbers are written with a decimal point, whatever the culture.
     ''' </summary>
     Private Function SqlText(ByVal Value As Object) As String
-        Return Convert.ToString(Value).Replace("'", "''")
+        Return Convert.ToString(Value, Globalization.CultureInfo.InvariantCulture).Replace("'", "''")
     End Function
 
     Private Sub Opname_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

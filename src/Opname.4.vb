@@ -173,9 +173,10 @@ Partial Public Class Opname
     ''' <summary>
     ''' Doubles single quotes so the value fits inside a quoted SQL literal. Nothing and DBNull
     ''' become empty strings.
+    ''' Numbers are written with a decimal point, whatever the culture.
     ''' </summary>
     Private Function SqlStr(ByVal Value As Object) As String
-        Return Replace(Convert.ToString(Value), "'", "''")
+        Return Replace(Convert.ToString(Value, Globalization.CultureInfo.InvariantCulture), "'", "''")
     End Function
 
     Private Sub CmbSO_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbSO.KeyPress

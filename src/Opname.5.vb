@@ -118,7 +118,7 @@ Partial Public Class Opname
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_merk")) & "','" & SqlText(.Rows(i).Item("kode_kategori")) & "','"
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_barang")) & "','" & SqlText(.Rows(i).Item("kode_modal")) & "','"
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_supplier")) & "','" & IsiJumlah & "','"
-                                SQL = SQL & xSplit(0).Trim & "','" & .Rows(i).Item("harga_beli") & "','" & UserID & "')"
+                                SQL = SQL & xSplit(0).Trim & "','" & SqlText(.Rows(i).Item("harga_beli")) & "','" & UserID & "')"
                                 Execute(SQL, False)
                             End If
                         End If

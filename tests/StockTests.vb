@@ -158,6 +158,91 @@ Public Class StockTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Stock Opname: scanning the serials on the labels starts a new stock-take (after asking) and
+    ''' counts one piece a scan; an unknown serial is refused; deleting a scan from the list removes
+    ''' it from the stock-take.
+    ''' </summary>
+    <Fact>
+    Public Sub StockTakeCountsScannedSerialsAndDeletesAScan()
+        Dim ItemA As String = NewItem("PST", 2, 100000)
+        Dim ItemB As String = NewItem("PST", 1, 40000)
+        Dim LotA As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemA & "'"))
+        Dim LotB As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemB & "'"))
+        Dim Screen As Opname = FromMenu("Stock Opname")
+        Dim Kode As String = Screen.TxtKdOp.Text
+        Screen.TxtKet.Text = "opname akhir tahun"
+
+        Screen.TxtScan.Text = LotA
+        Assert.Equal(New String() {"Anda sedang membuat kode opname baru, yakin?"}, Dialogs(Sub() Press(Screen.TxtScan, ChrW(13))).ToArray())
+        Screen.TxtScan.Text = LotB
+        Press(Screen.TxtScan, ChrW(13))
+        Screen.TxtScan.Text = "99999999"
+        Assert.Equal(New String() {"Nomor urut tidak ditemukan . . ! !"}, Dialogs(Sub() Press(Screen.TxtScan, ChrW(13))).ToArray())
+        Assert.Equal("2", Screen.TxtJlh.Text)
+        Assert.Equal("140.000", Screen.TxtTotal.Text)
+        Assert.Equal("OPNAME AKHIR TAHUN", Scalar("select keterangan from opname where kode_opname = '" & Kode & "'"))
+        Assert.Equal(ItemA & " " & ItemB, String.Join(" ", Rows("select kode_barang from opname_details where kode_opname = '" & Kode & "' order by urutan_scan").Rows.Cast(Of DataRow)().Select(Function(R) R(0))))
+
+        Dim Row As ListViewItem = Screen.L1.Items.Cast(Of ListViewItem)().Single(Function(I) I.SubItems(7).Text = LotB)
+        Row.Selected = True
+        Row.Focused = True
+        Assert.Equal(New String() {"Hapus data " & ItemB & " (" & LotB & ") ?"}, Dialogs(Sub() Screen.HapusToolStripMenuItem.PerformClick()).ToArray())
+
+        Assert.Equal(ItemA, Scalar("select kode_barang from opname_details where kode_opname = '" & Kode & "'"))
+        Assert.Equal(1, CInt(Scalar("select count(*) from opname_details where kode_opname = '" & Kode & "'")))
+        Assert.Equal("1", Screen.TxtJlh.Text)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Stock Opname, Laporan Opname: the detail and summary reports of the period, and the
+    ''' comparisons of counted against system stock (all items, only the differences, one
+    ''' stock-take), for the type chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub StockTakePrintsDetailSummaryAndComparisons()
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Jenis As String = "OP" & DateTime.Now.ToString("HHmmssfff")
+        Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan) values (@p, @j, @j)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
+        Dim Counted As String = NewItem("PST", 2, 100000, Jenis)
+        Dim Missing As String = NewItem("PST", 1, 40000, Jenis)
+        Dim Kode As String = "OPX" & Jenis
+        Execute("insert into opname (kode_perusahaan, kode_opname, tanggal, keterangan, userid) values (@p, @k, @t, 'OPNAME', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
+        For Each Piece As Integer In {1, 2}
+            Execute("insert into opname_details (kode_perusahaan, kode_opname, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, no_urut, tgl_jam_scan, jumlah, harga_beli, harga_jual, userid) " &
+                    "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut, getdate(), 1, harga, harga_jual, 'ADMIN' from purchase_details where kode_barang = @b",
+                    New SqlParameter("@k", Kode), New SqlParameter("@b", Counted))
+        Next
+        Dim Screen As Opname = FromMenu("Stock Opname")
+        Screen.MyTab.SelectedTab = Screen.TabPage2
+        Screen.CmbJenis.SelectedIndex = Screen.CmbJenis.Items.IndexOf(Jenis)
+
+        Screen.BtnCDetail.PerformClick()
+        Assert.Equal("Opname_Detail", Viewer().CrystalReportViewer1.ReportSource.GetType().Name)
+        Assert.Contains("{Opname_Details.Kode_Jenis} = '" & Jenis & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
+        Screen.BtnCRekap.PerformClick()
+        Assert.Equal("Opname_Rekap", Viewer().CrystalReportViewer1.ReportSource.GetType().Name)
+        Assert.Contains("{VW_Opname.Kode_Jenis} = '" & Jenis & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
+
+        Screen.BtnCBanding.PerformClick()
+        Assert.Equal(Counted & " 2 2|" & Missing & " 0 1", Comparison())
+        Assert.Equal("Opname_Pembanding", Viewer().CrystalReportViewer1.ReportSource.GetType().Name)
+        Screen.BtnCBandingS.PerformClick()
+        Assert.Equal(Missing & " 0 1", Comparison())
+        Screen.Tgl1.Value = DateTime.Today.AddDays(1)
+        Assert.Equal(New String() {"Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !"}, Dialogs(Sub() Screen.BtnCRekap.PerformClick()).ToArray())
+
+        Screen.MyTab.SelectedTab = Screen.TabPage1
+        Screen.TxtKdOp.Text = Kode
+        Leave(Screen.TxtKdOp)
+        Assert.Equal("2", Screen.TxtJlh.Text)
+        Screen.BtnCetak.PerformClick()
+        Assert.Equal(Counted & " 2 2", Comparison())
+        Assert.Equal("Kode Opname : " & Kode, Viewer().CrystalReportViewer1.ReportSource.SummaryInfo.ReportTitle)
+        Screen.Close()
+    End Sub
+
     ' ---- what the tests share: the menu, the user's keys and clicks, items with lots ----
 
     ''' <summary>
@@ -202,6 +287,11 @@ Public Class StockTests
         Return CInt(Scalar("select stock from barang where kode_barang = '" & Item & "' and kode_stock_owner = '" & SO & "'"))
     End Function
 
+    ''' <summary>The user's comparison rows (item, counted, system stock), as the report gets them.</summary>
+    Private Shared Function Comparison() As String
+        Return String.Join("|", Rows("select kode_barang, jumlah, stock from opname_pembanding where userid = 'ADMIN' order by kode_barang").Rows.Cast(Of DataRow)().Select(Function(R) String.Join(" ", R.ItemArray)))
+    End Function
+
     ''' <summary>The report viewer the program shows its prints in.</summary>
     Private Shared Function Viewer() As Print_Form
         Return IxsaDex.My.MyProject.Forms.Print_Form
@@ -230,26 +320,26 @@ Public Class StockTests
     End Sub
 
     ''' <summary>
-    ''' A new item (watch, CASIO, kategori PRIA, supplier SUP, its modal the price code of Price) at
+    ''' A new item (of type Jenis, brand CASIO, kategori PRIA, supplier SUP, its modal the price code of Price) at
     ''' branch SO with a unique code; with Stock above 0 it was bought this month in a purchase invoice (yyMMdd PI ...) as one
     ''' lot, so its stock, its lots and the stock the program recounts all agree. Returns the code.
     ''' </summary>
-    Private Shared Function NewItem(ByVal SO As String, ByVal Stock As Integer, ByVal Price As Integer) As String
+    Private Shared Function NewItem(ByVal SO As String, ByVal Stock As Integer, ByVal Price As Integer, Optional ByVal Jenis As String = "JAM") As String
         If String.IsNullOrEmpty(UserName) Then Login()
         Threading.Thread.Sleep(2)
         Dim Code As String = "ST" & DateTime.Now.ToString("MMddHHmmssfff")
         Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, satuan, harga_beli, harga_jual, stock, aktif, garansi, otorisasi) " &
-                "values (@p, @so, 'JAM', 'CASIO', 'PRIA', @code, @modal, 'SUP', @code, 'PCS', @price, @jual, @stock, 'Y', '', 'T')",
+                "values (@p, @so, @jenis, 'CASIO', 'PRIA', @code, @modal, 'SUP', @code, 'PCS', @price, @jual, @stock, 'Y', '', 'T')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
-                New SqlParameter("@price", Price), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@stock", Stock))
+                New SqlParameter("@price", Price), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@stock", Stock), New SqlParameter("@jenis", Jenis))
         If Stock > 0 Then
             Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PI" & Code
             Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid, gtotal, lunas) values (@p, @f, getdate(), 'SUP', 'ADMIN', @total, 'Y')",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@total", Price * Stock))
             Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, total, harga_jual, sisa, tgl_beli, counter) " &
-                    "values (@p, @f, @so, 'JAM', 'CASIO', 'PRIA', @code, @modal, 'SUP', @stock, @price, @total, @jual, @stock, getdate(), 0)",
+                    "values (@p, @f, @so, @jenis, 'CASIO', 'PRIA', @code, @modal, 'SUP', @stock, @price, @total, @jual, @stock, getdate(), 0)",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
-                    New SqlParameter("@stock", Stock), New SqlParameter("@price", Price), New SqlParameter("@total", Price * Stock), New SqlParameter("@jual", Price * 3 \ 2))
+                    New SqlParameter("@stock", Stock), New SqlParameter("@price", Price), New SqlParameter("@total", Price * Stock), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@jenis", Jenis))
         End If
         Return Code
     End Function
