@@ -243,6 +243,151 @@ Public Class StockTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Info Stock: the filters a user adds (a type, then only items in stock) list the items of
+    ''' every branch with their stock and total; the same filter twice is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub StockLookupListsItemsByTheFiltersAdded()
+        Dim Jenis As String = "IS" & DateTime.Now.ToString("HHmmssfff")
+        Dim InStock As String = NewItem("PST", 2, 100000, Jenis)
+        Dim Empty As String = NewItem("PST", 0, 40000, Jenis)
+        Dim Branch As String = NewItem("CBG", 3, 100000, Jenis)
+        Dim Screen As Info_Stock = FromMenu("Info Stock")
+        Screen.CmbParam.SelectedIndex = Screen.CmbParam.Items.IndexOf("Kode_Jenis")
+        Screen.TxtValue.Text = Jenis
+        Screen.BtnSubmit.PerformClick()
+        Screen.TxtValue.Text = Jenis
+        Assert.Equal(New String() {"Parameter dan value yang sama sudah anda masukkan!"}, Dialogs(Sub() Screen.BtnSubmit.PerformClick()).ToArray())
+        Assert.Equal(1, Screen.LvCari.Items.Count)
+
+        Screen.BtnCari.PerformClick()
+        Assert.Equal({"PST " & InStock & " 2", "PST " & Empty & " 0", "CBG " & Branch & " 3"}.OrderBy(Function(L) L).ToArray(),
+                     Screen.LvTampil.Items.Cast(Of ListViewItem)().Select(Function(I) I.Text & " " & I.SubItems(4).Text & " " & I.SubItems(6).Text).OrderBy(Function(L) L).ToArray())
+        Assert.Equal("5", Screen.TxtGJlh.Text)
+        Screen.CmbStock.SelectedIndex = 2
+        Screen.BtnCari.PerformClick()
+        Assert.Equal(2, Screen.LvTampil.Items.Count)
+        Assert.DoesNotContain(Screen.LvTampil.Items.Cast(Of ListViewItem)(), Function(I) I.SubItems(4).Text = Empty)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Cek Selisih Stock: an item whose stock no longer agrees with its lots and its movements is
+    ''' listed with the recounted stock, and the statements to set it right are written to
+    ''' "Update LOG.txt".
+    ''' </summary>
+    <Fact>
+    Public Sub StockDifferenceCheckListsAnItemWhoseStockDisagrees()
+        Dim Item As String = NewItem("PST", 3, 100000)
+        Execute("update barang set stock = 4 where kode_barang = @b", New SqlParameter("@b", Item))
+        Dim Log As String = IO.Path.GetFullPath("Update LOG.txt")
+        Dim Before As Long = If(IO.File.Exists(Log), New IO.FileInfo(Log).Length, 0)
+        Dim Screen As Cek_Selisih_Stock = FromMenu("Cek Selisih Stock")
+
+        Assert.Equal(New String() {"Proses selesai . . ! !"}, Dialogs(Sub() Screen.BtnStart.PerformClick()).ToArray())
+
+        Dim Row As ListViewItem = Screen.Lv1.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text.Contains("|" & Item & "|"))
+        Assert.Equal("3 4 3 1", String.Join(" ", Enumerable.Range(1, 4).Select(Function(C) Row.SubItems(C).Text)))
+        Dim Written As String = IO.File.ReadAllText(Log).Substring(CInt(Before))
+        Assert.Contains("update barang set stock = '3' where", Written)
+        Assert.Contains("kode_barang = '" & Item & "'", Written)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Tutup Saldo Stock: closing the month of branch PST keeps each item's stock at the month's end
+    ''' as its balance for the period; a two-digit year is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthEndClosingKeepsEachItemsBalanceForThePeriod()
+        Dim Item As String = NewItem("PST", 3, 100000)
+        Dim Screen As Proses_Tutup_Saldo_Stock = FromMenu("Tutup Saldo Stock")
+        Screen.CmbSO.SelectedIndex = Screen.CmbSO.Items.IndexOf("PST | NON TRANSIT")
+        Screen.CmbBulan.SelectedIndex = DateTime.Today.Month - 1
+        Screen.TxtTahun.Text = DateTime.Today.ToString("yy")
+        Assert.Equal(New String() {"Tahun harus diisi 4 digit . . ! !"}, Dialogs(Sub() Screen.BtnProses.PerformClick()).ToArray())
+        Screen.TxtTahun.Text = DateTime.Today.ToString("yyyy")
+
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnProses.PerformClick())
+
+        Assert.Equal(New String() {"Proses tutup stock . . ? ?", "Proses tutup stock selesai . . ! !"}, Messages.ToArray())
+        Dim Balance As DataTable = Rows("select jumlah, harga from saldo_stock where kode_barang = '" & Item & "' and kode_stock_owner = 'PST' and periode = '" & DateTime.Today.ToString("yyyyMM") & "'")
+        Assert.Equal("3 100000", CInt(Balance.Rows(0)(0)) & " " & CDec(Balance.Rows(0)(1)).ToString("0"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Cetak QR Code TS: the lots a transfer brought to a branch, found by the transfer's number,
+    ''' print one label per piece sent (QR, branch|type, brand|category, item, serial) on the PDF
+    ''' queue and count the print on the lot; searching with no number is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub QrLabelsOfATransfersLotsPrintOnePerPieceSent()
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Item As String = NewItem("CBG", 0, 100000)
+        Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "TS" & Item
+        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, jlh_ts, tgl_beli, counter) " &
+                "select kode_perusahaan, @f, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, 2, harga_beli, harga_jual, 2, 2, getdate(), 0 from barang where kode_barang = @b",
+                New SqlParameter("@f", Faktur), New SqlParameter("@b", Item))
+        Dim Lot As String = CStr(Scalar("select urut from purchase_details where no_faktur = '" & Faktur & "'"))
+        Dim Screen As Cetak_QR_Code_TS = FromMenu("Cetak QR Code TS")
+        Assert.Equal(New String() {"Value pencarian harus diisi . . ! !"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
+
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        Screen.BtnTambah.PerformClick()
+        Assert.Equal("2", Screen.TxtGJlh.Text)
+        Dim Before As String() = PdfFiles()
+        Assert.Equal(New String() {"Anda yakin akan cetak QR Code?"}, Dialogs(Sub() Screen.BtnPrint.PerformClick()).ToArray())
+
+        Dim Text As String = PrintedText(Before, Item)
+        Assert.Equal(2, Occurrences(Text, "CBG|JAM"))
+        Assert.Equal(2, Occurrences(Text, "CASIO|PRIA"))
+        Assert.Equal(2, Occurrences(Text, Item))
+        Assert.Equal(2, Occurrences(Text, Lot))
+        Assert.Equal(1, CInt(Scalar("select counter from purchase_details where urut = " & Lot)))
+        Assert.Equal(0, Screen.Lv2.Items.Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Permintaan / Otorisasi Cetak Ulang QR Code: a user asks to reprint the labels of a lot,
+    ''' naming the approver (refused without one); the approver approves it; the approved request
+    ''' then prints its labels on the PDF queue, is closed and counts the print on the lot.
+    ''' </summary>
+    <Fact>
+    Public Sub LabelReprintRequestIsApprovedThenPrinted()
+        Dim Item As String = NewItem("PST", 2, 100000)
+        Dim Lot As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & Item & "'"))
+        Dim Request As Cetak_QR_Code_Requested = FromMenu("Permintaan Cetak Ulang QR Code")
+        Request.TxtValue.Text = Item
+        Request.BtnCari.PerformClick()
+        Request.BtnTambah.PerformClick()
+        Assert.Equal(New String() {"User id otoriassi harus diisi!"}, Dialogs(Sub() Request.BtnSimpan.PerformClick()).ToArray())
+        Request.CmbOto.SelectedIndex = Request.CmbOto.Items.IndexOf("ADMIN")
+        Assert.Equal(New String() {"Yakin akan simpan request cetak QR Code ini?"}, Dialogs(Sub() Request.BtnSimpan.PerformClick()).ToArray())
+        Dim Nomor As String = CStr(Scalar("select nomor from qr_request where kode_barang = '" & Item & "'"))
+        Assert.Equal("T T 2", String.Join(" ", Rows("select otorisasi, sudah_cetak, jlh_cetak_qr from qr_request where nomor = " & Nomor).Rows(0).ItemArray))
+
+        Dim Approval As Cetak_QR_Code_Requested_Oto = FromMenu("Otorisasi Cetak Ulang QR Code")
+        Approval.Lv2.Items.Cast(Of ListViewItem)().Single(Function(I) I.SubItems(13).Text = Nomor).Checked = True
+        Assert.Equal(New String() {"Anda yakin akan otorisasi data diatas?"}, Dialogs(Sub() Approval.BtnOto.PerformClick()).ToArray())
+        Assert.Equal("Y", Scalar("select otorisasi from qr_request where nomor = " & Nomor))
+        Approval.Close()
+
+        Request.BtnClearAll.PerformClick()
+        Dim Before As String() = PdfFiles()
+        Assert.Equal(New String() {"Anda yakin akan cetak QR Code?"}, Dialogs(Sub() Request.BtnPrint.PerformClick()).ToArray())
+        Dim Text As String = PrintedText(Before, Item)
+        Assert.Equal(2, Occurrences(Text, Item))
+        Assert.Equal(2, Occurrences(Text, Lot))
+        Assert.Equal("Y", Scalar("select sudah_cetak from qr_request where nomor = " & Nomor))
+        Assert.Equal(1, CInt(Scalar("select counter from purchase_details where urut = " & Lot)))
+        Assert.DoesNotContain(Request.Lv2.Items.Cast(Of ListViewItem)(), Function(I) I.SubItems(14).Text = Nomor)
+        Request.Close()
+    End Sub
+
     ' ---- what the tests share: the menu, the user's keys and clicks, items with lots ----
 
     ''' <summary>
@@ -290,6 +435,41 @@ Public Class StockTests
     ''' <summary>The user's comparison rows (item, counted, system stock), as the report gets them.</summary>
     Private Shared Function Comparison() As String
         Return String.Join("|", Rows("select kode_barang, jumlah, stock from opname_pembanding where userid = 'ADMIN' order by kode_barang").Rows.Cast(Of DataRow)().Select(Function(R) String.Join(" ", R.ItemArray)))
+    End Function
+
+    ''' <summary>The folder the PDF queue writes to (IXSADEX_PDF_DIR, as setup.sh has it).</summary>
+    Private Shared Function PdfFolder() As String
+        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
+        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
+    End Function
+
+    Private Shared Function PdfFiles() As String()
+        Return If(IO.Directory.Exists(PdfFolder()), IO.Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
+    End Function
+
+    ''' <summary>
+    ''' The text (pdftotext -layout) of the PDF, written after the files in Before, that shows Marker;
+    ''' the queue turns a job into a PDF on its own time, so this waits for it (at most a minute).
+    ''' </summary>
+    Private Shared Function PrintedText(ByVal Before As String(), ByVal Marker As String) As String
+        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
+        Do
+            For Each Pdf As String In PdfFiles().Except(Before)
+                Dim Start As New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Using Tool As Process = Process.Start(Start)
+                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
+                    Tool.WaitForExit()
+                    If Text.Contains(Marker) Then Return Text
+                End Using
+            Next
+            Threading.Thread.Sleep(250)
+        Loop While DateTime.Now < Limit
+        Throw New TimeoutException("No PDF showing " & Marker & " arrived in " & PdfFolder())
+    End Function
+
+    ''' <summary>How many times Word stands on its own (between spaces or line ends) in Text.</summary>
+    Private Shared Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
+        Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
     End Function
 
     ''' <summary>The report viewer the program shows its prints in.</summary>
