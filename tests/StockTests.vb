@@ -105,7 +105,7 @@ Public Class StockTests
 
     ''' <summary>
     ''' Daftar Transfer Stock: the day's transfers list with their lines; reprinting the slip needs
-    ''' its permission, refused first without it.
+    ''' its permission, refused first without it; a double-click opens the transfer to edit.
     ''' </summary>
     <Fact>
     Public Sub TransferDisplayListsItsLinesAndReprintsWithPermission()
@@ -129,6 +129,14 @@ Public Class StockTests
         Viewer().CrystalReportViewer1.ReportSource = Nothing
         Assert.Empty(Dialogs(Sub() Screen.CetakUlangFakturTransferStockToolStripMenuItem.PerformClick()))
         Assert.Contains("{Transfer_Stock.No_faktur} = '" & Faktur & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
+
+        Invoke(Screen.LTs, "OnDoubleClick", EventArgs.Empty)
+        Dim Edit As Transfer_Stock1 = IxsaDex.My.MyProject.Forms.Transfer_Stock1
+        Assert.True(Edit.Visible)
+        Assert.Equal(Faktur, Edit.TxtNoFaktur.Text)
+        Assert.Equal(Item, Edit.L1.Items(0).SubItems(1).Text)
+        Assert.Equal("&Update", Edit.BtnSimpan.Text)
+        Edit.Close()
         Screen.Close()
     End Sub
 
@@ -388,6 +396,112 @@ Public Class StockTests
         Request.Close()
     End Sub
 
+    ''' <summary>
+    ''' Daftar Adjustment Stock: the adjustments of the period list; choosing one shows its lines in
+    ''' and out with their grand totals. A period that ends before it starts is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub AdjustmentDisplayListsThePeriodsAdjustmentsAndTheirLines()
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Item As String = NewItem("PST", 0, 100000)
+        Dim Kode As String = "ADX" & Item
+        Execute("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, @t, 'HITUNG ULANG', 'ADMIN')",
+                New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
+        For Each Line As Object() In {New Object() {"I", 3}, New Object() {"O", 1}}
+            Execute("insert into adjustment_details (kode_perusahaan, kode_adjustment, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga_beli, harga_jual, total, pembeda, nf_pembelian) " &
+                    "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, @n, harga_beli, harga_jual, harga_beli * @n, @d, @k from barang where kode_barang = @b",
+                    New SqlParameter("@k", Kode), New SqlParameter("@n", Line(1)), New SqlParameter("@d", Line(0)), New SqlParameter("@b", Item))
+        Next
+        Dim Screen As Adjustment_Stock_Display_Data = FromMenu("Daftar Adjustment Stock")
+        Screen.Tgl1.Value = DateTime.Today.AddDays(1)
+        Assert.Equal(New String() {"Periode I tidak boleh lebih dari periode II . . ! !"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
+
+        Screen.BtnCari.PerformClick()
+        Dim Row As ListViewItem = Screen.LAdjust.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Kode)
+        Assert.Equal("HITUNG ULANG", Row.SubItems(2).Text)
+        Row.Selected = True
+        Row.Focused = True
+        Invoke(Screen.LAdjust, "OnClick", EventArgs.Empty)
+        Dim Lines As ListView.ListViewItemCollection = Screen.LMasuk.Items
+        Assert.Equal(Item & " 3 300.000", Lines(0).SubItems(1).Text & " " & Lines(0).SubItems(2).Text & " " & Lines(0).SubItems(5).Text)
+        Assert.Equal("Grand Total : 300.000", Lines(1).SubItems(4).Text & " " & Lines(1).SubItems(5).Text)
+        Assert.Equal(2, Screen.LKeluar.Items.Count)
+        Assert.Equal("100.000", Screen.LKeluar.Items(1).SubItems(5).Text)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' An adjustment called up again by its code can be reprinted and deleted, each only with its
+    ''' permission; deleting it puts the stock and the lots it drew on back and removes its own lot.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedAdjustmentReprintsAndDeletesOnlyWithPermission()
+        Dim Item As String = NewItem("PST", 5, 100000)
+        Execute("delete from auth_center where userid = 'ADMIN' and auth_name in ('CETAK ULANG FAKTUR ADJUSTMENT STOCK', 'HAPUS DATA ADJUSTMENT STOCK')")
+        Dim Screen As Adjustment_Stock = FromMenu("Adjustment Stock")
+        Screen.TxtKdBarang1.Text = Item
+        Pick(Screen.LBarang1, 0)
+        Screen.TxtJlh1.Text = "2"
+        Dialogs(Sub() Press(Screen.TxtJlh1, ChrW(13)), {DialogResult.No})
+        Screen.TxtKdBarang2.Text = Item
+        Pick(Screen.LBarang2, 0)
+        Screen.TxtJlh2.Text = "1"
+        Dialogs(Sub() Press(Screen.TxtJlh2, ChrW(13)), {DialogResult.No})
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        Dim Kode As String = CStr(Scalar("select kode_adjustment from adjustment_details where kode_barang = '" & Item & "' and pembeda = 'I'"))
+        Assert.Equal(6, StockOf(Item, "PST"))
+
+        Screen.TxtKdAdjust.Text = Kode
+        Leave(Screen.TxtKdAdjust)
+        Assert.Equal("&Update", Screen.BtnSimpan.Text)
+        Assert.Equal("2 1", Screen.LMasuk.Items(0).SubItems(5).Text & " " & Screen.LKeluar.Items(0).SubItems(5).Text)
+        Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK ULANG FAKTUR ADJUSTMENT STOCK!"}, Dialogs(Sub() Screen.BtnCetak.PerformClick()).ToArray())
+        Grant("CETAK ULANG FAKTUR ADJUSTMENT STOCK")
+        Viewer().CrystalReportViewer1.ReportSource = Nothing
+        Assert.Empty(Dialogs(Sub() Screen.BtnCetak.PerformClick()))
+        Assert.Contains("{Adjustment.Kode_Adjustment} = '" & Kode & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
+
+        Screen.TxtKdAdjust.Text = Kode
+        Leave(Screen.TxtKdAdjust)
+        Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "HAPUS DATA ADJUSTMENT STOCK!"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Grant("HAPUS DATA ADJUSTMENT STOCK")
+        Assert.Equal(New String() {"Anda yakin akan hapus data ini . . ? ?"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+
+        Assert.Equal(5, StockOf(Item, "PST"))
+        Assert.Equal("5", String.Join(" ", Rows("select sisa from purchase_details where kode_barang = '" & Item & "'").Rows.Cast(Of DataRow)().Select(Function(R) R(0))))
+        Assert.Equal(0, CInt(Scalar("select count(*) from adjustment_details where kode_adjustment = '" & Kode & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from adjustment where kode_adjustment = '" & Kode & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A transfer between the same branch is refused when the branch is chosen; a transfer not yet
+    ''' received can be deleted with its permission, which gives the sending branch its stock and its
+    ''' lot back and empties transit.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferNeedsTwoBranchesAndAnUnreceivedOneIsDeletedBackToTheBranch()
+        Dim Item As String = NewItem("CBG", 2, 100000)
+        Dim Faktur As String = SendTransfer("CBG", "PST", Item, 2)
+        Grant("HAPUS DATA TRANSFER STOCK")
+        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf("CBG")
+        Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf("CBG")
+        Assert.Equal(New String() {"Gudang tujuan dan asal tidak boleh sama . . ! !"}, Dialogs(Sub() Leave(Screen.CmbTujuan)).ToArray())
+        Assert.Equal(-1, Screen.CmbTujuan.SelectedIndex)
+
+        Screen.TxtNoFaktur.Text = Faktur
+        Leave(Screen.TxtNoFaktur)
+        Assert.True(Screen.BtnHapus.Enabled)
+        Assert.Equal(New String() {"Anda yakin akan menghapus transaksi" & vbCr & "transfer stock ini . . ? ?"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+
+        Assert.Equal("2 0", StockOf(Item, "CBG") & " " & StockOf(Item, "TRANSIT"))
+        Assert.Equal(2, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & Item & "' and kode_stock_owner = 'CBG'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from transfer_stock where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from purchase_details where no_faktur = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
     ' ---- what the tests share: the menu, the user's keys and clicks, items with lots ----
 
     ''' <summary>
@@ -471,6 +585,12 @@ Public Class StockTests
     Private Shared Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
         Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
     End Function
+
+    ''' <summary>Gives the user ADMIN the permission Name (auth_center), as Otorisasi Fitur does.</summary>
+    Private Shared Sub Grant(ByVal Name As String)
+        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = @a", New SqlParameter("@a", Name))
+        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', @a)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@a", Name))
+    End Sub
 
     ''' <summary>The report viewer the program shows its prints in.</summary>
     Private Shared Function Viewer() As Print_Form
