@@ -47,7 +47,7 @@ Public Class StockTests
         Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & ItemB & "'")))
         Assert.Equal(1, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & ItemA & "' and no_faktur <> '" & Kode & "'")))
         Assert.Equal(3, CInt(Scalar("select sisa from purchase_details where kode_barang = '" & ItemA & "' and no_faktur = '" & Kode & "'")))
-        Dim Journal As DataTable = Rows("select d.kode_account, d.debit, d.kredit from jurnal as j inner join detail_jurnal as d on j.kode_perusahaan = d.kode_perusahaan and j.kode_voucher = d.kode_voucher where j.kode_voucher = (select max(kode_voucher) from jurnal where ref_no = '" & Kode & "') order by d.nomor")
+        Dim Journal As DataTable = Rows("select d.kode_account, d.debit, d.kredit from jurnal as j inner join detail_jurnal as d on j.kode_perusahaan = d.kode_perusahaan and j.kode_voucher = d.kode_voucher where j.ref_no = '" & Kode & "' order by d.nomor")
         Assert.Equal(New String() {"110400 380000 0", "510100 0 380000", "510100 400000 0", "110400 0 400000"},
                      Journal.Rows.Cast(Of DataRow)().Select(Function(R) R(0) & " " & CDec(R(1)).ToString("0") & " " & CDec(R(2)).ToString("0")).ToArray())
         Dim Report As Object = Viewer().CrystalReportViewer1.ReportSource
@@ -432,7 +432,8 @@ Public Class StockTests
 
     ''' <summary>
     ''' An adjustment called up again by its code can be reprinted and deleted, each only with its
-    ''' permission; deleting it puts the stock and the lots it drew on back and removes its own lot.
+    ''' permission; deleting it puts the stock and the lots it drew on back and removes its own lot
+    ''' and its journal.
     ''' </summary>
     <Fact>
     Public Sub SavedAdjustmentReprintsAndDeletesOnlyWithPermission()
@@ -471,6 +472,7 @@ Public Class StockTests
         Assert.Equal("5", String.Join(" ", Rows("select sisa from purchase_details where kode_barang = '" & Item & "'").Rows.Cast(Of DataRow)().Select(Function(R) R(0))))
         Assert.Equal(0, CInt(Scalar("select count(*) from adjustment_details where kode_adjustment = '" & Kode & "'")))
         Assert.Equal(0, CInt(Scalar("select count(*) from adjustment where kode_adjustment = '" & Kode & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from jurnal where ref_no = '" & Kode & "'")))
         Screen.Close()
     End Sub
 
