@@ -16,7 +16,7 @@ Public Class StockTests
     Public Sub AdjustmentInAndOutMovesLotsStockAndJournalAndPrints()
         Dim ItemA As String = NewItem("PST", 5, 100000)
         Dim ItemB As String = NewItem("PST", 0, 40000)
-        Dim Screen As Adjustment_Stock = FromMenu("Adjustment Stock")
+        Dim Screen As Adjustment_Stock = FromMenu(Of Adjustment_Stock)("Stock", "Adjustment Stock")
         Screen.TxtKet.Text = "selisih hitung"
 
         Screen.TxtKdBarang1.Text = ItemA
@@ -68,7 +68,7 @@ Public Class StockTests
         Dim ItemA As String = NewItem("CBG", 3, 100000)
         Dim ItemB As String = NewItem("CBG", 2, 40000)
         Dim LotB As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemB & "'"))
-        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Dim Screen As Transfer_Stock1 = FromMenu(Of Transfer_Stock1)("Stock", "Transfer Stock")
         Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf("CBG")
         Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf("PST")
         Assert.Equal("TRANSIT", Screen.CmbTransit.Text)
@@ -112,7 +112,7 @@ Public Class StockTests
         Dim Item As String = NewItem("CBG", 2, 100000)
         Dim Faktur As String = SendTransfer("CBG", "PST", Item, 2)
         Execute("delete from auth_center where userid = 'ADMIN' and auth_name = 'CETAK ULANG FAKTUR TRANSFER STOCK'")
-        Dim Screen As Transfer_Stock_Display = FromMenu("Daftar Transfer Stock")
+        Dim Screen As Transfer_Stock_Display = FromMenu(Of Transfer_Stock_Display)("Stock", "Daftar Transfer Stock")
 
         Screen.BtnCari.PerformClick()
         Dim Row As ListViewItem = Screen.LTs.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Faktur)
@@ -149,7 +149,7 @@ Public Class StockTests
     Public Sub ReceivingATransferMovesItFromTransitIntoTheBranch()
         Dim Item As String = NewItem("CBG", 3, 100000)
         Dim Faktur As String = SendTransfer("CBG", "PST", Item, 3)
-        Dim Screen As Transfer_Stock_Terima = FromMenu("Terima Transfer Stock")
+        Dim Screen As Transfer_Stock_Terima = FromMenu(Of Transfer_Stock_Terima)("Stock", "Terima Transfer Stock")
         Assert.Equal(New String() {"Belum ada faktur yang dipilih."}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
 
         Screen.LvOnTrans.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Faktur).Selected = True
@@ -177,7 +177,7 @@ Public Class StockTests
         Dim ItemB As String = NewItem("PST", 1, 40000)
         Dim LotA As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemA & "'"))
         Dim LotB As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemB & "'"))
-        Dim Screen As Opname = FromMenu("Stock Opname")
+        Dim Screen As Opname = FromMenu(Of Opname)("Stock", "Stock Opname")
         Dim Kode As String = Screen.TxtKdOp.Text
         Screen.TxtKet.Text = "opname akhir tahun"
 
@@ -222,7 +222,7 @@ Public Class StockTests
                     "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut, getdate(), 1, harga, harga_jual, 'ADMIN' from purchase_details where kode_barang = @b",
                     New SqlParameter("@k", Kode), New SqlParameter("@b", Counted))
         Next
-        Dim Screen As Opname = FromMenu("Stock Opname")
+        Dim Screen As Opname = FromMenu(Of Opname)("Stock", "Stock Opname")
         Screen.MyTab.SelectedTab = Screen.TabPage2
         Screen.CmbJenis.SelectedIndex = Screen.CmbJenis.Items.IndexOf(Jenis)
 
@@ -261,7 +261,7 @@ Public Class StockTests
         Dim InStock As String = NewItem("PST", 2, 100000, Jenis)
         Dim Empty As String = NewItem("PST", 0, 40000, Jenis)
         Dim Branch As String = NewItem("CBG", 3, 100000, Jenis)
-        Dim Screen As Info_Stock = FromMenu("Info Stock")
+        Dim Screen As Info_Stock = FromMenu(Of Info_Stock)("Stock", "Info Stock")
         Screen.CmbParam.SelectedIndex = Screen.CmbParam.Items.IndexOf("Kode_Jenis")
         Screen.TxtValue.Text = Jenis
         Screen.BtnSubmit.PerformClick()
@@ -291,7 +291,7 @@ Public Class StockTests
         Execute("update barang set stock = 4 where kode_barang = @b", New SqlParameter("@b", Item))
         Dim Log As String = IO.Path.GetFullPath("Update LOG.txt")
         Dim Before As Long = If(IO.File.Exists(Log), New IO.FileInfo(Log).Length, 0)
-        Dim Screen As Cek_Selisih_Stock = FromMenu("Cek Selisih Stock")
+        Dim Screen As Cek_Selisih_Stock = FromMenu(Of Cek_Selisih_Stock)("Stock", "Cek Selisih Stock")
 
         Assert.Equal(New String() {"Proses selesai . . ! !"}, Dialogs(Sub() Screen.BtnStart.PerformClick()).ToArray())
 
@@ -310,7 +310,7 @@ Public Class StockTests
     <Fact>
     Public Sub MonthEndClosingKeepsEachItemsBalanceForThePeriod()
         Dim Item As String = NewItem("PST", 3, 100000)
-        Dim Screen As Proses_Tutup_Saldo_Stock = FromMenu("Tutup Saldo Stock")
+        Dim Screen As Proses_Tutup_Saldo_Stock = FromMenu(Of Proses_Tutup_Saldo_Stock)("Stock", "Tutup Saldo Stock")
         Screen.CmbSO.SelectedIndex = Screen.CmbSO.Items.IndexOf("PST | NON TRANSIT")
         Screen.CmbBulan.SelectedIndex = DateTime.Today.Month - 1
         Screen.TxtTahun.Text = DateTime.Today.ToString("yy")
@@ -339,7 +339,7 @@ Public Class StockTests
                 "select kode_perusahaan, @f, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, 2, harga_beli, harga_jual, 2, 2, getdate(), 0 from barang where kode_barang = @b",
                 New SqlParameter("@f", Faktur), New SqlParameter("@b", Item))
         Dim Lot As String = CStr(Scalar("select urut from purchase_details where no_faktur = '" & Faktur & "'"))
-        Dim Screen As Cetak_QR_Code_TS = FromMenu("Cetak QR Code TS")
+        Dim Screen As Cetak_QR_Code_TS = FromMenu(Of Cetak_QR_Code_TS)("Stock", "Cetak QR Code TS")
         Assert.Equal(New String() {"Value pencarian harus diisi . . ! !"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
 
         Screen.TxtValue.Text = Faktur
@@ -368,7 +368,7 @@ Public Class StockTests
     Public Sub LabelReprintRequestIsApprovedThenPrinted()
         Dim Item As String = NewItem("PST", 2, 100000)
         Dim Lot As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & Item & "'"))
-        Dim Request As Cetak_QR_Code_Requested = FromMenu("Permintaan Cetak Ulang QR Code")
+        Dim Request As Cetak_QR_Code_Requested = FromMenu(Of Cetak_QR_Code_Requested)("Stock", "Permintaan Cetak Ulang QR Code")
         Request.TxtValue.Text = Item
         Request.BtnCari.PerformClick()
         Request.BtnTambah.PerformClick()
@@ -378,7 +378,7 @@ Public Class StockTests
         Dim Nomor As String = CStr(Scalar("select nomor from qr_request where kode_barang = '" & Item & "'"))
         Assert.Equal("T T 2", String.Join(" ", Rows("select otorisasi, sudah_cetak, jlh_cetak_qr from qr_request where nomor = " & Nomor).Rows(0).ItemArray))
 
-        Dim Approval As Cetak_QR_Code_Requested_Oto = FromMenu("Otorisasi Cetak Ulang QR Code")
+        Dim Approval As Cetak_QR_Code_Requested_Oto = FromMenu(Of Cetak_QR_Code_Requested_Oto)("Stock", "Otorisasi Cetak Ulang QR Code")
         Approval.Lv2.Items.Cast(Of ListViewItem)().Single(Function(I) I.SubItems(13).Text = Nomor).Checked = True
         Assert.Equal(New String() {"Anda yakin akan otorisasi data diatas?"}, Dialogs(Sub() Approval.BtnOto.PerformClick()).ToArray())
         Assert.Equal("Y", Scalar("select otorisasi from qr_request where nomor = " & Nomor))
@@ -412,7 +412,7 @@ Public Class StockTests
                     "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, @n, harga_beli, harga_jual, harga_beli * @n, @d, @k from barang where kode_barang = @b",
                     New SqlParameter("@k", Kode), New SqlParameter("@n", Line(1)), New SqlParameter("@d", Line(0)), New SqlParameter("@b", Item))
         Next
-        Dim Screen As Adjustment_Stock_Display_Data = FromMenu("Daftar Adjustment Stock")
+        Dim Screen As Adjustment_Stock_Display_Data = FromMenu(Of Adjustment_Stock_Display_Data)("Stock", "Daftar Adjustment Stock")
         Screen.Tgl1.Value = DateTime.Today.AddDays(1)
         Assert.Equal(New String() {"Periode I tidak boleh lebih dari periode II . . ! !"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
 
@@ -439,7 +439,7 @@ Public Class StockTests
     Public Sub SavedAdjustmentReprintsAndDeletesOnlyWithPermission()
         Dim Item As String = NewItem("PST", 5, 100000)
         Execute("delete from auth_center where userid = 'ADMIN' and auth_name in ('CETAK ULANG FAKTUR ADJUSTMENT STOCK', 'HAPUS DATA ADJUSTMENT STOCK')")
-        Dim Screen As Adjustment_Stock = FromMenu("Adjustment Stock")
+        Dim Screen As Adjustment_Stock = FromMenu(Of Adjustment_Stock)("Stock", "Adjustment Stock")
         Screen.TxtKdBarang1.Text = Item
         Pick(Screen.LBarang1, 0)
         Screen.TxtJlh1.Text = "2"
@@ -486,7 +486,7 @@ Public Class StockTests
         Dim Item As String = NewItem("CBG", 2, 100000)
         Dim Faktur As String = SendTransfer("CBG", "PST", Item, 2)
         Grant("HAPUS DATA TRANSFER STOCK")
-        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Dim Screen As Transfer_Stock1 = FromMenu(Of Transfer_Stock1)("Stock", "Transfer Stock")
         Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf("CBG")
         Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf("CBG")
         Assert.Equal(New String() {"Gudang tujuan dan asal tidak boleh sama . . ! !"}, Dialogs(Sub() Leave(Screen.CmbTujuan)).ToArray())
@@ -507,30 +507,11 @@ Public Class StockTests
     ' ---- what the tests share: the menu, the user's keys and clicks, items with lots ----
 
     ''' <summary>
-    ''' Opens a screen as a user does: the menu "Stock" of Dynamic_Menu, then the entry Caption. The
-    ''' program runs every screen on the thread whose culture the menu set to id-ID when it opened;
-    ''' a test may run on another thread, which is given the same culture.
-    ''' </summary>
-    Private Shared Function FromMenu(ByVal Caption As String) As Form
-        If String.IsNullOrEmpty(UserName) Then Login()
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
-        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("id-ID")
-        Dim Menu As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
-        Dim Before As Form() = Menu.MdiChildren
-        Dim Top As ToolStripMenuItem = Menu.Controls.OfType(Of MenuStrip)().SelectMany(Function(S) S.Items.OfType(Of ToolStripMenuItem)()).First(Function(I) I.Text = "Stock")
-        Top.PerformClick()
-        Dim Entry As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(I) I.Text = Caption)
-        Top.HideDropDown()
-        Dialogs(Sub() Entry.PerformClick())
-        Return Menu.MdiChildren.Except(Before).Single()
-    End Function
-
-    ''' <summary>
     ''' Sends Quantity of Item from branch From to branch To through Transfer Stock, as a user does;
     ''' returns the transfer's number.
     ''' </summary>
     Private Shared Function SendTransfer(ByVal From As String, ByVal [To] As String, ByVal Item As String, ByVal Quantity As Integer) As String
-        Dim Screen As Transfer_Stock1 = FromMenu("Transfer Stock")
+        Dim Screen As Transfer_Stock1 = FromMenu(Of Transfer_Stock1)("Stock", "Transfer Stock")
         Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf(From)
         Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf([To])
         Screen.TxtKet.Text = "transfer"
