@@ -351,10 +351,10 @@ Partial Public Class Master_Barang
             ' Only the first matching row is used. With no match, all four discounts reset to 0.
             ' Each assignment fires TextChanged and so Hitung.
             If RsTemp.Read Then
-                TxtD1.Text = RsTemp("disc1")
-                TxtD2.Text = RsTemp("disc2")
-                TxtD3.Text = RsTemp("disc3")
-                TxtD4.Text = RsTemp("disc4")
+                TxtD1.Text = ChangeCommaToDot(RsTemp("disc1"))
+                TxtD2.Text = ChangeCommaToDot(RsTemp("disc2"))
+                TxtD3.Text = ChangeCommaToDot(RsTemp("disc3"))
+                TxtD4.Text = ChangeCommaToDot(RsTemp("disc4"))
             Else
                 TxtD1.Text = "0"
                 TxtD2.Text = "0"

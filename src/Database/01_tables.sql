@@ -45,7 +45,7 @@ GO
 
 CREATE TABLE announcements (
     kode_perusahaan varchar(50) NOT NULL,
-    id_announcement varchar(50) NOT NULL,
+    id_announcement int NOT NULL,
     tanggal_expired datetime NULL,
     judul varchar(255) NULL,
     isi varchar(max) NULL,
