@@ -158,7 +158,7 @@ Public Class Buku_Besar
                     ' When the start date is not the 1st, entries from the 1st of that month up to
                     ' just before Tgl1 are added to the opening balance. For example, with Tgl1 =
                     ' 15 March, entries from 1 March 00:00 to before 15 March 00:00 are summed.
-                    If Day(Tgl1.Value) <> "1" Then
+                    If Microsoft.VisualBasic.Day(Tgl1.Value) <> "1" Then
 
                         Dim TglPeriode As String
                         TglPeriode = Format(Tgl1.Value, "yyyy/MM") & "/01 00:00:00"

@@ -90,14 +90,6 @@ Partial Public Class L_Penjualan
     End Sub
 
     ''' <summary>
-    ''' Doubles single quotes so a value stays inside a SQL string literal. For example, ab'c
-    ''' becomes ab''c.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        Return Replace(value, "'", "''")
-    End Function
-
-    ''' <summary>
     ''' Enter moves focus from CmbValue to CmbJenis.
     ''' </summary>
     Private Sub CmbValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbValue.KeyPress

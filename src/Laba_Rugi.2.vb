@@ -20,7 +20,7 @@ Partial Public Class Laba_Rugi
     Friend WithEvents CmbBiayaLain As System.Windows.Forms.ComboBox
     Friend WithEvents LvHPP As System.Windows.Forms.ListView
 
-    Private Sub BtnHPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnHPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHPP.Click
         ' SelectedIndex -1 means no item is selected. The handler stops here before opening a
         ' connection.
         If CmbHPP.SelectedIndex = -1 Then
@@ -71,7 +71,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvHPP_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvHPP_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvHPP.DoubleClick
         ' FocusedItem is used below as the row to delete. An empty list exits here before it is
         ' read.
         If LvHPP.Items.Count = 0 Then Exit Sub
@@ -102,7 +102,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub BtnBiaya_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBiaya_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBiaya.Click
         If CmbBiaya.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
             CmbBiaya.Focus()
@@ -136,7 +136,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvBiaya_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvBiaya_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvBiaya.DoubleClick
         If LvBiaya.Items.Count = 0 Then Exit Sub
 
         Dim ss As String
@@ -161,7 +161,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub BtnPendapatan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnPendapatan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPendapatan.Click
         If CmbPendapatan.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
             CmbPendapatan.Focus()
@@ -194,7 +194,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvPendapatan_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvPendapatan_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvPendapatan.DoubleClick
         If LvPendapatan.Items.Count = 0 Then Exit Sub
 
         Dim ss As String
@@ -219,7 +219,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub BtnBiayaLain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBiayaLain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBiayaLain.Click
         If CmbBiayaLain.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
             CmbBiayaLain.Focus()
@@ -252,7 +252,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvBiayaLain_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvBiayaLain_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvBiayaLain.DoubleClick
         If LvBiayaLain.Items.Count = 0 Then Exit Sub
 
         Dim ss As String
@@ -280,7 +280,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub BtnBiayaPajak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBiayaPajak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBiayaPajak.Click
         If CmbBiayaPajak.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
             CmbBiayaPajak.Focus()
@@ -313,7 +313,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvBiayaPajak_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvBiayaPajak_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvBiayaPajak.DoubleClick
         If LvBiayaPajak.Items.Count = 0 Then Exit Sub
 
         Dim ss As String

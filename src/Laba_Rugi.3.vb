@@ -180,18 +180,18 @@ Partial Public Class Laba_Rugi
 
                 If RBRekap.Checked = True Then
 
-                    If KodeAwal = Left(Ganti(LvPembelian.Items(i).Text), 3) Then
+                    If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPembelian.Items(i).Text), 3) Then
                         Application.DoEvents()
                     Else
                         Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                                 Left(Ganti(LvPembelian.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                                 Microsoft.VisualBasic.Left(Ganti(LvPembelian.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                    Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KIRI")
 
-                        KodeAwal = Left(Ganti(LvPembelian.Items(i).Text), 3)
+                        KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPembelian.Items(i).Text), 3)
 
                         For k As Integer = 0 To NewArrayList.Count - 1
-                            If Left(Ganti(LvPembelian.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                                Code = Ganti(Left(NewArrayList(k), 6))
+                            If Microsoft.VisualBasic.Left(Ganti(LvPembelian.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                                Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                                 Desc = Mid(NewArrayList(k), 10)
                                 Exit For
                             End If
@@ -242,19 +242,19 @@ Partial Public Class Laba_Rugi
 
                 If RBRekap.Checked = True Then
 
-                    If KodeAwal = Left(Ganti(LvHPP.Items(i).Text), 3) Then
+                    If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHPP.Items(i).Text), 3) Then
                         Application.DoEvents()
                     Else
                         Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                                 Left(Ganti(LvHPP.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                                 Microsoft.VisualBasic.Left(Ganti(LvHPP.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                    Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KIRI")
 
 
-                        KodeAwal = Left(Ganti(LvHPP.Items(i).Text), 3)
+                        KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHPP.Items(i).Text), 3)
 
                         For k As Integer = 0 To NewArrayList.Count - 1
-                            If Left(Ganti(LvHPP.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                                Code = Ganti(Left(NewArrayList(k), 6))
+                            If Microsoft.VisualBasic.Left(Ganti(LvHPP.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                                Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                                 Desc = Mid(NewArrayList(k), 10)
                                 Exit For
                             End If
@@ -313,18 +313,18 @@ Partial Public Class Laba_Rugi
         For i As Integer = 0 To LvBiaya.Items.Count - 1
             If RBRekap.Checked = True Then
 
-                If KodeAwal = Left(Ganti(LvBiaya.Items(i).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiaya.Items(i).Text), 3) Then
                     Application.DoEvents()
                 Else
                     Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                             Left(Ganti(LvBiaya.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                             Microsoft.VisualBasic.Left(Ganti(LvBiaya.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KIRI")
 
-                    KodeAwal = Left(Ganti(LvBiaya.Items(i).Text), 3)
+                    KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiaya.Items(i).Text), 3)
 
                     For k As Integer = 0 To NewArrayList.Count - 1
-                        If Left(Ganti(LvBiaya.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                            Code = Ganti(Left(NewArrayList(k), 6))
+                        If Microsoft.VisualBasic.Left(Ganti(LvBiaya.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                            Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                             Desc = Mid(NewArrayList(k), 10)
                             Exit For
                         End If
@@ -374,19 +374,19 @@ Partial Public Class Laba_Rugi
         For i As Integer = 0 To LvPendapatan.Items.Count - 1
             If RBRekap.Checked = True Then
 
-                If KodeAwal = Left(Ganti(LvPendapatan.Items(i).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPendapatan.Items(i).Text), 3) Then
                     Application.DoEvents()
                 Else
                     Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                             Left(Ganti(LvPendapatan.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                             Microsoft.VisualBasic.Left(Ganti(LvPendapatan.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KANAN")
 
 
-                    KodeAwal = Left(Ganti(LvPendapatan.Items(i).Text), 3)
+                    KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPendapatan.Items(i).Text), 3)
 
                     For k As Integer = 0 To NewArrayList.Count - 1
-                        If Left(Ganti(LvPendapatan.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                            Code = Ganti(Left(NewArrayList(k), 6))
+                        If Microsoft.VisualBasic.Left(Ganti(LvPendapatan.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                            Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                             Desc = Mid(NewArrayList(k), 10)
                             Exit For
                         End If
@@ -422,18 +422,18 @@ Partial Public Class Laba_Rugi
         For i As Integer = 0 To LvBiayaLain.Items.Count - 1
             If RBRekap.Checked = True Then
 
-                If KodeAwal = Left(Ganti(LvBiayaLain.Items(i).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiayaLain.Items(i).Text), 3) Then
                     Application.DoEvents()
                 Else
                     Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                             Left(Ganti(LvBiayaLain.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                             Microsoft.VisualBasic.Left(Ganti(LvBiayaLain.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KIRI")
 
-                    KodeAwal = Left(Ganti(LvBiayaLain.Items(i).Text), 3)
+                    KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiayaLain.Items(i).Text), 3)
 
                     For k As Integer = 0 To NewArrayList.Count - 1
-                        If Left(Ganti(LvBiayaLain.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                            Code = Ganti(Left(NewArrayList(k), 6))
+                        If Microsoft.VisualBasic.Left(Ganti(LvBiayaLain.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                            Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                             Desc = Mid(NewArrayList(k), 10)
                             Exit For
                         End If
@@ -484,19 +484,19 @@ Partial Public Class Laba_Rugi
 
                 If RBRekap.Checked = True Then
 
-                    If KodeAwal = Left(Ganti(LvBiayaPajak.Items(i).Text), 3) Then
+                    If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiayaPajak.Items(i).Text), 3) Then
                         Application.DoEvents()
                     Else
                         Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), _
-                                                 Left(Ganti(LvBiayaPajak.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
+                                                 Microsoft.VisualBasic.Left(Ganti(LvBiayaPajak.Items(i).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), _
                                                    Format(Tgl2.Value, "yyyy-MM-dd"), "1", True, "KIRI")
 
 
-                        KodeAwal = Left(Ganti(LvBiayaPajak.Items(i).Text), 3)
+                        KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBiayaPajak.Items(i).Text), 3)
 
                         For k As Integer = 0 To NewArrayList.Count - 1
-                            If Left(Ganti(LvBiayaPajak.Items(i).Text), 3) & "000" = Left(NewArrayList(k), 6) Then
-                                Code = Ganti(Left(NewArrayList(k), 6))
+                            If Microsoft.VisualBasic.Left(Ganti(LvBiayaPajak.Items(i).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(k), 6) Then
+                                Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(k), 6))
                                 Desc = Mid(NewArrayList(k), 10)
                                 Exit For
                             End If

@@ -12,6 +12,18 @@ Partial Public Class Laba_Rugi
     Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
 
+    Dim NewArrayList As New ArrayList
+    Dim Pisah() As String
+    Dim Proyek As String
+    Dim xLR1 As String
+    Dim xLR2 As String
+    Dim xLR3 As String
+    Dim KodeAwal As String
+    Dim Code As String
+    Dim Desc As String
+    Dim Saldo, SaldoAkhir As Double
+    Dim Penj_Bersih, Pembelian, HPP, LRKotor, LRUsaha, Pend_Lain, Biaya_Lain, Pajak, LR As Double
+
     ''' <summary>
     ''' Runs on every activation, not just the first, so focus returns to the project list whenever
     ''' the user comes back to this form.
@@ -192,17 +204,17 @@ Partial Public Class Laba_Rugi
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 
-    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
         Kosong()
         TabControl1.SelectedIndex = 0
         CmbPenjualan.Focus()
     End Sub
 
-    Private Sub BtnPenjualan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnPenjualan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPenjualan.Click
         ' SelectedIndex -1 means no account has been chosen.
         If CmbPenjualan.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
@@ -251,7 +263,7 @@ Partial Public Class Laba_Rugi
         IsiCombo()
     End Sub
 
-    Private Sub LvPenjualan_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvPenjualan_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvPenjualan.DoubleClick
         ' An empty list has no focused item to delete, so nothing happens.
         If LvPenjualan.Items.Count = 0 Then
             Exit Sub
@@ -287,7 +299,7 @@ Partial Public Class Laba_Rugi
     ''' <summary>
     ''' Works the same way as the sales handler, but uses LR_Pembelian and the purchase controls.
     ''' </summary>
-    Private Sub BtnPembelian_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnPembelian_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPembelian.Click
         If CmbPembelian.SelectedIndex = -1 Then
             MessageBox.Show("Kode account harus diisi terlebih dahulu . . ! !", "Perhatian")
             CmbPembelian.Focus()
@@ -332,7 +344,7 @@ Partial Public Class Laba_Rugi
     ''' <summary>
     ''' Works the same way as the sales double-click handler, but against LR_Pembelian.
     ''' </summary>
-    Private Sub LvPembelian_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvPembelian_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvPembelian.DoubleClick
         If LvPembelian.Items.Count = 0 Then
             Exit Sub
         End If

@@ -4,6 +4,18 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class Neraca
     Inherits System.Windows.Forms.Form
 
+    Dim NewArrayList As New ArrayList
+    Dim Proyek As String
+    Dim xLR1, xLR2, xLR3 As String
+    Dim xN1, xN2 As String
+    Dim KodeAwal As String
+    Dim Code As String
+    Dim Desc As String
+    Dim First As Boolean
+    Dim Urutan As Integer
+    Dim Saldo, SaldoAkhir, TotalAktiva, TotalPasiva As Double
+    Dim Penj_Bersih, Pembelian, HPP, LRKotor, LRUsaha, Pend_Lain, Biaya_Lain, Pajak, LR As Double
+
     Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         Dim Records As Integer
         Dim I, A As Integer
@@ -233,17 +245,17 @@ Partial Public Class Neraca
         Desc = ""
         For I = 0 To LvAL.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvAL.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvAL.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut1
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(LvAL.Items(I).Text, 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
-                KodeAwal = Left(Ganti(LvAL.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(LvAL.Items(I).Text, 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvAL.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvAL.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvAL.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
@@ -283,17 +295,17 @@ Lanjut1:
         Desc = ""
         For I = 0 To LvAT.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvAT.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvAT.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut11
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvAT.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
-                KodeAwal = Left(Ganti(LvAT.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvAT.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvAT.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvAT.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvAT.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
@@ -331,17 +343,17 @@ Lanjut11:
             Desc = ""
             For I = 0 To LvBDD.Items.Count - 1
                 If RBRekap.Checked Then
-                    If KodeAwal = Left(Ganti(LvBDD.Items(I).Text), 3) Then
+                    If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBDD.Items(I).Text), 3) Then
                         Application.DoEvents()
                         GoTo Lanjut2
                     End If
                     'Membuat Saldo Untuk Rekap
-                    Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvBDD.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
-                    KodeAwal = Left(Ganti(LvBDD.Items(I).Text), 3)
+                    Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvBDD.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
+                    KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvBDD.Items(I).Text), 3)
 
                     For A = 0 To NewArrayList.Count - 1
-                        If Left(Ganti(LvBDD.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                            Code = Ganti(Left(NewArrayList(A), 6))
+                        If Microsoft.VisualBasic.Left(Ganti(LvBDD.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                            Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                             Desc = Mid(NewArrayList(A), 10)
                             Exit For
                         End If
@@ -377,17 +389,17 @@ Lanjut2:
         Desc = ""
         For I = 0 To LvALL.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvALL.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvALL.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut3
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvALL.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
-                KodeAwal = Left(Ganti(LvALL.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvALL.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KIRI")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvALL.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvALL.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvALL.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
@@ -422,17 +434,17 @@ Lanjut3:
         Desc = ""
         For I = 0 To LvHL.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvHL.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHL.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut4
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvHL.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
-                KodeAwal = Left(Ganti(LvHL.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvHL.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHL.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvHL.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvHL.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
@@ -505,17 +517,17 @@ Lanjut4:
         Desc = ""
         For I = 0 To LvHJP.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvHJP.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHJP.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut5
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvHJP.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
-                KodeAwal = Left(Ganti(LvHJP.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvHJP.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvHJP.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvHJP.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvHJP.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
@@ -579,17 +591,17 @@ Lanjut5:
             Desc = ""
             For I = 0 To LvPDD.Items.Count - 1
                 If RBRekap.Checked Then
-                    If KodeAwal = Left(Ganti(LvPDD.Items(I).Text), 3) Then
+                    If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPDD.Items(I).Text), 3) Then
                         Application.DoEvents()
                         GoTo Lanjut8
                     End If
                     'Membuat Saldo Untuk Rekap
-                    Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvPDD.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
-                    KodeAwal = Left(Ganti(LvPDD.Items(I).Text), 3)
+                    Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvPDD.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
+                    KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvPDD.Items(I).Text), 3)
 
                     For A = 0 To NewArrayList.Count - 1
-                        If Left(Ganti(LvPDD.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                            Code = Ganti(Left(NewArrayList(A), 6))
+                        If Microsoft.VisualBasic.Left(Ganti(LvPDD.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                            Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                             Desc = Mid(NewArrayList(A), 10)
                             Exit For
                         End If
@@ -652,17 +664,17 @@ Lanjut8:
         Desc = ""
         For I = 0 To LvModal.Items.Count - 1
             If RBRekap.Checked Then
-                If KodeAwal = Left(Ganti(LvModal.Items(I).Text), 3) Then
+                If KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvModal.Items(I).Text), 3) Then
                     Application.DoEvents()
                     GoTo Lanjut6
                 End If
                 'Membuat Saldo Untuk Rekap
-                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Left(Ganti(LvModal.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
-                KodeAwal = Left(Ganti(LvModal.Items(I).Text), 3)
+                Saldo = GetSaldoBerjalan(KodePerusahaan, Proyek, Format(Tgl1.Value, "Myyyy"), Microsoft.VisualBasic.Left(Ganti(LvModal.Items(I).Text), 3), Format(Tgl1.Value, "yyyy-MM-dd"), Format(Tgl2.Value, "yyyy-MM-dd"), "1", False, "KANAN")
+                KodeAwal = Microsoft.VisualBasic.Left(Ganti(LvModal.Items(I).Text), 3)
 
                 For A = 0 To NewArrayList.Count - 1
-                    If Left(Ganti(LvModal.Items(I).Text), 3) & "000" = Left(NewArrayList(A), 6) Then
-                        Code = Ganti(Left(NewArrayList(A), 6))
+                    If Microsoft.VisualBasic.Left(Ganti(LvModal.Items(I).Text), 3) & "000" = Microsoft.VisualBasic.Left(NewArrayList(A), 6) Then
+                        Code = Ganti(Microsoft.VisualBasic.Left(NewArrayList(A), 6))
                         Desc = Mid(NewArrayList(A), 10)
                         Exit For
                     End If
