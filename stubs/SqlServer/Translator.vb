@@ -105,10 +105,10 @@ Friend Module Translator
         {"round", "tsql_round"}}
     Private ReadOnly NumberFunctions As String() = {"year", "month", "day", "len", "count", "sum", "avg", "round", "abs"}
     Private ReadOnly NumericLiteral As New Regex("^\s*[-+]?\d+(\.\d+)?\s*$", RegexOptions.Compiled)
-    Private ReadOnly DateLiteral As New Regex("^(\d{4})-(\d{1,2})-(\d{1,2})(?:[ T](\d{1,2})[:.](\d{1,2})(?:[:.](\d{1,2})(?:\.(\d{1,7}))?)?)?$", RegexOptions.Compiled)
+    Private ReadOnly DateLiteral As New Regex("^(\d{4})[-/](\d{1,2})[-/](\d{1,2})(?:[ T](\d{1,2})[:.](\d{1,2})(?:[:.](\d{1,2})(?:\.(\d{1,7}))?)?)?$", RegexOptions.Compiled)
 
 #Region "Dates"
-    ''' <summary>Reads the date forms the program writes: yyyy-MM-dd, yyyy-MM-dd HH:mm:ss and (id-ID) yyyy-MM-dd HH.mm.ss.</summary>
+    ''' <summary>Reads the date forms the program writes: yyyy-MM-dd (or yyyy/MM/dd), yyyy-MM-dd HH:mm:ss and (id-ID) yyyy-MM-dd HH.mm.ss.</summary>
     Public Function TryParseDate(s As String, ByRef result As DateTime) As Boolean
         Dim m = DateLiteral.Match(s.Trim())
         If Not m.Success Then Return False

@@ -1,0 +1,285 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' The report screens, opened as the menu opens them: each reads the rows other screens' jobs
+''' write (sales, purchases, journals, service orders ..., inserted here with SQL) and hands the
+''' rows it computed for the chosen period to the report viewer.
+''' </summary>
+Public Class ReportScreenTests
+
+    ''' <summary>The year the last test took; each test works in a year of its own, far from the dates other tests write.</summary>
+    Private Shared LastYear As Integer = 2100 + CInt((DateTime.Now.Ticks \ TimeSpan.TicksPerSecond) Mod 200) * 35
+
+    ''' <summary>The message boxes the last click showed.</summary>
+    Private Messages As List(Of String)
+
+    ''' <summary>Logs in once (the program's globals and the test database are then set).</summary>
+    Public Sub New()
+        If String.IsNullOrEmpty(UserName) Then Login()
+    End Sub
+
+    '----------------------------------------------------------------- accounting
+
+    <Fact>
+    Public Sub ProfitAndLossDetailShowsEachAccountAndTheTotalsOfThePeriod()
+        Dim Y As Integer = NewYear()
+        ProfitAndLossSetup(Y)
+        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.RBDetail.Checked = True
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of Laba_Rugi_Rpt)(Rpt)
+        Dim Lines As DataTable = Rpt.DataSource.Tables(0)
+        Assert.Equal(1000000D, Amount(Lines, "kode_account", "410100", "jumlah"))
+        Assert.Equal(30000D, Amount(Lines, "kode_account", "710100", "jumlah"))
+        Assert.Equal(1000000D, Amount(Lines, "keterangan", "PENJUALAN BERSIH", "jumlah"))
+        Assert.Equal(300000D, Amount(Lines, "keterangan", "LABA/RUGI KOTOR", "jumlah"))
+        Assert.Equal(250000D, Amount(Lines, "keterangan", "LABA/RUGI USAHA", "jumlah"))
+        Assert.Equal(260000D, Amount(Lines, "keterangan", "LABA/RUGI SEBELUM PAJAK", "jumlah"))
+        Assert.Equal(230000D, Amount(Lines, "keterangan", "LABA/RUGI SETELAH PAJAK", "jumlah"))
+        Assert.Contains("Proyek : Gabungan", Rpt.SummaryInfo.ReportTitle)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ProfitAndLossSummaryGroupsTheAccountsUnderTheirGroupAccount()
+        Dim Y As Integer = NewYear()
+        ProfitAndLossSetup(Y)
+        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.RBRekap.Checked = True
+        Dim Lines As DataTable = Print(Screen.BtnCetak).DataSource.Tables(0)
+
+        Assert.Equal(50000D, Amount(Lines, "keterangan", "BIAYA OPERASIONAL", "jumlah", "610000"))
+        Assert.Equal(0, Lines.Select("kode_account = '610100'").Length)
+        Assert.Equal(230000D, Amount(Lines, "keterangan", "LABA/RUGI SETELAH PAJAK", "jumlah"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Section setup: an account picked in a section's list is added once (the pickers then no
+    ''' longer offer it); a double click on it asks and takes it out again.
+    ''' </summary>
+    <Fact>
+    Public Sub ProfitAndLossSectionsTakeAnAccountOnceAndGiveItBack()
+        Dim Code As String = "69" & DateTime.Now.ToString("ssfff").Substring(1)
+        Account(Code, "BIAYA UJI " & Code, "D")
+        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Screen.CmbBiaya.SelectedIndex = Screen.CmbBiaya.FindString(Code & " |")
+        IO.File.AppendAllText("/tmp/rp/msgs.txt", "BIAYA: " & Screen.CmbBiaya.SelectedIndex & " " & String.Join(" / ", Dialogs(Sub() Screen.BtnBiaya.PerformClick())) & vbLf)
+
+        Assert.Equal(1, Scalar("select count(*) from lr_biaya where kode_account = '" & Code & "'"))
+        Assert.Contains(Code, Screen.LvBiaya.Items.Cast(Of ListViewItem)().Select(Function(I) I.Text))
+        Assert.Equal(-1, Screen.CmbPenjualan.FindString(Code & " |"))
+        Assert.Equal(New String() {"Kode account harus diisi terlebih dahulu . . ! !"}, Dialogs(Sub() Screen.BtnBiaya.PerformClick()).ToArray())
+
+        DoubleClick(Screen.LvBiaya, Code)
+        Assert.Equal(0, Scalar("select count(*) from lr_biaya where kode_account = '" & Code & "'"))
+        Assert.NotEqual(-1, Screen.CmbBiaya.FindString(Code & " |"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Balance sheet from 1 January of the chosen date's year: the opening balances of December
+    ''' before, the year's journals, and the year's profit under capital; both sides balance.
+    ''' </summary>
+    <Fact>
+    Public Sub BalanceSheetBalancesAssetsWithLiabilitiesCapitalAndTheYearsProfit()
+        Dim Y As Integer = NewYear()
+        ProfitAndLossSections()
+        Account("120100", "PERALATAN", "D")
+        Account("130100", "AKTIVA LAIN LAIN", "D")
+        Account("220100", "HUTANG BANK", "K")
+        Section("N_Aktiva_Lancar", "110100") : Section("N_Aktiva_Lancar", "110400")
+        Section("N_Aktiva_Tetap", "120100") : Section("N_Aktiva_Lain", "130100")
+        Section("N_Hutang_Lancar", "210100") : Section("N_Hutang_Jangka_Panjang", "220100")
+        Section("N_Modal", "310100")
+        Execute("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 500000), (@p0, '310100', @p1, 500000)", KodePerusahaan, (Y - 1) & "12")
+        Jurnal(Y & "PB", New Date(Y, 2, 10), "110400", 800000, 0, "210100", 0, 800000)
+        Jurnal(Y & "PJ", New Date(Y, 3, 10), "110100", 1000000, 0, "410100", 0, 1000000)
+        Jurnal(Y & "HP", New Date(Y, 3, 10), "510100", 600000, 0, "110400", 0, 600000)
+        Jurnal(Y & "PL", New Date(Y, 4, 2), "110100", 7, 0, "410100", 0, 7)
+
+        Dim Screen As Neraca = OpenScreen(Of Neraca)()
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Assert.Equal(New Date(Y, 1, 1), Screen.Tgl1.Value)
+        Screen.RBDetail.Checked = True
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of Neraca_Rpt)(Rpt)
+        Dim Lines As DataTable = Rpt.DataSource.Tables(0)
+        Assert.Equal(1500000D, Amount(Lines, "kode_account_kiri", "110100", "jumlah_kiri"))
+        Assert.Equal(200000D, Amount(Lines, "kode_account_kiri", "110400", "jumlah_kiri"))
+        Assert.Equal(800000D, Amount(Lines, "kode_account_kanan", "210100", "jumlah_kanan"))
+        Assert.Equal(400000D, Amount(Lines, "kode_account_kanan", "LR", "jumlah_kanan"))
+        Assert.Equal(900000D, Amount(Lines, "keterangan_kanan", "TOTAL MODAL", "jumlah_kanan"))
+        Assert.Equal(1700000D, Amount(Lines, "keterangan_kiri", "TOTAL AKTIVA", "jumlah_kiri"))
+        Assert.Equal(1700000D, Amount(Lines, "keterangan_kanan", "TOTAL PASIVA", "jumlah_kanan"))
+        Assert.Contains("Periode : " & Format(New Date(Y, 3, 31), "dd-MMM-yyyy"), Rpt.SummaryInfo.ReportTitle)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BalanceSheetSectionsTakeAnAccountOnceAndGiveItBack()
+        Dim Code As String = "19" & DateTime.Now.ToString("ssfff").Substring(1)
+        Account(Code, "KAS UJI " & Code, "D")
+        Dim Screen As Neraca = OpenScreen(Of Neraca)()
+        Screen.CmbAL.SelectedIndex = Screen.CmbAL.FindString(Code & " |")
+        Dialogs(Sub() Screen.BtnAL.PerformClick())
+
+        Assert.Equal(1, Scalar("select count(*) from n_aktiva_lancar where kode_account = '" & Code & "'"))
+        Assert.Equal("D", Screen.LvAL.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Code).SubItems(2).Text)
+        Assert.Equal(-1, Screen.CmbModal.FindString(Code & " |"))
+        Assert.Equal(New String() {"Kode account harus diisi terlebih dahulu . . ! !"}, Dialogs(Sub() Screen.BtnAL.PerformClick()).ToArray())
+
+        DoubleClick(Screen.LvAL, Code, DialogResult.No)
+        Assert.Equal(1, Scalar("select count(*) from n_aktiva_lancar where kode_account = '" & Code & "'"))
+        DoubleClick(Screen.LvAL, Code)
+        Assert.Equal(0, Scalar("select count(*) from n_aktiva_lancar where kode_account = '" & Code & "'"))
+        Assert.DoesNotContain(Code, Screen.LvAL.Items.Cast(Of ListViewItem)().Select(Function(I) I.Text))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' General ledger of one account from the 15th: the opening balance is the month before's
+    ''' saldo plus the entries from the 1st, each line carries the running balance; the company's
+    ''' ledger style picks the portrait or landscape layout.
+    ''' </summary>
+    <Fact>
+    Public Sub LedgerCarriesTheOpeningBalanceAndARunningBalanceInBothLayouts()
+        Dim Y As Integer = NewYear()
+        Execute("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 100000)", KodePerusahaan, Y & "02")
+        Jurnal(Y & "A", New Date(Y, 3, 5), "110100", 40000, 0, "410100", 0, 40000)
+        Jurnal(Y & "B", New Date(Y, 3, 20), "110100", 250000, 0, "410100", 0, 250000)
+        Jurnal(Y & "C", New Date(Y, 3, 25), "610100", 30000, 0, "110100", 0, 30000)
+        Jurnal(Y & "D", New Date(Y, 4, 2), "110100", 7, 0, "410100", 0, 7)
+        Dim Screen As Buku_Besar = OpenScreen(Of Buku_Besar)()
+        Screen.Tgl1.Value = New Date(Y, 3, 15)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.TxtKodeAcc.Text = "110100"
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of Buku_Besar_Potrait)(Rpt)
+        Assert.Equal(New String() {Y & "B", Y & "C"}, Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Select(Function(R) CStr(R("kode_voucher"))).ToArray())
+        Dim Ledger As DataTable = Rows("select kode_voucher, saldo, selisih from tbl_buku_besar where userid = '" & UserID & "' order by tanggal")
+        Assert.Equal(New Decimal() {140000, 140000}, Ledger.Rows.Cast(Of DataRow)().Select(Function(R) CDec(R("saldo"))).ToArray())
+        Assert.Equal(New Decimal() {390000, 360000}, Ledger.Rows.Cast(Of DataRow)().Select(Function(R) CDec(R("selisih"))).ToArray())
+
+        StyleBB = "L"
+        Try
+            Assert.IsType(Of Buku_Besar_Landscape)(Print(Screen.BtnCetak))
+        Finally
+            StyleBB = "P"
+        End Try
+        Screen.Close()
+    End Sub
+
+    '----------------------------------------------------------------- helpers
+
+    Private Shared Function NewYear() As Integer
+        LastYear += 1
+        Return LastYear
+    End Function
+
+    ''' <summary>
+    ''' Profit-and-loss sections (one account each) and the journals of March of year Y: sales
+    ''' 1.000.000, purchases 100.000, cost of goods 600.000, expenses 50.000, other income 20.000,
+    ''' other expenses 10.000, tax 30.000; and journals outside March that must not count.
+    ''' </summary>
+    Private Shared Sub ProfitAndLossSetup(ByVal Y As Integer)
+        ProfitAndLossSections()
+        Jurnal(Y & "J1", New Date(Y, 3, 10), "110100", 1000000, 0, "410100", 0, 1000000)
+        Jurnal(Y & "J2", New Date(Y, 3, 11), "520100", 100000, 0, "210100", 0, 100000)
+        Jurnal(Y & "J3", New Date(Y, 3, 12), "510100", 600000, 0, "110400", 0, 600000)
+        Jurnal(Y & "J4", New Date(Y, 3, 13), "610100", 50000, 0, "110100", 0, 50000)
+        Jurnal(Y & "J5", New Date(Y, 3, 14), "110100", 20000, 0, "430100", 0, 20000)
+        Jurnal(Y & "J6", New Date(Y, 3, 15), "620100", 10000, 0, "110100", 0, 10000)
+        Jurnal(Y & "J7", New Date(Y, 3, 31), "710100", 30000, 0, "110100", 0, 30000)
+        Jurnal(Y & "J8", New Date(Y, 2, 28), "110100", 5, 0, "410100", 0, 5)
+        Jurnal(Y & "J9", New Date(Y, 4, 1), "610100", 3, 0, "110100", 0, 3)
+    End Sub
+
+    ''' <summary>One account in each profit-and-loss section (Laba_Rugi's section setup).</summary>
+    Private Shared Sub ProfitAndLossSections()
+        Account("520100", "PEMBELIAN", "D")
+        Account("610000", "BIAYA OPERASIONAL", "D")
+        Account("620100", "BIAYA LAIN LAIN", "D")
+        Account("710100", "PAJAK PENGHASILAN", "D")
+        Section("LR_Penjualan", "410100") : Section("LR_Pembelian", "520100") : Section("LR_HPP", "510100")
+        Section("LR_Biaya", "610100") : Section("LR_Pendapatan", "430100") : Section("LR_Biaya_Lain", "620100")
+        Section("LR_Pajak", "710100")
+    End Sub
+
+    ''' <summary>A journal as the posting screens write it: header, then lines of account, debit, kredit.</summary>
+    Private Shared Sub Jurnal(ByVal Voucher As String, ByVal Tanggal As Date, ByVal ParamArray Lines() As Object)
+        Execute("insert into jurnal (kode_perusahaan, kode_voucher, tanggal, keterangan, userid, kode_proyek) values (@p0, @p1, @p2, 'UJI', 'ADMIN', 'PUSAT')", KodePerusahaan, Voucher, Tanggal)
+        For i As Integer = 0 To Lines.Length - 1 Step 3
+            Execute("insert into detail_jurnal (kode_perusahaan, kode_voucher, kode_account, keterangan, debit, kredit) values (@p0, @p1, @p2, @p1, @p3, @p4)", KodePerusahaan, Voucher, Lines(i), Lines(i + 1), Lines(i + 2))
+        Next
+    End Sub
+
+    ''' <summary>An account of the chart (Master_Accounts), when it is not there yet.</summary>
+    Private Shared Sub Account(ByVal Code As String, ByVal Name As String, ByVal Posisi As String)
+        If Scalar("select count(*) from accounts where kode_account = '" & Code & "'") = 0 Then
+            Execute("insert into accounts (kode_perusahaan, kode_account, keterangan, posisi, saldo) values (@p0, @p1, @p2, @p3, 0)", KodePerusahaan, Code, Name, Posisi)
+        End If
+    End Sub
+
+    ''' <summary>An account placed in a profit-and-loss or balance-sheet section, when it is not there yet.</summary>
+    Private Shared Sub Section(ByVal Table As String, ByVal Code As String)
+        If Scalar("select count(*) from " & Table & " where kode_account = '" & Code & "'") = 0 Then
+            Execute("insert into " & Table & " (kode_perusahaan, kode_account) values (@p0, @p1)", KodePerusahaan, Code)
+        End If
+    End Sub
+
+    ''' <summary>The amount in column Value of the one row whose Key column holds Text (and, given, whose kode_account is Code).</summary>
+    Private Shared Function Amount(ByVal Lines As DataTable, ByVal Key As String, ByVal Text As String, ByVal Value As String, Optional ByVal Code As String = Nothing) As Decimal
+        Dim Found As DataRow = Lines.Rows.Cast(Of DataRow)().Single(Function(R) CStr(If(TypeOf R(Key) Is DBNull, "", R(Key))) = Text)
+        If Code IsNot Nothing Then Assert.Equal(Code, CStr(Found("kode_account")))
+        Return CDec(Found(Value))
+    End Function
+
+    ''' <summary>Focuses the row of List showing Text and double-clicks it, answering the question with Answer.</summary>
+    Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Text As String, Optional ByVal Answer As DialogResult = DialogResult.Yes)
+        List.FocusedItem = List.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Text)
+        Dim Raise As MethodInfo = GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dialogs(Sub() Raise.Invoke(List, New Object() {EventArgs.Empty}), New DialogResult() {Answer})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks Button as a user does and returns the report the viewer window then shows (Nothing
+    ''' when none opens); Messages gets the message boxes it showed.
+    ''' </summary>
+    Private Function Print(ByVal Button As Button, Optional ByVal Answers As DialogResult() = Nothing) As ReportDocument
+        For Each Open As Form In ViewerForms()
+            Open.Close()
+        Next
+        Messages = Dialogs(Sub() Button.PerformClick(), Answers)
+        IO.File.AppendAllText("/tmp/rp/msgs.txt", "PRINT: " & String.Join(" / ", Messages) & vbLf)
+        Dim Viewer As Object = ViewerForms().FirstOrDefault()
+        If Viewer Is Nothing Then Return Nothing
+        Return Viewer.CrystalReportViewer1.ReportSource
+    End Function
+
+    Private Shared Function ViewerForms() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(F) TypeOf F Is Print_Form OrElse TypeOf F Is Print_Form1 OrElse TypeOf F Is Print_Form2 OrElse TypeOf F Is ReportViewer).ToList()
+    End Function
+
+    ''' <summary>Runs Statement on the test database with Values as @p0, @p1 ...</summary>
+    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Values() As Object)
+        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
+            Connection.Open()
+            Using Command As New SqlCommand(Statement, Connection)
+                For i As Integer = 0 To Values.Length - 1
+                    Command.Parameters.AddWithValue("@p" & i, Values(i))
+                Next
+                Command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+End Class
