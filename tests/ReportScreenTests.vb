@@ -55,7 +55,8 @@ Public Class ReportScreenTests
         Screen.RBRekap.Checked = True
         Dim Lines As DataTable = Print(Screen.BtnCetak).DataSource.Tables(0)
 
-        Assert.Equal(50000D, Amount(Lines, "keterangan", "BIAYA OPERASIONAL", "jumlah", "610000"))
+        Assert.Equal(50000D, Amount(Lines, "kode_account", "610000", "jumlah"))
+        Assert.Equal("BIAYA OPERASIONAL", Lines.Select("kode_account = '610000'")(0)("keterangan"))
         Assert.Equal(0, Lines.Select("kode_account = '610100'").Length)
         Assert.Equal(230000D, Amount(Lines, "keterangan", "LABA/RUGI SETELAH PAJAK", "jumlah"))
         Screen.Close()
@@ -70,6 +71,7 @@ Public Class ReportScreenTests
         Dim Code As String = "69" & DateTime.Now.ToString("ssfff").Substring(1)
         Account(Code, "BIAYA UJI " & Code, "D")
         Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Screen.TabControl1.SelectedTab = Screen.BtnBiaya.Parent
         Screen.CmbBiaya.SelectedIndex = Screen.CmbBiaya.FindString(Code & " |")
         IO.File.AppendAllText("/tmp/rp/msgs.txt", "BIAYA: " & Screen.CmbBiaya.SelectedIndex & " " & String.Join(" / ", Dialogs(Sub() Screen.BtnBiaya.PerformClick())) & vbLf)
 
@@ -237,11 +239,9 @@ Public Class ReportScreenTests
         End If
     End Sub
 
-    ''' <summary>The amount in column Value of the one row whose Key column holds Text (and, given, whose kode_account is Code).</summary>
-    Private Shared Function Amount(ByVal Lines As DataTable, ByVal Key As String, ByVal Text As String, ByVal Value As String, Optional ByVal Code As String = Nothing) As Decimal
-        Dim Found As DataRow = Lines.Rows.Cast(Of DataRow)().Single(Function(R) CStr(If(TypeOf R(Key) Is DBNull, "", R(Key))) = Text)
-        If Code IsNot Nothing Then Assert.Equal(Code, CStr(Found("kode_account")))
-        Return CDec(Found(Value))
+    ''' <summary>The amount in column Value of the one row whose Key column holds Text.</summary>
+    Private Shared Function Amount(ByVal Lines As DataTable, ByVal Key As String, ByVal Text As String, ByVal Value As String) As Decimal
+        Return CDec(Lines.Rows.Cast(Of DataRow)().Single(Function(R) R(Key).ToString() = Text)(Value))
     End Function
 
     ''' <summary>Focuses the row of List showing Text and double-clicks it, answering the question with Answer.</summary>
@@ -259,11 +259,19 @@ Public Class ReportScreenTests
         For Each Open As Form In ViewerForms()
             Open.Close()
         Next
-        Messages = Dialogs(Sub() Button.PerformClick(), Answers)
+        Dim Failure As Exception = Nothing
+        Messages = Dialogs(Sub()
+                               Try
+                                   Button.PerformClick()
+                               Catch ex As Exception
+                                   Failure = ex
+                               End Try
+                           End Sub, Answers)
         IO.File.AppendAllText("/tmp/rp/msgs.txt", "PRINT: " & String.Join(" / ", Messages) & vbLf)
-        Dim Viewer As Object = ViewerForms().FirstOrDefault()
+        If Failure IsNot Nothing Then IO.File.AppendAllText("/tmp/rp/msgs.txt", Failure.ToString() & vbLf) : Throw New Exception(String.Join(" / ", Messages), Failure)
+        Dim Viewer As Form = ViewerForms().FirstOrDefault()
         If Viewer Is Nothing Then Return Nothing
-        Return Viewer.CrystalReportViewer1.ReportSource
+        Return Viewer.Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer)().Single().ReportSource
     End Function
 
     Private Shared Function ViewerForms() As List(Of Form)

@@ -634,7 +634,7 @@ Friend Class TdsConnection
                 If b = "money" Then
                     w.U8(8)
                     w.I32(CInt(x >> 32))
-                    w.I32(CInt(x And &HFFFFFFFFL))
+                    w.Bytes(BitConverter.GetBytes(x).Take(4).ToArray())
                 Else
                     w.U8(4)
                     w.I32(CInt(x))
