@@ -181,6 +181,178 @@ Public Class ReportScreenTests
         Screen.Close()
     End Sub
 
+    '----------------------------------------------------------------- sales
+
+    ''' <summary>
+    ''' The sales reports that hand the report the period's invoices through their selection
+    ''' formula (the data set only proves there is one): the chosen customer and the period's
+    ''' bounds are in the formula, the invoice of the period is found, not the later one.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, "L_Penjualan_Rekap_Rpt")>
+    <InlineData(1, "L_Penjualan_Details_Rpt")>
+    <InlineData(2, "L_Penjualan_Details_Harian")>
+    <InlineData(7, "L_Penjualan_Rekap_Admin")>
+    <InlineData(8, "L_Penjualan_Details_Admin")>
+    <InlineData(10, "L_Penjualan_Per_Supplier_Details")>
+    Public Sub SalesReportSelectsThePeriodsInvoicesOfTheCustomer(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Dim Customer As String = SalesSetup(Y)
+        Dim Screen As L_Penjualan = SalesScreen(Y, Kind)
+        Screen.TxtKdCust.Text = Customer
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Equal(Y & "F1", Rpt.DataSource.Tables(0).Rows(0)(0))
+        Assert.Contains("{Penjualan.Tanggal} >= #" & Format(New Date(Y, 3, 1), "yyyy-MM-dd 00:00:00") & "# and {Penjualan.Tanggal} <= #" & Format(New Date(Y, 3, 31), "yyyy-MM-dd 23:59:59") & "#", Rpt.RecordSelectionFormula)
+        Assert.Contains("{Penjualan.Kode_Customer} = '" & Customer & "'", Rpt.RecordSelectionFormula)
+        Assert.Contains("Periode : 01 ", CStr(Rpt.DataDefinition.ParameterFields("Judul").CurrentValues(0).Value))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The sales reports that total the period's invoices into a work table (per sales person,
+    ''' per date, per customer, per supplier): quantity, sales and cost of the period only.
+    ''' </summary>
+    <Theory>
+    <InlineData(3, "L_Penjualan_Per_Sales", "Kode_Sales", "S1", 2, 200000, 120000)>
+    <InlineData(4, "L_Penjualan_Per_Sales_Per_Jenis", "Kode_Sales", "S2", 1, 50000, 30000)>
+    <InlineData(5, "L_Penjualan_Per_Tanggal", "Tanggal", "-03-20", 1, 50000, 30000)>
+    <InlineData(6, "L_Penjualan_Per_Customer", "Kode_Customer", "C", 3, 250000, 150000)>
+    <InlineData(9, "L_Penjualan_Per_Supplier", "Kode_Supplier", "SUP2", 1, 50000, 30000)>
+    Public Sub SalesReportTotalsThePeriodsInvoices(ByVal Kind As Integer, ByVal ReportName As String, ByVal Key As String, ByVal Value As String, ByVal Jumlah As Integer, ByVal Total As Integer, ByVal Modal As Integer)
+        Dim Y As Integer = NewYear()
+        SalesSetup(Y)
+        Dim Screen As L_Penjualan = SalesScreen(Y, Kind)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Dim Wanted As String = If(Value.StartsWith("-"), Y & Value, Value & Y)
+        Dim Found As DataRow = Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single(Function(R) If(TypeOf R(Key) Is Date, Format(R(Key), "yyyy-MM-dd"), R(Key).ToString()) = Wanted)
+        Assert.Equal(Jumlah, CInt(Found("Jumlah")))
+        Assert.Equal(Total, CInt(Found("Total_Jual")))
+        Assert.Equal(Modal, CInt(Found("Total_Modal")))
+        Assert.Equal(If(Kind = 6, 1, 2), Rpt.DataSource.Tables(0).Rows.Count)
+        If Kind = 4 Then Assert.Equal(50000, CInt(Scalar("select total_jual from laporan_penjualan_per_sales1 where kode_sales = 'S2" & Y & "' and kode_jenis = 'JAM'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The reports kept for some users print only with their permission (Auth_Center), and a
+    ''' period without sales says so instead of opening the viewer.
+    ''' </summary>
+    <Fact>
+    Public Sub SalesReportsNeedTheirPermissionAndAPeriodWithSales()
+        Dim Y As Integer = NewYear()
+        SalesSetup(Y)
+        Dim Screen As L_Penjualan = SalesScreen(Y, 3)
+        Execute("delete from auth_center where userid = @p0 and auth_name = 'CETAK LAPORAN PENJUALAN PER SALES'", UserID)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK LAPORAN PENJUALAN PER SALES!"}, Messages.ToArray())
+
+        Screen.CmbJenis.SelectedIndex = 0
+        Screen.Tgl1.Value = New Date(Y, 5, 1)
+        Screen.Tgl2.Value = New Date(Y, 5, 31)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Tidak ada data yang dapat dicetak . . ! !"}, Messages.ToArray())
+        Screen.Close()
+    End Sub
+
+    <Theory>
+    <InlineData(0, "L_Retur_Penjualan_Rekap")>
+    <InlineData(1, "L_Retur_Penjualan_Detail")>
+    <InlineData(2, "L_Retur_Penjualan_Rekap_Admin")>
+    <InlineData(3, "L_Retur_Penjualan_Detail_Admin")>
+    Public Sub SalesReturnReportSelectsThePeriodsReturnsOfTheCustomer(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Dim Customer As String = SalesSetup(Y)
+        For Each R As Object() In New Object()() {New Object() {Y & "R1", New Date(Y, 3, 15)}, New Object() {Y & "R2", New Date(Y, 4, 15)}}
+            Insert("retur_penjualan", "no_retur_jual", R(0), "tanggal", R(1), "kode_kategori", "UMUM", "kode_customer", Customer, "gtotal", 50000, "no_faktur_jual", Y & "F1")
+            Insert("retur_penjualan_details", "no_retur_jual", R(0), "kode_stock_owner", "PST", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", 1, "harga", 50000, "total", 50000)
+        Next
+        Grant("CETAK LAPORAN RETUR PENJUALAN REKAP KHUSUS ADMIN", "CETAK LAPORAN RETUR PENJUALAN DETAIL KHUSUS ADMIN")
+        Dim Screen As L_Retur_Penjualan = OpenScreen(Of L_Retur_Penjualan)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbCustomer.SelectedIndex = Screen.CmbCustomer.FindStringExact("PELANGGAN " & Y & " | " & Customer)
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Equal(Y & "R1", Rpt.DataSource.Tables(0).Rows(0)(0))
+        Assert.Contains("{Retur_Penjualan.Tanggal} <= #" & Format(New Date(Y, 3, 31), "yyyy-MM-dd 23:59:59") & "# ", Rpt.RecordSelectionFormula)
+        Assert.Contains("{Retur_Penjualan.Kode_Customer} = '" & Customer & "'", Rpt.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    '----------------------------------------------------------------- stock documents
+
+    <Theory>
+    <InlineData(0, "L_Adjustment_Rekap")>
+    <InlineData(1, "L_Adjustment_Detail")>
+    Public Sub AdjustmentReportSelectsThePeriodsAdjustmentsOfTheBranch(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Jenis("JAM", "Y")
+        For Each A As Object() In New Object()() {New Object() {Y & "A1", New Date(Y, 3, 15)}, New Object() {Y & "A2", New Date(Y, 4, 15)}}
+            Insert("adjustment", "kode_adjustment", A(0), "tanggal", A(1), "keterangan", "OPNAME", "userid", UserID)
+            Insert("adjustment_details", "kode_adjustment", A(0), "kode_stock_owner", "CBG", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", -1, "harga_beli", 60000, "total", -60000)
+        Next
+        Dim Screen As L_Adjustment = OpenScreen(Of L_Adjustment)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbSO.SelectedItem = "CBG"
+        Screen.CmbValue.SelectedIndex = 1
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Equal(Y & "A1", Rpt.DataSource.Tables(0).Rows(0)(0))
+        Assert.Equal("{Adjustment.Tanggal} >= #" & Format(New Date(Y, 3, 1), "yyyy-MM-dd 00:00:00") & "# and {Adjustment.Tanggal} <= #" & Format(New Date(Y, 3, 31), "yyyy-MM-dd 23:59:59") & "# AND {Adjustment_Details.Kode_Stock_Owner} = 'CBG' AND {Jenis_Barang.Flag_Value} = 'Y' ", Rpt.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Transfers by the day they left the branch or the day they arrived: the period's transfer
+    ''' out of PST is found by its invoice date, the one received in the period by its receiving date.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, 0, "Gudang_Asal", "PST", "L_Transfer_Stock_Rekap", "T1")>
+    <InlineData(1, 1, "Gudang_Tujuan", "CBG", "L_Transfer_Stock_Detail", "T2")>
+    Public Sub TransferReportSelectsThePeriodsTransfersByTheChosenDate(ByVal Kind As Integer, ByVal DateKind As Integer, ByVal Branch As String, ByVal Code As String, ByVal ReportName As String, ByVal Faktur As String)
+        Dim Y As Integer = NewYear()
+        Jenis("JAM", "Y")
+        For Each T As Object() In New Object()() {New Object() {Y & "T1", New Date(Y, 3, 15), New Date(Y, 4, 2)}, New Object() {Y & "T2", New Date(Y, 2, 27), New Date(Y, 3, 2)}}
+            Insert("transfer_stock", "no_faktur", T(0), "tanggal", T(1), "gudang_asal", "PST", "gudang_transit", "TRANSIT", "gudang_tujuan", "CBG", "on_transit", "T", "tgl_terima", T(2))
+            Insert("transfer_stock_details", "no_faktur", T(0), "gudang_asal", "PST", "gudang_transit", "TRANSIT", "gudang_tujuan", "CBG", "kode_stock_owner", "PST", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", 1, "terima", "Y")
+        Next
+        Dim Screen As L_Transfer_Stock = OpenScreen(Of L_Transfer_Stock)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbTgl.SelectedIndex = DateKind
+        If DateKind = 0 Then Screen.CmbAsal.SelectedItem = Code Else Screen.CmbTujuan.SelectedItem = Code
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Equal(Y & Faktur, Rpt.DataSource.Tables(0).Rows(0)(0))
+        Assert.StartsWith("{Transfer_Stock." & If(DateKind = 0, "Tanggal", "Tgl_Terima") & "} >= #" & Format(New Date(Y, 3, 1), "yyyy-MM-dd 00:00:00") & "#", Rpt.RecordSelectionFormula)
+        Assert.Contains("{Transfer_Stock." & Branch & "} = '" & Code & "'", Rpt.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TransferReportNeedsTheBranchTheTransfersLeftOrReached()
+        Dim Screen As L_Transfer_Stock = OpenScreen(Of L_Transfer_Stock)()
+        Screen.CmbJenis.SelectedIndex = 0
+        Screen.CmbTgl.SelectedIndex = 0
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Gudang asal atau transit harus diisi salah satu!"}, Messages.ToArray())
+        Screen.CmbTgl.SelectedIndex = 1
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Gudang tujuan atau transit harus diisi salah satu!"}, Messages.ToArray())
+        Screen.Close()
+    End Sub
+
     '----------------------------------------------------------------- helpers
 
     Private Shared Function NewYear() As Integer
@@ -215,6 +387,62 @@ Public Class ReportScreenTests
         Section("LR_Penjualan", "410100") : Section("LR_Pembelian", "520100") : Section("LR_HPP", "510100")
         Section("LR_Biaya", "610100") : Section("LR_Pendapatan", "430100") : Section("LR_Biaya_Lain", "620100")
         Section("LR_Pajak", "710100")
+    End Sub
+
+    ''' <summary>
+    ''' Sales of year Y as Penjualan saves them, for customer C&lt;Y&gt; (returned): invoice F1 on
+    ''' 10 March (2 x 100.000, cost 60.000, sales S1, supplier SUP1), F2 on 20 March (1 x 50.000,
+    ''' cost 30.000, sales S2, supplier SUP2) and F3 on 2 April; the admin may print every kind.
+    ''' </summary>
+    Private Shared Function SalesSetup(ByVal Y As Integer) As String
+        Dim Customer As String = "C" & Y
+        Jenis("JAM", "Y")
+        If Scalar("select count(*) from kategori_customer where kode_kategori = 'UMUM'") = 0 Then Insert("kategori_customer", "kode_kategori", "UMUM", "keterangan", "UMUM")
+        Insert("customers", "kode_kategori", "UMUM", "kode_customer", Customer, "nama", "PELANGGAN " & Y)
+        For Each F As Object() In New Object()() {New Object() {"F1", New Date(Y, 3, 10), "S1", "SUP1", 2, 100000, 60000},
+                                                  New Object() {"F2", New Date(Y, 3, 20), "S2", "SUP2", 1, 50000, 30000},
+                                                  New Object() {"F3", New Date(Y, 4, 2), "S1", "SUP1", 5, 10000, 5000}}
+            Insert("penjualan", "no_faktur", Y & F(0), "tanggal", F(1), "kode_kategori", "UMUM", "kode_customer", Customer, "flag_lunas", "T", "nominal_diskon", 0, "diskon_nominal", 0, "gtotal", F(4) * F(5), "tgl_jatuh_tempo", F(1))
+            Insert("penjualan_details", "no_faktur", Y & F(0), "kode_stock_owner", "PST", "kode_jenis", "JAM", "kode_merk", "CASIO", "kode_kategori", "PRIA", "kode_barang", "B" & Y, "kode_modal", "KM", "kode_supplier", F(3) & Y,
+                   "jumlah", F(4), "harga", F(5), "harga_beli", F(6), "total", F(4) * F(5), "kode_sales", F(2) & Y)
+        Next
+        Grant("CETAK LAPORAN PENJUALAN HARIAN DENGAN MODAL", "CETAK LAPORAN PENJUALAN PER SALES", "CETAK LAPORAN PENJUALAN PER SALES PER JENIS BARANG",
+              "CETAK LAPORAN PENJUALAN PER TANGGAL", "CETAK LAPORAN PENJUALAN PER CUSTOMER", "CETAK LAPORAN PENJUALAN REKAP KHUSUS ADMIN",
+              "CETAK LAPORAN PENJUALAN DETAIL KHUSUS ADMIN", "CETAK LAPORAN PENJUALAN PER SUPPLIER", "CETAK LAPORAN PENJUALAN PER SUPPLIER DETAIL")
+        Return Customer
+    End Function
+
+    ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
+    Private Shared Function SalesScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Penjualan
+        Dim Screen As L_Penjualan = OpenScreen(Of L_Penjualan)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbSO.SelectedIndex = 0
+        Screen.CmbJenis.SelectedIndex = Kind
+        Return Screen
+    End Function
+
+    ''' <summary>An item type (Master_Jenis_Barang), when it is not there yet.</summary>
+    Private Shared Sub Jenis(ByVal Code As String, ByVal FlagValue As String)
+        If Scalar("select count(*) from jenis_barang where kode_jenis = '" & Code & "'") = 0 Then Insert("jenis_barang", "kode_jenis", Code, "keterangan", Code, "flag_value", FlagValue, "aktif", "Y")
+    End Sub
+
+    ''' <summary>Permissions given to the logged-in user (Auth_Center_Features), when not given yet.</summary>
+    Private Shared Sub Grant(ByVal ParamArray Names() As String)
+        For Each Name As String In Names
+            If Scalar("select count(*) from auth_center where userid = '" & UserID & "' and auth_name = '" & Name & "'") = 0 Then Insert("auth_center", "userid", UserID, "auth_name", Name)
+        Next
+    End Sub
+
+    ''' <summary>A row of Table for the company: column names and values in turn.</summary>
+    Private Shared Sub Insert(ByVal Table As String, ByVal ParamArray ColumnsAndValues() As Object)
+        Dim Columns As New List(Of String) From {"kode_perusahaan"}
+        Dim Values As New List(Of Object) From {KodePerusahaan}
+        For i As Integer = 0 To ColumnsAndValues.Length - 1 Step 2
+            Columns.Add(CStr(ColumnsAndValues(i)))
+            Values.Add(ColumnsAndValues(i + 1))
+        Next
+        Execute("insert into " & Table & " (" & String.Join(", ", Columns) & ") values (" & String.Join(", ", Enumerable.Range(0, Values.Count).Select(Function(i) "@p" & i)) & ")", Values.ToArray())
     End Sub
 
     ''' <summary>A journal as the posting screens write it: header, then lines of account, debit, kredit.</summary>
