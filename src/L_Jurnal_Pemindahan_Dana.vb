@@ -193,9 +193,9 @@ Public Class L_Jurnal_Pemindahan_Dana
                                                 ' payment row, so 2 invoices paid with 2 cheques
                                                 ' give 4 rows.
                                                 If RecDetail.Tables("MyTable").Rows.Count > 1 Then
-                                                    SQL = SQL & RecDetail.Tables("MyTable").Rows(j).Item("bayar") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(RecDetail.Tables("MyTable").Rows(j).Item("bayar")) & "','"
                                                 Else
-                                                    SQL = SQL & RecBayar.Tables("MyTable").Rows(k).Item("total") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(RecBayar.Tables("MyTable").Rows(k).Item("total")) & "','"
                                                 End If
 
                                                 SQL = SQL & ChangeCommaToDot(RecBayar.Tables("MyTable").Rows(k).Item("persen_charge")) & "','"

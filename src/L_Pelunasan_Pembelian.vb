@@ -180,7 +180,7 @@ Partial Public Class L_Pelunasan_Pembelian
                                         SQL += Format(DT.Rows(i).Item("tanggal"), "yyyy-MM-dd") & "','"
                                         SQL += SqlText(DT.Rows(i).Item("keterangan")) & "','"
                                         SQL += SqlText(DSBayar.Tables("MyTable").Rows(j).Item("cara_bayar")) & "','"
-                                        SQL += SqlText(DSBayar.Tables("MyTable").Rows(j).Item("total")) & "','"
+                                        SQL += ChangeCommaToDot(DSBayar.Tables("MyTable").Rows(j).Item("total")) & "','"
                                         SQL += SqlText(DT.Rows(i).Item("user_validasi")) & "','" & SqlText(UserID) & "')"
                                         Execute(SQL, False)
                                     End If
@@ -256,7 +256,7 @@ Partial Public Class L_Pelunasan_Pembelian
                                         SQL += Format(DT.Rows(i).Item("tanggal"), "yyyy-MM-dd") & "','"
                                         SQL += SqlText(DT.Rows(i).Item("keterangan")) & "','"
                                         SQL += SqlText(DSBayar.Tables("MyTable").Rows(j).Item("cara_bayar")) & "','"
-                                        SQL += SqlText(DSBayar.Tables("MyTable").Rows(j).Item("total")) & "','"
+                                        SQL += ChangeCommaToDot(DSBayar.Tables("MyTable").Rows(j).Item("total")) & "','"
                                         SQL += SqlText(DT.Rows(i).Item("user_validasi")) & "','" & SqlText(UserID) & "')"
                                         Execute(SQL, False)
                                     End If

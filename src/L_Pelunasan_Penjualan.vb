@@ -247,9 +247,9 @@ Public Class L_Pelunasan_Penjualan
                                                 ' and 40 from one cash line of 100 give rows of 60
                                                 ' and 40.
                                                 If MyTable1.Rows.Count > 1 Then
-                                                    SQL = SQL & MyTable1.Rows(y).Item("bayar") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable1.Rows(y).Item("bayar")) & "','"
                                                 Else
-                                                    SQL = SQL & MyTable2.Rows(z).Item("total") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable2.Rows(z).Item("total")) & "','"
                                                 End If
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("persen_charge")) & "','"
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("charge")) & "','"
@@ -381,9 +381,9 @@ Public Class L_Pelunasan_Penjualan
                                                 SQL = SQL & Replace(MyTable.Rows(i).Item("keterangan").ToString, "'", "''") & "','"
                                                 SQL = SQL & SqlText(MyTable2.Rows(z).Item("cara_bayar")) & "','"
                                                 If MyTable1.Rows.Count > 1 Then
-                                                    SQL = SQL & MyTable1.Rows(y).Item("bayar") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable1.Rows(y).Item("bayar")) & "','"
                                                 Else
-                                                    SQL = SQL & MyTable2.Rows(z).Item("total") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable2.Rows(z).Item("total")) & "','"
                                                 End If
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("persen_charge")) & "','"
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("charge")) & "','"
@@ -507,9 +507,9 @@ Public Class L_Pelunasan_Penjualan
                                                 SQL = SQL & Replace(MyTable.Rows(i).Item("keterangan").ToString, "'", "''") & "','"
                                                 SQL = SQL & SqlText(MyTable2.Rows(z).Item("cara_bayar")) & "','"
                                                 If MyTable1.Rows.Count > 1 Then
-                                                    SQL = SQL & MyTable1.Rows(y).Item("bayar") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable1.Rows(y).Item("bayar")) & "','"
                                                 Else
-                                                    SQL = SQL & MyTable2.Rows(z).Item("total") & "','"
+                                                    SQL = SQL & ChangeCommaToDot(MyTable2.Rows(z).Item("total")) & "','"
                                                 End If
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("persen_charge")) & "','"
                                                 SQL = SQL + ChangeCommaToDot(MyTable2.Rows(z).Item("charge")) & "','"

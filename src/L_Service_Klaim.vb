@@ -267,6 +267,10 @@ Public Class L_Service_Klaim
         CloseConn()
     End Sub
 
+    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
+
     Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         Dim JudulRpr As String
         Dim ds As DataSet

@@ -18,6 +18,7 @@ Public Class ReportScreenTests
     ''' <summary>Logs in once (the program's globals and the test database are then set).</summary>
     Public Sub New()
         If String.IsNullOrEmpty(UserName) Then Login()
+        My.Application.ChangeCulture("id-ID")
     End Sub
 
     '----------------------------------------------------------------- accounting
@@ -353,6 +354,158 @@ Public Class ReportScreenTests
         Screen.Close()
     End Sub
 
+    '----------------------------------------------------------------- receivables and payables
+
+    ''' <summary>
+    ''' Receipts of the period (by payment date): each invoice a receipt pays goes into the work
+    ''' table the report reads, with the payment method, amount and customer; April's receipt stays out.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, "L_Pelunasan_Penjualan_Rekap")>
+    <InlineData(1, "L_Pelunasan_Penjualan_Rekap_Jenis")>
+    <InlineData(2, "L_Pelunasan_Penjualan_Detail")>
+    Public Sub ReceiptReportListsThePeriodsPaymentsPerInvoice(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        ReceiptSetup(Y, SalesSetup(Y))
+        Dim Branch As String = xKodeSO
+        xKodeSO = "R" & Y
+        Try
+            Dim Screen As L_Pelunasan_Penjualan = OpenScreen(Of L_Pelunasan_Penjualan)()
+            Screen.Tgl1.Value = New Date(Y, 3, 1)
+            Screen.Tgl2.Value = New Date(Y, 3, 31)
+            Screen.CmbSO.Text = "GABUNGAN"
+            Screen.CmbJenis.SelectedIndex = Kind
+            Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+            Assert.Equal(ReportName, Rpt.GetType().Name)
+            Assert.Equal("{Laporan_Pelunasan_Penjualan_Rekap.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Laporan_Pelunasan_Penjualan_Rekap.UserID} = '" & UserID & "'", Rpt.RecordSelectionFormula)
+            Dim Lines As DataTable = Rows("select no_pelunasan, no_faktur_jual, cara_bayar, total, customer from laporan_pelunasan_penjualan_rekap where userid = '" & UserID & "' order by no_pelunasan")
+            Assert.Equal(New String() {Y & "P1|" & Y & "F1|TUNAI|150000|PELANGGAN " & Y, Y & "P3|" & Y & "F2|TRANSFER BANK|50000|PELANGGAN " & Y},
+                         Lines.Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R(0), R(1), R(2), CInt(R(3)), R(4))).ToArray())
+            Screen.Close()
+        Finally
+            xKodeSO = Branch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The receipts report wants a branch (the user's is preselected) and waits while service
+    ''' orders taken on the phone for the user's branch are still to be entered.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceiptReportWaitsForTheBranchsPendingServiceOrders()
+        Dim Y As Integer = NewYear()
+        Dim Branch As String = xKodeSO
+        xKodeSO = "R" & Y
+        Try
+            Execute("insert into service_cepat_header (id, no_faktur, kode_so, flag_pakai, tanggal) values (@p0, @p1, @p2, 'T', @p3)", "M" & Y, "SC" & Y, xKodeSO, New Date(Y, 3, 1))
+            Dim Screen As L_Pelunasan_Penjualan = OpenScreen(Of L_Pelunasan_Penjualan)()
+            Screen.CmbJenis.SelectedIndex = 0
+            Assert.Null(Print(Screen.BtnCetak))
+            Assert.Equal(New String() {"Stock owner harus diisi . . ! !"}, Messages.ToArray())
+            Screen.CmbSO.Text = "GABUNGAN"
+            Assert.Null(Print(Screen.BtnCetak))
+            Assert.Equal(New String() {"Masih ada transaksi service yang belum selesai:" & vbNewLine & "- SC" & Y & " (Cepat)" & vbNewLine}, Messages.ToArray())
+            Screen.Close()
+        Finally
+            xKodeSO = Branch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Receivables per invoice: today's open balance of the unpaid invoices, or the balance as
+    ''' it stood on a chosen date (invoices up to then, less the receipts paid up to then).
+    ''' </summary>
+    <Theory>
+    <InlineData(0, False, 0, "F1:50000")>
+    <InlineData(1, True, 25, "F1:50000 F2:50000")>
+    <InlineData(0, True, 11, "F1:200000")>
+    Public Sub ReceivablesListTheOpenBalanceOfEachInvoice(ByVal Kind As Integer, ByVal OnDate As Boolean, ByVal Day As Integer, ByVal Expected As String)
+        Dim Y As Integer = NewYear()
+        Dim Customer As String = SalesSetup(Y)
+        ReceiptSetup(Y, Customer)
+        Dim Screen As L_Daftar_Piutang = OpenScreen(Of L_Daftar_Piutang)()
+        Dialogs(Sub() Screen.TxtKdCust.Text = Customer)
+        Screen.ChkPeriode.Checked = OnDate
+        If OnDate Then Screen.Tgl1.Value = New Date(Y, 3, Day)
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(If(Kind = 0, "L_Daftar_Piutang_Rekap", "L_Daftar_Piutang_Detail"), Rpt.GetType().Name)
+        Assert.Equal(Expected, String.Join(" ", Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().OrderBy(Function(R) R("no_faktur")).Select(Function(R) CStr(R("no_faktur")).Substring(4) & ":" & CInt(R("sisa")))))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>Supplier payments of the period (by payment date) into the work table, or by the payment's own date per supplier.</summary>
+    <Theory>
+    <InlineData(0, "L_Pelunasan_Pembelian_Rekap")>
+    <InlineData(1, "L_Pelunasan_Pembelian_Detail")>
+    <InlineData(2, "L_Pelunasan_Pembelian_Supplier")>
+    Public Sub SupplierPaymentReportListsThePeriodsPayments(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Dim Supplier As String = PurchaseSetup(Y)
+        Dim Screen As L_Pelunasan_Pembelian = OpenScreen(Of L_Pelunasan_Pembelian)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbSupplier.SelectedIndex = Screen.CmbSupplier.FindString(Supplier & " |")
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        If Kind = 2 Then
+            Assert.Equal(Y & "PB1", Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()(0))
+            Assert.Contains("and {Pelunasan_Pembelian_Details.Kode_Supplier} = '" & Supplier & "'", Rpt.RecordSelectionFormula)
+        Else
+            Dim Lines As DataTable = Rows("select no_pelunasan, cara_bayar, total from laporan_pelunasan_pembelian_rekap where userid = '" & UserID & "'")
+            Assert.Equal(New String() {Y & "PB1|TUNAI|200000"}, Lines.Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R(0), R(1), CInt(R(2)))).ToArray())
+        End If
+        Screen.Close()
+    End Sub
+
+    ''' <summary>Payables per purchase invoice: today's open balance, or the balance on a chosen date.</summary>
+    <Theory>
+    <InlineData(0, False, "PI1:100000")>
+    <InlineData(1, True, "PI1:100000 PI2:100000")>
+    Public Sub PayablesListTheOpenBalanceOfEachPurchaseInvoice(ByVal Kind As Integer, ByVal OnDate As Boolean, ByVal Expected As String)
+        Dim Y As Integer = NewYear()
+        Dim Supplier As String = PurchaseSetup(Y)
+        Dim Screen As L_Daftar_Hutang = OpenScreen(Of L_Daftar_Hutang)()
+        Screen.CmbSupplier.SelectedIndex = Screen.CmbSupplier.FindStringExact("PEMASOK " & Y & " | " & Supplier)
+        Screen.ChkPeriode.Checked = OnDate
+        If OnDate Then Screen.Tgl1.Value = New Date(Y, 3, 31)
+        Screen.CmbJenis.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(If(Kind = 0, "L_Daftar_Hutang_Rekap", "L_Daftar_Hutang_Detail"), Rpt.GetType().Name)
+        Assert.Equal(Expected, String.Join(" ", Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().OrderBy(Function(R) R("tanggal")).Select(Function(R) If(CStr(R("no_faktur")).Contains("0305"), "PI1", "PI2") & ":" & CInt(R("sisa")))))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Fund transfers: the receipts moved to another account in the period (by the day they were
+    ''' moved), or the receipts not moved yet (by payment date).
+    ''' </summary>
+    <Theory>
+    <InlineData(0, 1, "L_Jurnal_Pemindahan_Dana_Rpt", "P1")>
+    <InlineData(1, 1, "L_Jurnal_Pemindahan_Dana_Rpt_CB", "P1")>
+    <InlineData(2, 0, "L_Jurnal_Pemindahan_Dana_Rpt_CB", "P3")>
+    Public Sub FundTransferReportListsTheMovedOrStillUnmovedReceipts(ByVal Kind As Integer, ByVal DateKind As Integer, ByVal ReportName As String, ByVal Receipt As String)
+        Dim Y As Integer = NewYear()
+        ReceiptSetup(Y, SalesSetup(Y))
+        Dim Screen As L_Jurnal_Pemindahan_Dana = OpenScreen(Of L_Jurnal_Pemindahan_Dana)()
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbTgl.SelectedIndex = DateKind
+        Screen.CmbSO.SelectedItem = "PST"
+        Screen.CmbJL.SelectedIndex = Kind
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Dim Lines As DataTable = Rows("select no_pelunasan, kode_pindah from laporan_jurnal_pemindahan_dana where userid = '" & UserID & "'")
+        Assert.Equal(New String() {Y & Receipt}, Lines.Rows.Cast(Of DataRow)().Select(Function(R) CStr(R(0))).ToArray())
+        Screen.Close()
+    End Sub
+
     '----------------------------------------------------------------- helpers
 
     Private Shared Function NewYear() As Integer
@@ -410,6 +563,41 @@ Public Class ReportScreenTests
               "CETAK LAPORAN PENJUALAN PER TANGGAL", "CETAK LAPORAN PENJUALAN PER CUSTOMER", "CETAK LAPORAN PENJUALAN REKAP KHUSUS ADMIN",
               "CETAK LAPORAN PENJUALAN DETAIL KHUSUS ADMIN", "CETAK LAPORAN PENJUALAN PER SUPPLIER", "CETAK LAPORAN PENJUALAN PER SUPPLIER DETAIL")
         Return Customer
+    End Function
+
+    ''' <summary>
+    ''' Receipts of customer Customer in year Y as Pelunasan_Penjualan saves them: P1 on 12 March
+    ''' pays 150.000 of F1 in cash (moved to the bank on 14 March), P2 on 3 April pays F3, P3 on
+    ''' 28 March pays F2 by transfer and is not moved yet.
+    ''' </summary>
+    Private Shared Sub ReceiptSetup(ByVal Y As Integer, ByVal Customer As String)
+        For Each P As Object() In New Object()() {New Object() {"P1", New Date(Y, 3, 12), "F1", 200000, 150000, "TUNAI", "KP" & Y},
+                                                  New Object() {"P2", New Date(Y, 4, 3), "F3", 50000, 50000, "TUNAI", "KQ" & Y},
+                                                  New Object() {"P3", New Date(Y, 3, 28), "F2", 50000, 50000, "TRANSFER BANK", ""}}
+            Insert("pelunasan_penjualan", "no_pelunasan", Y & P(0), "tanggal", P(1), "keterangan", "LUNAS", "user_validasi", UserID)
+            Insert("pelunasan_penjualan_details", "no_pelunasan", Y & P(0), "no_faktur_jual", Y & P(2), "tgl_faktur_jual", P(1), "kode_kategori", "UMUM", "kode_customer", Customer, "nama", "PELANGGAN " & Y, "total", P(3), "bayar", P(4))
+            Insert("pelunasan_penjualan_bayar", "no_pelunasan", Y & P(0), "no_bayar", 1, "tanggal", P(1), "cara_bayar", P(5), "total", P(4), "persen_charge", 0, "charge", 0, "kode_stock_owner", "PST",
+                   "kode_pindah", P(6), "tgl_pindah", If(P(6) = "", DBNull.Value, CObj(CDate(P(1)).AddDays(2))), "ka_tujuan", "110200")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Purchases of year Y from supplier SP&lt;Y&gt; (returned) as the purchase screens save them: PI1 on
+    ''' 5 March for 300.000 with 200.000 paid on 20 March (PB1), PI2 on 25 March for 100.000 paid in
+    ''' full on 10 April (PB2).
+    ''' </summary>
+    Private Shared Function PurchaseSetup(ByVal Y As Integer) As String
+        Dim Supplier As String = "SP" & Y
+        Insert("suppliers", "kode_supplier", Supplier, "nama", "PEMASOK " & Y)
+        For Each P As Object() In New Object()() {New Object() {New Date(Y, 3, 5), 300000, "PB1", New Date(Y, 3, 20), 200000},
+                                                  New Object() {New Date(Y, 3, 25), 100000, "PB2", New Date(Y, 4, 10), 100000}}
+            Dim Faktur As String = Format(P(0), "yyMMdd") & "PI" & Y
+            Insert("purchase", "no_faktur", Faktur, "tanggal", P(0), "kode_supplier", Supplier, "gtotal", P(1), "lunas", "T", "tgl_jt", CDate(P(0)).AddDays(30), "no_invoice_supplier", "INV" & Y)
+            Insert("pelunasan_pembelian", "no_pelunasan", Y & P(2), "tanggal", P(3), "keterangan", "BAYAR", "user_validasi", UserID)
+            Insert("pelunasan_pembelian_bayar", "no_pelunasan", Y & P(2), "no_bayar", 1, "tanggal", P(3), "cara_bayar", "TUNAI", "total", P(4))
+            Insert("pelunasan_pembelian_details", "no_pelunasan", Y & P(2), "no_faktur_beli", Faktur, "tgl_faktur_beli", P(0), "kode_supplier", Supplier, "nama", "PEMASOK " & Y, "total", P(1), "bayar", P(4))
+        Next
+        Return Supplier
     End Function
 
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
