@@ -506,6 +506,83 @@ Public Class ReportScreenTests
         Screen.Close()
     End Sub
 
+    '----------------------------------------------------------------- watch service
+
+    ''' <summary>
+    ''' Each service report kind finds the technician's service orders of the period by its own
+    ''' date and state (invoice date, down payment, date collected, not finished, finished and not
+    ''' collected, parts taken from stock ...) and hands them to its report.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, "L_Service_Jam_Rekap", "SJ1 SJ3 SJ4")>
+    <InlineData(1, "L_Service_Jam_Detail", "SJ1 SJ3 SJ4")>
+    <InlineData(2, "L_Service_Jam_Rekap", "SJ1 SJ3 SJ4")>
+    <InlineData(3, "L_Service_Jam_Penerimaan", "SJ1 SJ4")>
+    <InlineData(4, "L_Service_Jam_Report_BlmSls", "SJ3")>
+    <InlineData(5, "L_Service_Jam_Report_SdhSls", "SJ2")>
+    <InlineData(6, "L_Service_Jam_Report", "SJ1")>
+    <InlineData(7, "L_Service_Jam_Pemakaian_Alat", "SJ1 SJ3 SJ4")>
+    <InlineData(9, "L_Service_Jam_Pemakaian_Alat_Stock", "SJ1")>
+    <InlineData(10, "L_Service_Jam_Pemakaian_Alat_Stock_Diskon", "SJ1")>
+    <InlineData(11, "L_Service_Jam_Insentif_Teknisi_Ambil", "SJ4")>
+    Public Sub ServiceReportFindsTheTechniciansOrdersOfItsKind(ByVal Kind As Integer, ByVal ReportName As String, ByVal Orders As String)
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Service_Jam = ServiceScreen(Y, Kind)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Contains(CStr(Rpt.DataSource.Tables(0).Rows(0)(0)).Replace(CStr(Y), ""), Orders.Split(" "c))
+        Assert.Contains("Kode_Teknisi} = 'TK" & Y & "'", Rpt.RecordSelectionFormula)
+        Select Case Kind
+            Case 3, 4, 5, 6 : Assert.Equal(Screen.CmbJenis.Text, Rpt.DataDefinition.ParameterFields("Judul").CurrentValues(0).Value)
+            Case 9, 10 : Assert.Equal(Format(New Date(Y, 3, 1), "yyyy-MM-dd 00:00:00"), Rpt.DataDefinition.ParameterFields("Tanggal1").CurrentValues(0).Value)
+            Case 11 : Assert.Equal(Format(New Date(Y, 3, 31), "yyyy-MM-dd"), Rpt.DataDefinition.ParameterFields("@akhir").CurrentValues(0).Value)
+        End Select
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The technician incentive counts the batteries (type BT) the technician sold and fitted in
+    ''' the period through SP_RPT_Rekap_Jual_Per_Jenis: one line for sales, one for services.
+    ''' </summary>
+    <Fact>
+    Public Sub TechnicianIncentiveCountsTheBatteriesSoldAndFittedInThePeriod()
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Service_Jam = ServiceScreen(Y, 8)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of L_Service_Jam_Insentif_Teknisi)(Rpt)
+        Assert.Equal(New String() {"1|PENJUALAN|TK" & Y & "|2|40000", "2|SERVICE JAM|TK" & Y & "|1|25000"},
+                     Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R("Urut"), R("Keterangan"), R("Kode_Sales"), R("Jumlah"), CInt(R("Total")))).ToArray())
+        Assert.Equal("{RPT_Rekap_Jual_Per_Jenis.UserID} = '" & UserID & "' ", Rpt.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    <Theory>
+    <InlineData(0, "L_Service_Klaim_Rpt_Daftar")>
+    <InlineData(1, "L_Service_Klaim_Rpt_Daftar_Modal")>
+    Public Sub WarrantyClaimReportSelectsThePeriodsClaimsOfTheTechnician(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Insert("teknisi", "kode_stock_owner", "PST", "kode_teknisi", "TK" & Y, "nama", "TEKNISI " & Y)
+        For Each K As Object() In New Object()() {New Object() {"K1", New Date(Y, 3, 9)}, New Object() {"K2", New Date(Y, 4, 9)}}
+            Insert("service_jam_klaim_garansi", "no_klaim_garansi", K(0) & Y, "tanggal", K(1), "kode_stock_owner", "PST", "no_faktur", "SJ1" & Y, "kode_teknisi", "TK" & Y, "kode_customer", "C" & Y)
+            Insert("service_jam_klaim_details", "no_klaim_garansi", K(0) & Y, "no_faktur", "SJ1" & Y, "kode_stock_owner", "PST", "kode_jenis", "JAM")
+        Next
+        Dim Screen As L_Service_Klaim = OpenScreen(Of L_Service_Klaim)()
+        Screen.CmbJenis.SelectedIndex = Kind
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbTeknisi.SelectedItem = "TK" & Y
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.Equal("K1" & Y, Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()(0))
+        Assert.Contains("{Service_Jam_Klaim_Garansi.Tanggal} <= #" & Format(New Date(Y, 3, 31), "yyyy-MM-dd 23:59:59") & "# ", Rpt.RecordSelectionFormula)
+        Assert.Contains("AND {Service_Jam_Klaim_Garansi.Kode_Teknisi} = 'TK" & Y & "' ", Rpt.RecordSelectionFormula)
+        Screen.BtnExit.PerformClick()
+        Assert.True(Screen.IsDisposed)
+    End Sub
+
     '----------------------------------------------------------------- helpers
 
     Private Shared Function NewYear() As Integer
@@ -598,6 +675,35 @@ Public Class ReportScreenTests
             Insert("pelunasan_pembelian_details", "no_pelunasan", Y & P(2), "no_faktur_beli", Faktur, "tgl_faktur_beli", P(0), "kode_supplier", Supplier, "nama", "PEMASOK " & Y, "total", P(1), "bayar", P(4))
         Next
         Return Supplier
+    End Function
+
+    ''' <summary>
+    ''' Service orders of technician TK&lt;Y&gt; in March of year Y, as the service screens save them:
+    ''' SJ1 (general, 5 March, finished the 8th, collected the 10th, a battery fitted with 5.000
+    ''' off), SJ2 (finished, not collected), SJ3 (not finished), SJ4 (battery/strap, paid in full
+    ''' and collected the 7th), SJ0 in April; and two batteries he sold on 11 March. Then L_Service_Jam
+    ''' opened for March, the technician and report kind Kind.
+    ''' </summary>
+    Private Shared Function ServiceScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Service_Jam
+        Dim Teknisi As String = "TK" & Y
+        Insert("teknisi", "kode_stock_owner", "PST", "kode_teknisi", Teknisi, "nama", "TEKNISI " & Y)
+        For Each S As Object() In New Object()() {New Object() {"SJ1", New Date(Y, 3, 5), "3", 50000, 200000, New Date(Y, 3, 8), New Date(Y, 3, 10)},
+                                                  New Object() {"SJ2", New Date(Y, 3, 6), "3", DBNull.Value, 100000, New Date(Y, 3, 9), DBNull.Value},
+                                                  New Object() {"SJ3", New Date(Y, 3, 7), "3", 20000, 100000, DBNull.Value, DBNull.Value},
+                                                  New Object() {"SJ4", New Date(Y, 3, 7), "2", 80000, 80000, New Date(Y, 3, 7), New Date(Y, 3, 7)},
+                                                  New Object() {"SJ0", New Date(Y, 4, 7), "3", 10000, 50000, New Date(Y, 4, 8), New Date(Y, 4, 9)}}
+            Insert("service_jam", "no_faktur", S(0) & Y, "tanggal", S(1), "jenis_service", S(2), "dp", S(3), "grand_total", S(4), "tgl_selesai", S(5), "tgl_ambil", S(6), "kode_stock_owner", "PST", "kode_teknisi", Teknisi, "kode_customer", "C" & Y)
+            Insert("service_jam_details", "no_faktur", S(0) & Y, "kode_stock_owner", "PST", "kode_jenis", "JAM", "biaya_service", S(4), "tgl_selesai", S(5), "tgl_ambil", S(6))
+        Next
+        Insert("service_jam_barang", "no_faktur", "SJ1" & Y, "kode_stock_owner", "PST", "kode_jenis", "BT", "kode_barang", "BAT" & Y, "jumlah", 1, "harga", 30000, "harga_beli", 10000, "diskon_nominal", 5000, "tgl_potong_stock", New Date(Y, 3, 8))
+        Insert("penjualan", "no_faktur", "SJP" & Y, "tanggal", New Date(Y, 3, 11), "kode_customer", "C" & Y, "gtotal", 40000)
+        Insert("penjualan_details", "no_faktur", "SJP" & Y, "kode_stock_owner", "PST", "kode_jenis", "BT", "kode_barang", "BAT" & Y, "jumlah", 2, "harga", 20000, "total", 40000, "kode_teknisi", Teknisi)
+        Dim Screen As L_Service_Jam = OpenScreen(Of L_Service_Jam)()
+        Screen.CmbJenis.SelectedIndex = Kind
+        Screen.Tgl1.Value = New Date(Y, 3, 1)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Screen.CmbTeknisi.SelectedItem = Teknisi
+        Return Screen
     End Function
 
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
