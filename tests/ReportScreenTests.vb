@@ -506,6 +506,49 @@ Public Class ReportScreenTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Stock movement summary of one branch: the opening stock (last month's closing plus what
+    ''' came in before the start day), then each kind of movement of the period with the running
+    ''' stock and value.
+    ''' </summary>
+    <Fact>
+    Public Sub StockMovementSummaryRunsFromTheOpeningStockThroughThePeriodsMovements()
+        Dim Y As Integer = NewYear()
+        StockMovementSetup(Y)
+        Dim Screen As L_Kepala_Rekap = OpenScreen(Of L_Kepala_Rekap)()
+        Screen.CmbSO.SelectedItem = "PST"
+        Screen.CmbValue.SelectedIndex = 0
+        Screen.Tgl1.Value = New Date(Y, 3, 5)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of L_Kepala_Rekap_Rpt)(Rpt)
+        Dim Lines As DataTable = Rpt.DataSource.Tables(0)
+        Assert.Equal("12|3|0|15|750000", Line(Lines.Select("keterangan = 'PEMBELIAN'").Single(), "saldostock", "tambahstock", "kurangstock", "selisihstock", "selisih"))
+        Assert.Equal("12|0|4|11|550000", Line(Lines.Select("keterangan = 'PENJUALAN'").Single(), "saldostock", "tambahstock", "kurangstock", "selisihstock", "selisih"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>The same summary for every branch side by side: opening, purchases, sales and closing stock per branch.</summary>
+    <Fact>
+    Public Sub StockMovementSummaryOfAllBranchesShowsEachBranchInItsColumn()
+        Dim Y As Integer = NewYear()
+        StockMovementSetup(Y)
+        Dim Screen As L_Kepala_Rekap_Gabungan = OpenScreen(Of L_Kepala_Rekap_Gabungan)()
+        Screen.Tgl1.Value = New Date(Y, 3, 5)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of L_Kepala_Rekap_Gabungan_Bawah)(Rpt)
+        Dim Lines As DataTable = Rpt.DataSource.Tables(0)
+        For Each Expected As String In New String() {"Saldo Awal|12|5", "Pembelian|3|1", "Penjualan|4|1", "Saldo Akhir|11|5"}
+            Dim Name As String = Expected.Split("|"c)(0)
+            Assert.Equal(Expected, Name & "|" & Line(Lines.Select("keterangan = '" & Name & "'").Single(), "PST_qty", "CBG_qty"))
+        Next
+        Assert.Equal("{Kepala_Rekap_SO.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Kepala_Rekap_SO.UserID} = '" & UserID & "'", Rpt.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
     '----------------------------------------------------------------- watch service
 
     ''' <summary>
@@ -704,6 +747,32 @@ Public Class ReportScreenTests
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbTeknisi.SelectedItem = Teknisi
         Return Screen
+    End Function
+
+    ''' <summary>
+    ''' Stock of year Y: February's closing stock (PST 10, CBG 5 at 50.000, Proses_Tutup_Saldo_Stock),
+    ''' purchases of 2 on 2 March and 3 on 10 March into PST and 1 into CBG, sales of 4 from PST and
+    ''' 1 from CBG, all at a cost of 50.000.
+    ''' </summary>
+    Private Shared Sub StockMovementSetup(ByVal Y As Integer)
+        Jenis("JAM", "Y")
+        For Each S As Object() In New Object()() {New Object() {"PST", 10}, New Object() {"CBG", 5}}
+            Insert("saldo_stock", "periode", Y & "02", "kode_stock_owner", S(0), "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", S(1), "harga", 50000)
+        Next
+        For Each P As Object() In New Object()() {New Object() {New Date(Y, 3, 2), "PST", 2}, New Object() {New Date(Y, 3, 10), "PST", 3}, New Object() {New Date(Y, 3, 11), "CBG", 1}}
+            Dim Faktur As String = Format(P(0), "yyMMdd") & "PI" & P(1) & Y
+            Insert("purchase", "no_faktur", Faktur, "tanggal", P(0), "kode_supplier", "SP" & Y, "gtotal", P(2) * 50000)
+            Insert("purchase_details", "no_faktur", Faktur, "kode_stock_owner", P(1), "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", P(2), "harga", 50000, "total", P(2) * 50000, "sisa", P(2), "tgl_beli", P(0))
+        Next
+        For Each S As Object() In New Object()() {New Object() {"PST", 4}, New Object() {"CBG", 1}}
+            Insert("penjualan", "no_faktur", "J" & S(0) & Y, "tanggal", New Date(Y, 3, 20), "kode_customer", "C" & Y, "gtotal", S(1) * 90000)
+            Insert("penjualan_details", "no_faktur", "J" & S(0) & Y, "kode_stock_owner", S(0), "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", S(1), "harga", 90000, "harga_beli", 50000, "total", S(1) * 90000)
+        Next
+    End Sub
+
+    ''' <summary>The values of Columns in Row, whole numbers joined by "|".</summary>
+    Private Shared Function Line(ByVal Row As DataRow, ByVal ParamArray Columns() As String) As String
+        Return String.Join("|", Columns.Select(Function(C) CLng(Row(C)).ToString()))
     End Function
 
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
