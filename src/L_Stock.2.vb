@@ -56,7 +56,7 @@ Partial Public Class L_Stock
 
     End Function
 
-    Private Sub CmbMerk_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbMerk_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbMerk.SelectedIndexChanged
 
     End Sub
 

@@ -33,11 +33,11 @@ Partial Public Class L_Stock
     ''' Runs on every activation, not only the first, so focus returns to the report type whenever
     ''' the user switches back to this form.
     ''' </summary>
-    Private Sub Laporan_Stock_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Laporan_Stock_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         CmbJLaporan.Focus()
     End Sub
 
-    Private Sub Laporan_Stock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Laporan_Stock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Pt As Point = New Point
 
         ' The lookup list sits at a fixed position. Its three columns hold item code, supplier
@@ -137,21 +137,21 @@ Partial Public Class L_Stock
         TxtKM.Text = ""
     End Sub
 
-    Private Sub CmbJBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbJBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJBarang.KeyPress
         If e.KeyChar = Chr(13) Then CmbMerk.Focus()
     End Sub
 
-    Private Sub CmbJBarang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbJBarang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbJBarang.SelectedIndexChanged
 
     End Sub
 
-    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtKdBarang.KeyDown
         ' Down arrow moves focus into the list. TxtKdBarang_Leave then returns early because the
         ' list is focused.
         If e.KeyCode = Keys.Down Then LBarang.Focus()
     End Sub
 
-    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdBarang.KeyPress
         If e.KeyChar = Chr(13) Then
             If TxtKdBarang.Text.Trim.Length = 0 Then CmbValue.Focus()
             ' Enter runs the exact-code check straight away. With empty text, focus goes to
@@ -161,7 +161,7 @@ Partial Public Class L_Stock
         End If
     End Sub
 
-    Private Sub TxtKdBarang_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtKdBarang_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtKdBarang.Leave
         Dim SQLKDBRG As String
         ' Empty text skips the database lookup entirely.
         If TxtKdBarang.Text.Trim.Length = 0 Then Exit Sub
@@ -203,7 +203,7 @@ Partial Public Class L_Stock
         CloseConn()
     End Sub
 
-    Private Sub TxtKdBarang_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtKdBarang_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtKdBarang.TextChanged
         Dim SQLKDBRG As String
 
         ' An empty box hides the list without querying.
@@ -215,6 +215,7 @@ Partial Public Class L_Stock
         LBarang.Items.Clear()
         ' The "Gabungan" row is added before the query results, so it always appears first.
         LV = LBarang.Items.Add("Gabungan")
+        LV.SubItems.Add("Gabungan")
         LV.SubItems.Add("Gabungan")
 
         SQLKDBRG = ""
@@ -242,15 +243,15 @@ Partial Public Class L_Stock
         CloseConn()
     End Sub
 
-    Private Sub CmbJLaporan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbJLaporan_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJLaporan.KeyPress
         If Asc(e.KeyChar) = 13 Then CmbSO.Focus()
     End Sub
 
-    Private Sub CmbSO_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbSO_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbSO.KeyPress
         If Asc(e.KeyChar) = 13 Then CmbJBarang.Focus()
     End Sub
 
-    Private Sub CmbMerk_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbMerk_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbMerk.KeyPress
         If Asc(e.KeyChar) = 13 Then TxtKdBarang.Focus()
     End Sub
 

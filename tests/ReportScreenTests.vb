@@ -549,6 +549,89 @@ Public Class ReportScreenTests
         Screen.Close()
     End Sub
 
+    '----------------------------------------------------------------- stock reports
+
+    ''' <summary>
+    ''' The stock reports of one item picked by its code (its supplier and cost code come with it):
+    ''' the stock on the first day (last month's closing plus what moved since the 1st), what came
+    ''' in and went out in the period, the stock on the last day and what was sold.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, "L_Stock_Kartu_Rekap")>
+    <InlineData(2, "L_Stock_Format_1")>
+    <InlineData(3, "L_Stock_Penjualan")>
+    <InlineData(6, "L_Stock_Format_2")>
+    Public Sub StockReportGivesTheItemsStockOnBothDaysAndItsMovements(ByVal Kind As Integer, ByVal ReportName As String)
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Stock = StockScreen(Y, Kind)
+        Screen.CmbSO.SelectedItem = "PST"
+        Screen.TxtKdBarang.Text = "B" & Y
+        Dialogs(Sub() Press(Screen.TxtKdBarang, Keys.Enter))
+        Assert.Equal("SP" & Y & "|KM", Screen.TxtKS.Text & "|" & Screen.TxtKM.Text)
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Dim Item As DataRow = Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("PST|B" & Y & "|12|3|6|9|4|90000", String.Join("|", Item("kode_stock_owner"), Item("kode_barang"), Item("stock_awal"), Item("masuk"), Item("keluar"), Item("stock_akhir"), Item("penjualan"), Item("harga_jual")))
+        Assert.Contains("Periode : " & Format(New Date(Y, 3, 5), "dd MMMM yyyy"), Rpt.SummaryInfo.ReportTitle)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>The stock card line by line: the opening stock, then each document with the running stock.</summary>
+    <Fact>
+    Public Sub StockCardListsEachMovementWithTheRunningStock()
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Stock = StockScreen(Y, 1)
+        Screen.CmbSO.SelectedItem = "PST"
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.IsType(Of L_Stock_Kartu_Details)(Rpt)
+        Assert.Equal(New String() {"SALDO AWAL||0|0|12", "PEMBELIAN|PIB|3|0|15", "PENJUALAN|JB|0|4|11", "ADJUSTMENT STOCK|AB|0|1|10", "TRANSFER STOCK KELUAR|TB|0|1|9"},
+                     Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R("keterangan"), R("no_faktur").ToString().Replace(CStr(Y), "").Replace(Format(New Date(Y, 3, 10), "yyMMdd"), ""), R("masuk"), R("keluar"), R("stock_akhir"))).ToArray())
+        Screen.Close()
+    End Sub
+
+    ''' <summary>Stock per type and brand over all branches, with its value at cost or without it.</summary>
+    <Theory>
+    <InlineData(4, "L_Stock_Jenis_Merk_Modal", "500000")>
+    <InlineData(5, "L_Stock_Jenis_Merk", "")>
+    Public Sub StockPerTypeAndBrandSumsTheBranches(ByVal Kind As Integer, ByVal ReportName As String, ByVal Value As String)
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Stock = StockScreen(Y, Kind)
+        Screen.CmbSO.SelectedIndex = 0
+        Screen.CmbMerk.SelectedItem = "M" & Y
+        Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
+
+        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Dim Merk As DataRow = Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("JAM|M" & Y & "|10|" & Value, String.Join("|", Merk("kode_jenis"), Merk("kode_merk"), Merk("stock_akhir"), Merk("harga_beli")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' An unknown item code is refused and cleared (the report then covers every item), a period
+    ''' that ends before it starts is refused, and a period without stock says so.
+    ''' </summary>
+    <Fact>
+    Public Sub StockReportRefusesAnUnknownItemAndAReversedPeriod()
+        Dim Y As Integer = NewYear()
+        Dim Screen As L_Stock = StockScreen(Y, 0)
+        Screen.CmbSO.SelectedItem = "CBG"
+        Screen.TxtKdBarang.Text = "TIDAKADA" & Y
+        Assert.Equal(New String() {"Kode barang tidak ditemukan . . ! !"}, Dialogs(Sub() Press(Screen.TxtKdBarang, Keys.Enter)).ToArray())
+        Assert.Equal("", Screen.TxtKdBarang.Text)
+        Assert.Equal("CBG|B" & Y & "|0|1|0|1", String.Join("|", Print(Screen.BtnCetak).DataSource.Tables(0).Rows.Cast(Of DataRow)().Single().ItemArray.Where(Function(V, I) New Integer() {0, 4, 11, 12, 13, 14}.Contains(I))))
+
+        Screen.Tgl1.Value = New Date(Y, 4, 1)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Periode I tidak boleh lebih dari periode II . . ! !"}, Messages.ToArray())
+        Screen.Tgl1.Value = New Date(Y - 1, 1, 1)
+        Screen.Tgl2.Value = New Date(Y - 1, 1, 31)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Tidak ada data yang dapat dicetak . . ! !"}, Messages.ToArray())
+        Screen.Close()
+    End Sub
+
     '----------------------------------------------------------------- watch service
 
     ''' <summary>
@@ -774,6 +857,49 @@ Public Class ReportScreenTests
     Private Shared Function Line(ByVal Row As DataRow, ByVal ParamArray Columns() As String) As String
         Return String.Join("|", Columns.Select(Function(C) CLng(Row(C)).ToString()))
     End Function
+
+    ''' <summary>
+    ''' Item B&lt;Y&gt; (type JAM, brand M&lt;Y&gt;, cost 50.000, price 90.000) in PST and CBG and its movements
+    ''' in year Y as the stock screens write them: February's closing stock of 10 in PST, bought 2 on
+    ''' 2 March and 3 on 10 March, sold 4 on 20 March, 1 taken out by adjustment on 22 March, 1 sent
+    ''' to CBG on 25 March and received there on the 26th, 5 sold in April. Then L_Stock opened for
+    ''' 5 to 31 March with report kind Kind.
+    ''' </summary>
+    Private Shared Function StockScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Stock
+        Dim Item As String = "B" & Y
+        Dim Merk As String = "M" & Y
+        Jenis("JAM", "Y")
+        Insert("merk_barang", "kode_jenis", "JAM", "kode_merk", Merk)
+        For Each Branch As String In New String() {"PST", "CBG"}
+            Insert("barang", "kode_stock_owner", Branch, "kode_jenis", "JAM", "kode_merk", Merk, "kode_kategori", "PRIA", "kode_barang", Item, "kode_modal", "KM", "kode_supplier", "SP" & Y,
+                   "nama", "JAM " & Y, "harga_beli", 50000, "harga_jual", 90000, "stock", 0, "aktif", "Y")
+        Next
+        Dim Key As Object() = {"kode_jenis", "JAM", "kode_merk", Merk, "kode_kategori", "PRIA", "kode_barang", Item, "kode_modal", "KM", "kode_supplier", "SP" & Y}
+        Insert("saldo_stock", Key.Concat(New Object() {"periode", Y & "02", "kode_stock_owner", "PST", "jumlah", 10, "harga", 50000}).ToArray())
+        For Each P As Object() In New Object()() {New Object() {New Date(Y, 3, 2), 2}, New Object() {New Date(Y, 3, 10), 3}}
+            Dim Faktur As String = Format(P(0), "yyMMdd") & "PIB" & Y
+            Insert("purchase", "no_faktur", Faktur, "tanggal", P(0), "kode_supplier", "SP" & Y)
+            Insert("purchase_details", Key.Concat(New Object() {"no_faktur", Faktur, "kode_stock_owner", "PST", "jumlah", P(1), "harga", 50000}).ToArray())
+        Next
+        For Each S As Object() In New Object()() {New Object() {"JB" & Y, New Date(Y, 3, 20), 4}, New Object() {"JC" & Y, New Date(Y, 4, 20), 5}}
+            Insert("penjualan", "no_faktur", S(0), "tanggal", S(1), "kode_customer", "C" & Y)
+            Insert("penjualan_details", Key.Concat(New Object() {"no_faktur", S(0), "kode_stock_owner", "PST", "jumlah", S(2), "harga", 90000, "harga_beli", 50000}).ToArray())
+        Next
+        Insert("adjustment", "kode_adjustment", "AB" & Y, "tanggal", New Date(Y, 3, 22))
+        Insert("adjustment_details", Key.Concat(New Object() {"kode_adjustment", "AB" & Y, "kode_stock_owner", "PST", "jumlah", 1, "pembeda", "O"}).ToArray())
+        Insert("transfer_stock", "no_faktur", "TB" & Y, "tanggal", New Date(Y, 3, 25), "gudang_asal", "PST", "gudang_tujuan", "CBG", "on_transit", "T", "tgl_terima", New Date(Y, 3, 26))
+        Insert("transfer_stock_details", Key.Concat(New Object() {"no_faktur", "TB" & Y, "gudang_asal", "PST", "gudang_tujuan", "CBG", "kode_stock_owner", "PST", "jumlah", 1, "terima", "Y"}).ToArray())
+        Dim Screen As L_Stock = OpenScreen(Of L_Stock)()
+        Screen.CmbJLaporan.SelectedIndex = Kind
+        Screen.Tgl1.Value = New Date(Y, 3, 5)
+        Screen.Tgl2.Value = New Date(Y, 3, 31)
+        Return Screen
+    End Function
+
+    ''' <summary>Presses Key on Target as the user does (its KeyPress handlers run).</summary>
+    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Keys)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {New KeyPressEventArgs(ChrW(Key))})
+    End Sub
 
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
     Private Shared Function SalesScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Penjualan
