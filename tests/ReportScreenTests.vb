@@ -21,6 +21,27 @@ Public Class ReportScreenTests
         My.Application.ChangeCulture("id-ID")
     End Sub
 
+    ''' <summary>Each report screen opens from the Laporan menu as the user picks it, as a window of the menu.</summary>
+    <Fact>
+    Public Sub EveryReportScreenOpensFromTheReportMenu()
+        Dim Menu As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
+        Dim Laporan As ToolStripMenuItem = Menu.Controls.OfType(Of MenuStrip)().Single().Items.OfType(Of ToolStripMenuItem)().Single(Function(I) I.Text = "Laporan")
+        For Each Screen As String In New String() {"Buku Besar|Buku_Besar", "Laba Rugi|Laba_Rugi", "Neraca|Neraca", "Laporan Stock|L_Stock", "Laporan Kepala Rekap|L_Kepala_Rekap",
+                                                   "Laporan Kepala Rekap Gabungan|L_Kepala_Rekap_Gabungan", "Laporan Adjustment Stock|L_Adjustment", "Laporan Transfer Stock|L_Transfer_Stock",
+                                                   "Laporan Penjualan|L_Penjualan", "Laporan Retur Penjualan|L_Retur_Penjualan", "Laporan Pelunasan Penjualan|L_Pelunasan_Penjualan",
+                                                   "Laporan Daftar Piutang|L_Daftar_Piutang", "Laporan Pelunasan Pembelian|L_Pelunasan_Pembelian", "Laporan Daftar Hutang|L_Daftar_Hutang",
+                                                   "Laporan Jurnal Pemindahan Dana|L_Jurnal_Pemindahan_Dana", "Laporan Service Jam|L_Service_Jam", "Laporan Klaim Garansi|L_Service_Klaim"}
+            Dim Caption As String = Screen.Split("|"c)(0)
+            Dialogs(Sub() Laporan.PerformClick())
+            Dim Item As ToolStripItem = Laporan.DropDownItems.Cast(Of ToolStripItem)().Single(Function(I) I.Text = Caption)
+            Assert.Empty(Dialogs(Sub() Item.PerformClick()))
+            Dim Opened As Form = Menu.MdiChildren.Last()
+            Assert.Equal(Screen.Split("|"c)(1), Opened.GetType().Name)
+            Assert.True(Opened.Visible)
+            Opened.Close()
+        Next
+    End Sub
+
     '----------------------------------------------------------------- accounting
 
     <Fact>
@@ -74,7 +95,7 @@ Public Class ReportScreenTests
         Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
         Screen.TabControl1.SelectedTab = Screen.BtnBiaya.Parent
         Screen.CmbBiaya.SelectedIndex = Screen.CmbBiaya.FindString(Code & " |")
-        IO.File.AppendAllText("/tmp/rp/msgs.txt", "BIAYA: " & Screen.CmbBiaya.SelectedIndex & " " & String.Join(" / ", Dialogs(Sub() Screen.BtnBiaya.PerformClick())) & vbLf)
+        Assert.Empty(Dialogs(Sub() Screen.BtnBiaya.PerformClick()))
 
         Assert.Equal(1, Scalar("select count(*) from lr_biaya where kode_account = '" & Code & "'"))
         Assert.Contains(Code, Screen.LvBiaya.Items.Cast(Of ListViewItem)().Select(Function(I) I.Text))
@@ -972,20 +993,11 @@ Public Class ReportScreenTests
     ''' Clicks Button as a user does and returns the report the viewer window then shows (Nothing
     ''' when none opens); Messages gets the message boxes it showed.
     ''' </summary>
-    Private Function Print(ByVal Button As Button, Optional ByVal Answers As DialogResult() = Nothing) As ReportDocument
+    Private Function Print(ByVal Button As Button) As ReportDocument
         For Each Open As Form In ViewerForms()
             Open.Close()
         Next
-        Dim Failure As Exception = Nothing
-        Messages = Dialogs(Sub()
-                               Try
-                                   Button.PerformClick()
-                               Catch ex As Exception
-                                   Failure = ex
-                               End Try
-                           End Sub, Answers)
-        IO.File.AppendAllText("/tmp/rp/msgs.txt", "PRINT: " & String.Join(" / ", Messages) & vbLf)
-        If Failure IsNot Nothing Then IO.File.AppendAllText("/tmp/rp/msgs.txt", Failure.ToString() & vbLf) : Throw New Exception(String.Join(" / ", Messages), Failure)
+        Messages = Dialogs(Sub() Button.PerformClick())
         Dim Viewer As Form = ViewerForms().FirstOrDefault()
         If Viewer Is Nothing Then Return Nothing
         Return Viewer.Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer)().Single().ReportSource
