@@ -997,7 +997,15 @@ Public Class ReportScreenTests
         For Each Open As Form In ViewerForms()
             Open.Close()
         Next
-        Messages = Dialogs(Sub() Button.PerformClick())
+        Dim Failure As Exception = Nothing
+        Messages = Dialogs(Sub()
+                               Try
+                                   Button.PerformClick()
+                               Catch ex As Exception
+                                   Failure = ex
+                               End Try
+                           End Sub)
+        If Failure IsNot Nothing Then Throw New InvalidOperationException(String.Join(" / ", Messages), Failure)
         Dim Viewer As Form = ViewerForms().FirstOrDefault()
         If Viewer Is Nothing Then Return Nothing
         Return Viewer.Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer)().Single().ReportSource
