@@ -42,6 +42,28 @@ Public Class ReportScreenTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Each report screen refuses an incomplete or reversed choice with its own warning, opens
+    ''' no report, and (for a reversed period) puts both dates back on today.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportScreensRefuseAnIncompleteOrReversedChoice()
+        Refused(Of Buku_Besar)(Sub(S) S.TxtKodeAcc.Text = "", Function(S) S.BtnCetak, "Kode account harus diisi . . ! !")
+        Refused(Of Laba_Rugi)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II!", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Kepala_Rekap)(Sub(S) S.CmbSO.SelectedIndex = 0, Function(S) S.BtnCetak, "Parameter harus diisi . . ! !")
+        Refused(Of L_Kepala_Rekap_Gabungan)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !")
+        Refused(Of L_Adjustment)(Sub(S) S.CmbJenis.SelectedIndex = -1, Function(S) S.BtnCetak, "Jenis laporan harus diisi . . ! !")
+        Dim Y As Integer = NewYear()
+        Insert("customers", "kode_kategori", "UMUM", "kode_customer", "C" & Y, "nama", "TANPA RETUR " & Y)
+        Refused(Of L_Retur_Penjualan)(Sub(S) S.CmbCustomer.SelectedIndex = S.CmbCustomer.FindString("TANPA RETUR " & Y), Function(S) S.BtnCetak, "Tidak ada data yang dapat dicetak . . ! !")
+        Refused(Of L_Daftar_Piutang)(Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Kode customer harus diisi . . ! !")
+        Refused(Of L_Pelunasan_Pembelian)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Daftar_Hutang)(Sub(S) S.CmbSupplier.SelectedIndex = -1, Function(S) S.BtnCetak, "Supplier harus diisi . . ! !")
+        Refused(Of L_Jurnal_Pemindahan_Dana)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Service_Jam)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl2.Value = Now.Date)
+        Refused(Of L_Service_Klaim)(Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Customer harus diisi . . ! !")
+    End Sub
+
     '----------------------------------------------------------------- accounting
 
     <Fact>
@@ -981,6 +1003,19 @@ Public Class ReportScreenTests
     Private Shared Function Amount(ByVal Lines As DataTable, ByVal Key As String, ByVal Text As String, ByVal Value As String) As Decimal
         Return CDec(Lines.Rows.Cast(Of DataRow)().Single(Function(R) R(Key).ToString() = Text)(Value))
     End Function
+
+    ''' <summary>
+    ''' Opens screen T, makes the mistake Mistake, clicks the button Button picks and checks that
+    ''' only Warning was shown, no report opened and (given) that Reset holds afterwards.
+    ''' </summary>
+    Private Sub Refused(Of T As {Form, New})(ByVal Mistake As Action(Of T), ByVal Button As Func(Of T, Button), ByVal Warning As String, Optional ByVal Reset As Func(Of T, Boolean) = Nothing)
+        Dim Screen As T = OpenScreen(Of T)()
+        Dialogs(Sub() Mistake(Screen))
+        Assert.Null(Print(Button(Screen)))
+        Assert.Equal(New String() {Warning}, Messages.ToArray())
+        If Reset IsNot Nothing Then Assert.True(Reset(Screen))
+        Screen.Close()
+    End Sub
 
     ''' <summary>Focuses the row of List showing Text and double-clicks it, answering the question with Answer.</summary>
     Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Text As String, Optional ByVal Answer As DialogResult = DialogResult.Yes)
