@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnCBandingS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCBandingS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCBandingS.Click
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Tgl1.Value = Now.Date
@@ -118,7 +118,7 @@ Partial Public Class Opname
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_merk")) & "','" & SqlText(.Rows(i).Item("kode_kategori")) & "','"
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_barang")) & "','" & SqlText(.Rows(i).Item("kode_modal")) & "','"
                                 SQL = SQL & SqlText(.Rows(i).Item("kode_supplier")) & "','" & IsiJumlah & "','"
-                                SQL = SQL & xSplit(0).Trim & "','" & .Rows(i).Item("harga_beli") & "','" & UserID & "')"
+                                SQL = SQL & xSplit(0).Trim & "','" & SqlText(.Rows(i).Item("harga_beli")) & "','" & UserID & "')"
                                 Execute(SQL, False)
                             End If
                         End If
@@ -156,9 +156,5 @@ Partial Public Class Opname
         End Using
         CloseConn()
     End Sub
-
-    Private Function SqlText(ByVal Nilai As Object) As String
-        Return Replace(Convert.ToString(Nilai), "'", "''")
-    End Function
 
 End Class
