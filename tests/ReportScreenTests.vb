@@ -8,6 +8,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' rows it computed for the chosen period to the report viewer.
 ''' </summary>
 Public Class ReportScreenTests
+    Implements IDisposable
 
     ''' <summary>The year the last test took; each test works in a year of its own, far from the dates other tests write.</summary>
     Private Shared LastYear As Integer = 2100 + CInt((DateTime.Now.Ticks \ TimeSpan.TicksPerSecond) Mod 200) * 35
@@ -18,27 +19,12 @@ Public Class ReportScreenTests
     ''' <summary>Logs in once (the program's globals and the test database are then set).</summary>
     Public Sub New()
         If String.IsNullOrEmpty(UserName) Then Login()
-        My.Application.ChangeCulture("id-ID")
     End Sub
 
-    ''' <summary>Each report screen opens from the Laporan menu as the user picks it, as a window of the menu.</summary>
-    <Fact>
-    Public Sub EveryReportScreenOpensFromTheReportMenu()
-        Dim Menu As Form = IxsaDex.My.MyProject.Forms.Dynamic_Menu
-        Dim Laporan As ToolStripMenuItem = Menu.Controls.OfType(Of MenuStrip)().Single().Items.OfType(Of ToolStripMenuItem)().Single(Function(I) I.Text = "Laporan")
-        For Each Screen As String In New String() {"Buku Besar|Buku_Besar", "Laba Rugi|Laba_Rugi", "Neraca|Neraca", "Laporan Stock|L_Stock", "Laporan Kepala Rekap|L_Kepala_Rekap",
-                                                   "Laporan Kepala Rekap Gabungan|L_Kepala_Rekap_Gabungan", "Laporan Adjustment Stock|L_Adjustment", "Laporan Transfer Stock|L_Transfer_Stock",
-                                                   "Laporan Penjualan|L_Penjualan", "Laporan Retur Penjualan|L_Retur_Penjualan", "Laporan Pelunasan Penjualan|L_Pelunasan_Penjualan",
-                                                   "Laporan Daftar Piutang|L_Daftar_Piutang", "Laporan Pelunasan Pembelian|L_Pelunasan_Pembelian", "Laporan Daftar Hutang|L_Daftar_Hutang",
-                                                   "Laporan Jurnal Pemindahan Dana|L_Jurnal_Pemindahan_Dana", "Laporan Service Jam|L_Service_Jam", "Laporan Klaim Garansi|L_Service_Klaim"}
-            Dim Caption As String = Screen.Split("|"c)(0)
-            Dialogs(Sub() Laporan.PerformClick())
-            Dim Item As ToolStripItem = Laporan.DropDownItems.Cast(Of ToolStripItem)().Single(Function(I) I.Text = Caption)
-            Assert.Empty(Dialogs(Sub() Item.PerformClick()))
-            Dim Opened As Form = Menu.MdiChildren.Last()
-            Assert.Equal(Screen.Split("|"c)(1), Opened.GetType().Name)
-            Assert.True(Opened.Visible)
-            Opened.Close()
+    ''' <summary>Closes the report viewer a test left open, so the next test starts without it.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each Open As Form In ViewerForms()
+            Open.Close()
         Next
     End Sub
 
@@ -48,20 +34,20 @@ Public Class ReportScreenTests
     ''' </summary>
     <Fact>
     Public Sub ReportScreensRefuseAnIncompleteOrReversedChoice()
-        Refused(Of Buku_Besar)(Sub(S) S.TxtKodeAcc.Text = "", Function(S) S.BtnCetak, "Kode account harus diisi . . ! !")
-        Refused(Of Laba_Rugi)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II!", Function(S) S.Tgl1.Value = Now.Date)
-        Refused(Of L_Kepala_Rekap)(Sub(S) S.CmbSO.SelectedIndex = 0, Function(S) S.BtnCetak, "Parameter harus diisi . . ! !")
-        Refused(Of L_Kepala_Rekap_Gabungan)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !")
-        Refused(Of L_Adjustment)(Sub(S) S.CmbJenis.SelectedIndex = -1, Function(S) S.BtnCetak, "Jenis laporan harus diisi . . ! !")
+        Refused(Of Buku_Besar)("Buku Besar", Sub(S) S.TxtKodeAcc.Text = "", Function(S) S.BtnCetak, "Kode account harus diisi . . ! !")
+        Refused(Of Laba_Rugi)("Laba Rugi", Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II!", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Kepala_Rekap)("Laporan Kepala Rekap", Sub(S) S.CmbSO.SelectedIndex = 0, Function(S) S.BtnCetak, "Parameter harus diisi . . ! !")
+        Refused(Of L_Kepala_Rekap_Gabungan)("Laporan Kepala Rekap Gabungan", Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !")
+        Refused(Of L_Adjustment)("Laporan Adjustment Stock", Sub(S) S.CmbJenis.SelectedIndex = -1, Function(S) S.BtnCetak, "Jenis laporan harus diisi . . ! !")
         Dim Y As Integer = NewYear()
         Insert("customers", "kode_kategori", "UMUM", "kode_customer", "C" & Y, "nama", "TANPA RETUR " & Y)
-        Refused(Of L_Retur_Penjualan)(Sub(S) S.CmbCustomer.SelectedIndex = S.CmbCustomer.FindString("TANPA RETUR " & Y), Function(S) S.BtnCetak, "Tidak ada data yang dapat dicetak . . ! !")
-        Refused(Of L_Daftar_Piutang)(Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Kode customer harus diisi . . ! !")
-        Refused(Of L_Pelunasan_Pembelian)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl1.Value = Now.Date)
-        Refused(Of L_Daftar_Hutang)(Sub(S) S.CmbSupplier.SelectedIndex = -1, Function(S) S.BtnCetak, "Supplier harus diisi . . ! !")
-        Refused(Of L_Jurnal_Pemindahan_Dana)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !", Function(S) S.Tgl1.Value = Now.Date)
-        Refused(Of L_Service_Jam)(Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl2.Value = Now.Date)
-        Refused(Of L_Service_Klaim)(Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Customer harus diisi . . ! !")
+        Refused(Of L_Retur_Penjualan)("Laporan Retur Penjualan", Sub(S) S.CmbCustomer.SelectedIndex = S.CmbCustomer.FindString("TANPA RETUR " & Y), Function(S) S.BtnCetak, "Tidak ada data yang dapat dicetak . . ! !")
+        Refused(Of L_Daftar_Piutang)("Laporan Daftar Piutang", Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Kode customer harus diisi . . ! !")
+        Refused(Of L_Pelunasan_Pembelian)("Laporan Pelunasan Pembelian", Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Daftar_Hutang)("Laporan Daftar Hutang", Sub(S) S.CmbSupplier.SelectedIndex = -1, Function(S) S.BtnCetak, "Supplier harus diisi . . ! !")
+        Refused(Of L_Jurnal_Pemindahan_Dana)("Laporan Jurnal Pemindahan Dana", Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode pertama tidak boleh lebih dari periode kedua . . ! !", Function(S) S.Tgl1.Value = Now.Date)
+        Refused(Of L_Service_Jam)("Laporan Service Jam", Sub(S) S.Tgl1.Value = S.Tgl2.Value.AddDays(1), Function(S) S.BtnCetak, "Periode I tidak boleh lebih dari periode II . . ! !", Function(S) S.Tgl2.Value = Now.Date)
+        Refused(Of L_Service_Klaim)("Laporan Klaim Garansi", Sub(S) S.TxtKdCust.Text = "", Function(S) S.BtnCetak, "Customer harus diisi . . ! !")
     End Sub
 
     '----------------------------------------------------------------- accounting
@@ -70,7 +56,7 @@ Public Class ReportScreenTests
     Public Sub ProfitAndLossDetailShowsEachAccountAndTheTotalsOfThePeriod()
         Dim Y As Integer = NewYear()
         ProfitAndLossSetup(Y)
-        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Dim Screen As Laba_Rugi = FromMenu(Of Laba_Rugi)("Laporan", "Laba Rugi")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.RBDetail.Checked = True
@@ -93,7 +79,7 @@ Public Class ReportScreenTests
     Public Sub ProfitAndLossSummaryGroupsTheAccountsUnderTheirGroupAccount()
         Dim Y As Integer = NewYear()
         ProfitAndLossSetup(Y)
-        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Dim Screen As Laba_Rugi = FromMenu(Of Laba_Rugi)("Laporan", "Laba Rugi")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.RBRekap.Checked = True
@@ -114,7 +100,7 @@ Public Class ReportScreenTests
     Public Sub ProfitAndLossSectionsTakeAnAccountOnceAndGiveItBack()
         Dim Code As String = "69" & DateTime.Now.ToString("ssfff").Substring(1)
         Account(Code, "BIAYA UJI " & Code, "D")
-        Dim Screen As Laba_Rugi = OpenScreen(Of Laba_Rugi)()
+        Dim Screen As Laba_Rugi = FromMenu(Of Laba_Rugi)("Laporan", "Laba Rugi")
         Screen.TabControl1.SelectedTab = Screen.BtnBiaya.Parent
         Screen.CmbBiaya.SelectedIndex = Screen.CmbBiaya.FindString(Code & " |")
         Assert.Empty(Dialogs(Sub() Screen.BtnBiaya.PerformClick()))
@@ -151,7 +137,7 @@ Public Class ReportScreenTests
         Jurnal(Y & "HP", New Date(Y, 3, 10), "510100", 600000, 0, "110400", 0, 600000)
         Jurnal(Y & "PL", New Date(Y, 4, 2), "110100", 7, 0, "410100", 0, 7)
 
-        Dim Screen As Neraca = OpenScreen(Of Neraca)()
+        Dim Screen As Neraca = FromMenu(Of Neraca)("Laporan", "Neraca")
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Assert.Equal(New Date(Y, 1, 1), Screen.Tgl1.Value)
         Screen.RBDetail.Checked = True
@@ -174,7 +160,7 @@ Public Class ReportScreenTests
     Public Sub BalanceSheetSectionsTakeAnAccountOnceAndGiveItBack()
         Dim Code As String = "19" & DateTime.Now.ToString("ssfff").Substring(1)
         Account(Code, "KAS UJI " & Code, "D")
-        Dim Screen As Neraca = OpenScreen(Of Neraca)()
+        Dim Screen As Neraca = FromMenu(Of Neraca)("Laporan", "Neraca")
         Screen.CmbAL.SelectedIndex = Screen.CmbAL.FindString(Code & " |")
         Dialogs(Sub() Screen.BtnAL.PerformClick())
 
@@ -204,7 +190,7 @@ Public Class ReportScreenTests
         Jurnal(Y & "B", New Date(Y, 3, 20), "110100", 250000, 0, "410100", 0, 250000)
         Jurnal(Y & "C", New Date(Y, 3, 25), "610100", 30000, 0, "110100", 0, 30000)
         Jurnal(Y & "D", New Date(Y, 4, 2), "110100", 7, 0, "410100", 0, 7)
-        Dim Screen As Buku_Besar = OpenScreen(Of Buku_Besar)()
+        Dim Screen As Buku_Besar = FromMenu(Of Buku_Besar)("Laporan", "Buku Besar")
         Screen.Tgl1.Value = New Date(Y, 3, 15)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.TxtKodeAcc.Text = "110100"
@@ -315,7 +301,7 @@ Public Class ReportScreenTests
             Insert("retur_penjualan_details", "no_retur_jual", R(0), "kode_stock_owner", "PST", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", 1, "harga", 50000, "total", 50000)
         Next
         Grant("CETAK LAPORAN RETUR PENJUALAN REKAP KHUSUS ADMIN", "CETAK LAPORAN RETUR PENJUALAN DETAIL KHUSUS ADMIN")
-        Dim Screen As L_Retur_Penjualan = OpenScreen(Of L_Retur_Penjualan)()
+        Dim Screen As L_Retur_Penjualan = FromMenu(Of L_Retur_Penjualan)("Laporan", "Laporan Retur Penjualan")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbCustomer.SelectedIndex = Screen.CmbCustomer.FindStringExact("PELANGGAN " & Y & " | " & Customer)
@@ -331,25 +317,24 @@ Public Class ReportScreenTests
 
     '----------------------------------------------------------------- stock documents
 
-    <Theory>
-    <InlineData(0, "L_Adjustment_Rekap")>
-    <InlineData(1, "L_Adjustment_Detail")>
-    Public Sub AdjustmentReportSelectsThePeriodsAdjustmentsOfTheBranch(ByVal Kind As Integer, ByVal ReportName As String)
+    ''' <summary>Adjustments of the period in one branch, summed per adjustment (the detail layout is ReportTests').</summary>
+    <Fact>
+    Public Sub AdjustmentSummarySelectsThePeriodsAdjustmentsOfTheBranch()
         Dim Y As Integer = NewYear()
         Jenis("JAM", "Y")
         For Each A As Object() In New Object()() {New Object() {Y & "A1", New Date(Y, 3, 15)}, New Object() {Y & "A2", New Date(Y, 4, 15)}}
             Insert("adjustment", "kode_adjustment", A(0), "tanggal", A(1), "keterangan", "OPNAME", "userid", UserID)
             Insert("adjustment_details", "kode_adjustment", A(0), "kode_stock_owner", "CBG", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", -1, "harga_beli", 60000, "total", -60000)
         Next
-        Dim Screen As L_Adjustment = OpenScreen(Of L_Adjustment)()
+        Dim Screen As L_Adjustment = FromMenu(Of L_Adjustment)("Laporan", "Laporan Adjustment Stock")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbSO.SelectedItem = "CBG"
         Screen.CmbValue.SelectedIndex = 1
-        Screen.CmbJenis.SelectedIndex = Kind
+        Screen.CmbJenis.SelectedIndex = 0
         Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
 
-        Assert.Equal(ReportName, Rpt.GetType().Name)
+        Assert.IsType(Of L_Adjustment_Rekap)(Rpt)
         Assert.Equal(Y & "A1", Rpt.DataSource.Tables(0).Rows(0)(0))
         Assert.Equal("{Adjustment.Tanggal} >= #" & Format(New Date(Y, 3, 1), "yyyy-MM-dd 00:00:00") & "# and {Adjustment.Tanggal} <= #" & Format(New Date(Y, 3, 31), "yyyy-MM-dd 23:59:59") & "# AND {Adjustment_Details.Kode_Stock_Owner} = 'CBG' AND {Jenis_Barang.Flag_Value} = 'Y' ", Rpt.RecordSelectionFormula)
         Screen.Close()
@@ -369,7 +354,7 @@ Public Class ReportScreenTests
             Insert("transfer_stock", "no_faktur", T(0), "tanggal", T(1), "gudang_asal", "PST", "gudang_transit", "TRANSIT", "gudang_tujuan", "CBG", "on_transit", "T", "tgl_terima", T(2))
             Insert("transfer_stock_details", "no_faktur", T(0), "gudang_asal", "PST", "gudang_transit", "TRANSIT", "gudang_tujuan", "CBG", "kode_stock_owner", "PST", "kode_jenis", "JAM", "kode_barang", "B" & Y, "jumlah", 1, "terima", "Y")
         Next
-        Dim Screen As L_Transfer_Stock = OpenScreen(Of L_Transfer_Stock)()
+        Dim Screen As L_Transfer_Stock = FromMenu(Of L_Transfer_Stock)("Laporan", "Laporan Transfer Stock")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbTgl.SelectedIndex = DateKind
@@ -386,7 +371,7 @@ Public Class ReportScreenTests
 
     <Fact>
     Public Sub TransferReportNeedsTheBranchTheTransfersLeftOrReached()
-        Dim Screen As L_Transfer_Stock = OpenScreen(Of L_Transfer_Stock)()
+        Dim Screen As L_Transfer_Stock = FromMenu(Of L_Transfer_Stock)("Laporan", "Laporan Transfer Stock")
         Screen.CmbJenis.SelectedIndex = 0
         Screen.CmbTgl.SelectedIndex = 0
         Assert.Null(Print(Screen.BtnCetak))
@@ -413,7 +398,7 @@ Public Class ReportScreenTests
         Dim Branch As String = xKodeSO
         xKodeSO = "R" & Y
         Try
-            Dim Screen As L_Pelunasan_Penjualan = OpenScreen(Of L_Pelunasan_Penjualan)()
+            Dim Screen As L_Pelunasan_Penjualan = FromMenu(Of L_Pelunasan_Penjualan)("Laporan", "Laporan Pelunasan Penjualan")
             Screen.Tgl1.Value = New Date(Y, 3, 1)
             Screen.Tgl2.Value = New Date(Y, 3, 31)
             Screen.CmbSO.Text = "GABUNGAN"
@@ -442,7 +427,7 @@ Public Class ReportScreenTests
         xKodeSO = "R" & Y
         Try
             Execute("insert into service_cepat_header (id, no_faktur, kode_so, flag_pakai, tanggal) values (@p0, @p1, @p2, 'T', @p3)", "M" & Y, "SC" & Y, xKodeSO, New Date(Y, 3, 1))
-            Dim Screen As L_Pelunasan_Penjualan = OpenScreen(Of L_Pelunasan_Penjualan)()
+            Dim Screen As L_Pelunasan_Penjualan = FromMenu(Of L_Pelunasan_Penjualan)("Laporan", "Laporan Pelunasan Penjualan")
             Screen.CmbJenis.SelectedIndex = 0
             Assert.Null(Print(Screen.BtnCetak))
             Assert.Equal(New String() {"Stock owner harus diisi . . ! !"}, Messages.ToArray())
@@ -467,7 +452,7 @@ Public Class ReportScreenTests
         Dim Y As Integer = NewYear()
         Dim Customer As String = SalesSetup(Y)
         ReceiptSetup(Y, Customer)
-        Dim Screen As L_Daftar_Piutang = OpenScreen(Of L_Daftar_Piutang)()
+        Dim Screen As L_Daftar_Piutang = FromMenu(Of L_Daftar_Piutang)("Laporan", "Laporan Daftar Piutang")
         Dialogs(Sub() Screen.TxtKdCust.Text = Customer)
         Screen.ChkPeriode.Checked = OnDate
         If OnDate Then Screen.Tgl1.Value = New Date(Y, 3, Day)
@@ -487,7 +472,7 @@ Public Class ReportScreenTests
     Public Sub SupplierPaymentReportListsThePeriodsPayments(ByVal Kind As Integer, ByVal ReportName As String)
         Dim Y As Integer = NewYear()
         Dim Supplier As String = PurchaseSetup(Y)
-        Dim Screen As L_Pelunasan_Pembelian = OpenScreen(Of L_Pelunasan_Pembelian)()
+        Dim Screen As L_Pelunasan_Pembelian = FromMenu(Of L_Pelunasan_Pembelian)("Laporan", "Laporan Pelunasan Pembelian")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbSupplier.SelectedIndex = Screen.CmbSupplier.FindString(Supplier & " |")
@@ -512,7 +497,7 @@ Public Class ReportScreenTests
     Public Sub PayablesListTheOpenBalanceOfEachPurchaseInvoice(ByVal Kind As Integer, ByVal OnDate As Boolean, ByVal Expected As String)
         Dim Y As Integer = NewYear()
         Dim Supplier As String = PurchaseSetup(Y)
-        Dim Screen As L_Daftar_Hutang = OpenScreen(Of L_Daftar_Hutang)()
+        Dim Screen As L_Daftar_Hutang = FromMenu(Of L_Daftar_Hutang)("Laporan", "Laporan Daftar Hutang")
         Screen.CmbSupplier.SelectedIndex = Screen.CmbSupplier.FindStringExact("PEMASOK " & Y & " | " & Supplier)
         Screen.ChkPeriode.Checked = OnDate
         If OnDate Then Screen.Tgl1.Value = New Date(Y, 3, 31)
@@ -535,7 +520,7 @@ Public Class ReportScreenTests
     Public Sub FundTransferReportListsTheMovedOrStillUnmovedReceipts(ByVal Kind As Integer, ByVal DateKind As Integer, ByVal ReportName As String, ByVal Receipt As String)
         Dim Y As Integer = NewYear()
         ReceiptSetup(Y, SalesSetup(Y))
-        Dim Screen As L_Jurnal_Pemindahan_Dana = OpenScreen(Of L_Jurnal_Pemindahan_Dana)()
+        Dim Screen As L_Jurnal_Pemindahan_Dana = FromMenu(Of L_Jurnal_Pemindahan_Dana)("Laporan", "Laporan Jurnal Pemindahan Dana")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbTgl.SelectedIndex = DateKind
@@ -558,7 +543,7 @@ Public Class ReportScreenTests
     Public Sub StockMovementSummaryRunsFromTheOpeningStockThroughThePeriodsMovements()
         Dim Y As Integer = NewYear()
         StockMovementSetup(Y)
-        Dim Screen As L_Kepala_Rekap = OpenScreen(Of L_Kepala_Rekap)()
+        Dim Screen As L_Kepala_Rekap = FromMenu(Of L_Kepala_Rekap)("Laporan", "Laporan Kepala Rekap")
         Screen.CmbSO.SelectedItem = "PST"
         Screen.CmbValue.SelectedIndex = 0
         Screen.Tgl1.Value = New Date(Y, 3, 5)
@@ -577,7 +562,7 @@ Public Class ReportScreenTests
     Public Sub StockMovementSummaryOfAllBranchesShowsEachBranchInItsColumn()
         Dim Y As Integer = NewYear()
         StockMovementSetup(Y)
-        Dim Screen As L_Kepala_Rekap_Gabungan = OpenScreen(Of L_Kepala_Rekap_Gabungan)()
+        Dim Screen As L_Kepala_Rekap_Gabungan = FromMenu(Of L_Kepala_Rekap_Gabungan)("Laporan", "Laporan Kepala Rekap Gabungan")
         Screen.Tgl1.Value = New Date(Y, 3, 5)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
@@ -737,7 +722,7 @@ Public Class ReportScreenTests
             Insert("service_jam_klaim_garansi", "no_klaim_garansi", K(0) & Y, "tanggal", K(1), "kode_stock_owner", "PST", "no_faktur", "SJ1" & Y, "kode_teknisi", "TK" & Y, "kode_customer", "C" & Y)
             Insert("service_jam_klaim_details", "no_klaim_garansi", K(0) & Y, "no_faktur", "SJ1" & Y, "kode_stock_owner", "PST", "kode_jenis", "JAM")
         Next
-        Dim Screen As L_Service_Klaim = OpenScreen(Of L_Service_Klaim)()
+        Dim Screen As L_Service_Klaim = FromMenu(Of L_Service_Klaim)("Laporan", "Laporan Klaim Garansi")
         Screen.CmbJenis.SelectedIndex = Kind
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
@@ -867,7 +852,7 @@ Public Class ReportScreenTests
         Insert("service_jam_barang", "no_faktur", "SJ1" & Y, "kode_stock_owner", "PST", "kode_jenis", "BT", "kode_barang", "BAT" & Y, "jumlah", 1, "harga", 30000, "harga_beli", 10000, "diskon_nominal", 5000, "tgl_potong_stock", New Date(Y, 3, 8))
         Insert("penjualan", "no_faktur", "SJP" & Y, "tanggal", New Date(Y, 3, 11), "kode_customer", "C" & Y, "gtotal", 40000)
         Insert("penjualan_details", "no_faktur", "SJP" & Y, "kode_stock_owner", "PST", "kode_jenis", "BT", "kode_barang", "BAT" & Y, "jumlah", 2, "harga", 20000, "total", 40000, "kode_teknisi", Teknisi)
-        Dim Screen As L_Service_Jam = OpenScreen(Of L_Service_Jam)()
+        Dim Screen As L_Service_Jam = FromMenu(Of L_Service_Jam)("Laporan", "Laporan Service Jam")
         Screen.CmbJenis.SelectedIndex = Kind
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
@@ -932,7 +917,7 @@ Public Class ReportScreenTests
         Insert("adjustment_details", Key.Concat(New Object() {"kode_adjustment", "AB" & Y, "kode_stock_owner", "PST", "jumlah", 1, "pembeda", "O"}).ToArray())
         Insert("transfer_stock", "no_faktur", "TB" & Y, "tanggal", New Date(Y, 3, 25), "gudang_asal", "PST", "gudang_tujuan", "CBG", "on_transit", "T", "tgl_terima", New Date(Y, 3, 26))
         Insert("transfer_stock_details", Key.Concat(New Object() {"no_faktur", "TB" & Y, "gudang_asal", "PST", "gudang_tujuan", "CBG", "kode_stock_owner", "PST", "jumlah", 1, "terima", "Y"}).ToArray())
-        Dim Screen As L_Stock = OpenScreen(Of L_Stock)()
+        Dim Screen As L_Stock = FromMenu(Of L_Stock)("Laporan", "Laporan Stock")
         Screen.CmbJLaporan.SelectedIndex = Kind
         Screen.Tgl1.Value = New Date(Y, 3, 5)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
@@ -946,7 +931,7 @@ Public Class ReportScreenTests
 
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
     Private Shared Function SalesScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Penjualan
-        Dim Screen As L_Penjualan = OpenScreen(Of L_Penjualan)()
+        Dim Screen As L_Penjualan = FromMenu(Of L_Penjualan)("Laporan", "Laporan Penjualan")
         Screen.Tgl1.Value = New Date(Y, 3, 1)
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Screen.CmbSO.SelectedIndex = 0
@@ -1005,11 +990,11 @@ Public Class ReportScreenTests
     End Function
 
     ''' <summary>
-    ''' Opens screen T, makes the mistake Mistake, clicks the button Button picks and checks that
+    ''' Opens screen T from its Laporan menu entry Entry, makes the mistake Mistake, clicks the button Button picks and checks that
     ''' only Warning was shown, no report opened and (given) that Reset holds afterwards.
     ''' </summary>
-    Private Sub Refused(Of T As {Form, New})(ByVal Mistake As Action(Of T), ByVal Button As Func(Of T, Button), ByVal Warning As String, Optional ByVal Reset As Func(Of T, Boolean) = Nothing)
-        Dim Screen As T = OpenScreen(Of T)()
+    Private Sub Refused(Of T As Form)(ByVal Entry As String, ByVal Mistake As Action(Of T), ByVal Button As Func(Of T, Button), ByVal Warning As String, Optional ByVal Reset As Func(Of T, Boolean) = Nothing)
+        Dim Screen As T = FromMenu(Of T)("Laporan", Entry)
         Dialogs(Sub() Mistake(Screen))
         Assert.Null(Print(Button(Screen)))
         Assert.Equal(New String() {Warning}, Messages.ToArray())
@@ -1052,14 +1037,6 @@ Public Class ReportScreenTests
 
     ''' <summary>Runs Statement on the test database with Values as @p0, @p1 ...</summary>
     Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Values() As Object)
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                For i As Integer = 0 To Values.Length - 1
-                    Command.Parameters.AddWithValue("@p" & i, Values(i))
-                Next
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
+        ExecuteSql(Statement, Values.Select(Function(V, I) New SqlParameter("@p" & I, V)).ToArray())
     End Sub
 End Class
