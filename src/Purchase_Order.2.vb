@@ -6,6 +6,102 @@ Partial Public Class Purchase_Order
     Inherits System.Windows.Forms.Form
 
 #Region "Process"
+    ''' <summary>
+    ''' Both lookup lists sit aside in the designer layout. They are moved here to lie just below
+    ''' the boxes they suggest for, and stay hidden until typing shows them. Discount tiers past the
+    ''' company's number of purchase tiers are hidden.
+    ''' </summary>
+    Private Sub Purchase_Order_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ToolTip1.SetToolTip(TxtKdBarang, "Tekan F2 untuk masuk ke master barang")
+        LvSupplier.Location = New Point(135, 75)
+        LvBarang.Location = New Point(8, 61)
+
+        LblDisc2.Visible = Val(FlagDiskonBeli) >= 2 : TxtDisc2.Visible = LblDisc2.Visible : Label31.Visible = LblDisc2.Visible : TxtDisc22.Visible = LblDisc2.Visible
+        LblDisc3.Visible = Val(FlagDiskonBeli) >= 3 : TxtDisc3.Visible = LblDisc3.Visible : Label32.Visible = LblDisc3.Visible : TxtDisc33.Visible = LblDisc3.Visible
+        LblDisc4.Visible = Val(FlagDiskonBeli) >= 4 : TxtDisc4.Visible = LblDisc4.Visible : Label33.Visible = LblDisc4.Visible : TxtDisc44.Visible = LblDisc4.Visible
+
+        ' HitungAll reads all four percentage boxes, which start blank, so the first three get
+        ' their "0" without running it; the fourth then runs it on four numbers.
+        RemoveHandler TxtDisc1.TextChanged, AddressOf TxtDisc1_TextChanged
+        RemoveHandler TxtDisc2.TextChanged, AddressOf TxtDisc2_TextChanged
+        RemoveHandler TxtDisc3.TextChanged, AddressOf TxtDisc3_TextChanged
+        TxtDisc1.Text = "0" : TxtDisc2.Text = "0" : TxtDisc3.Text = "0"
+        AddHandler TxtDisc1.TextChanged, AddressOf TxtDisc1_TextChanged
+        AddHandler TxtDisc2.TextChanged, AddressOf TxtDisc2_TextChanged
+        AddHandler TxtDisc3.TextChanged, AddressOf TxtDisc3_TextChanged
+        TxtDisc4.Text = "0"
+
+        Kosong()
+        TglFaktur.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Puts the form back into a blank new-order state with the next order number of the day.
+    ''' </summary>
+    Private Sub Kosong()
+        LvSupplier.Visible = False
+        LvBarang.Visible = False
+
+        TglFaktur.Value = Now.Date
+        TxtKdSupplier.Text = ""
+        TxtNamaSupplier.Text = ""
+        TxtAlamat.Text = ""
+        TxtCP.Text = ""
+
+        OpenConn()
+        TxtNoFaktur.Text = Format(TglFaktur.Value, "yyMMdd") & "PO" & General_Class.Get_Last_Number("purchase_order", "no_faktur", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_faktur,8)", Format(TglFaktur.Value, "yyMMdd") & "PO")
+        CloseConn()
+        ' The rows go before the entry boxes are reset, so the HitungAll those resets fire totals
+        ' an empty list.
+        LvItems.Items.Clear()
+
+        TxtKdBarang.Text = ""
+        TxtSO.Text = ""
+        TxtJenis.Text = ""
+        TxtMerk.Text = ""
+        TxtKat.Text = ""
+        TxtKdModal.Text = ""
+        TxtKdSup.Text = ""
+        TxtStock.Text = "0"
+        TxtHBeli.Text = "0"
+        TxtHJual.Text = "0"
+        TxtJlh.Text = "0"
+        TxtTotal.Text = "0"
+        TxtDisc1.Text = "0"
+        TxtDisc11.Text = "0"
+        TxtDisc2.Text = "0"
+        TxtDisc22.Text = "0"
+        TxtDisc3.Text = "0"
+        TxtDisc33.Text = "0"
+        TxtDisc4.Text = "0"
+        TxtDisc44.Text = "0"
+        TxtNominal.Text = "0"
+        ChkPPn.Checked = True
+        HitungAll()
+
+        ' BtnSimpan_Click compares the caption with "&Simpan" to choose insert over update.
+        BtnSimpan.Text = "&Simpan"
+        BtnHapus.Enabled = False
+        BtnCetak.Enabled = False
+    End Sub
+
+    Private Sub TglFaktur_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TglFaktur.KeyPress
+        If e.KeyChar = Chr(13) Then TxtKdSupplier.Focus()
+    End Sub
+
+    Private Sub TxtKdSupplier_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtKdSupplier.KeyDown
+        If e.KeyCode = Keys.Down Then LvSupplier.Focus()
+    End Sub
+
+    Private Sub TxtKdSupplier_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdSupplier.KeyPress
+        If e.KeyChar = Chr(13) Then
+            ' With an empty code, focus moves to the name box and the lookup returns at once.
+            If TxtKdSupplier.Text.Trim().Length = 0 Then TxtNamaSupplier.Focus()
+            TxtKdSupplier_Leave(TxtKdSupplier, e)
+            LvSupplier.Visible = False
+        End If
+    End Sub
+
     Private Sub TxtKdSupplier_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtKdSupplier.Leave
         If TxtKdSupplier.Text.Trim().Length = 0 Then Exit Sub
         ' Moving into the suggestion list must not trigger a lookup on the half-typed code. The
@@ -356,7 +452,7 @@ Partial Public Class Purchase_Order
         HitungAll()
     End Sub
 
-    Private Sub LvBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvBarang.DoubleClick
         Dim KdBarang, SO, Jenis, Merk, Kat, KdModal, KdSup, Stock, HB, HJ As String
 
         KdBarang = LvBarang.FocusedItem.Text
@@ -385,7 +481,7 @@ Partial Public Class Purchase_Order
         TxtJlh.Focus()
     End Sub
 
-    Private Sub LvBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub LvBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LvBarang.KeyDown
         If e.KeyCode = Keys.Enter Then LvBarang_DoubleClick(LvBarang, e)
     End Sub
 
@@ -397,11 +493,11 @@ Partial Public Class Purchase_Order
         HitungAll()
     End Sub
 
-    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 
-    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
         Kosong()
         TglFaktur.Focus()
     End Sub
@@ -517,7 +613,7 @@ Partial Public Class Purchase_Order
         End If
     End Sub
 
-    Private Sub ChkPPn_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkPPn_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkPPn.CheckedChanged
         HitungAll()
     End Sub
 #End Region

@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Purchase_Order
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSimpan.Click
 
         Dim Opsi, Terbilang, SC As String
 
@@ -166,7 +166,7 @@ Partial Public Class Purchase_Order
         End Using
     End Sub
 
-    Private Sub ChkPPn_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkPPn_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkPPn.KeyPress
         If e.KeyChar = Chr(13) Then Me.BtnSimpan.Focus()
     End Sub
 

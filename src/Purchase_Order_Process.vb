@@ -140,7 +140,7 @@ Partial Public Class Purchase_Order
         TxtKdBarang.Focus()
         HitungAll()
     End Sub
-    Private Sub BtnHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnHapus.Click
         Dim A As String = MessageBox.Show("Anda yakin akan menghapus purchase order ini . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         ' MessageBox.Show returns a DialogResult, and 6 is the value of DialogResult.Yes.
         If A = 6 Then
@@ -166,7 +166,7 @@ Partial Public Class Purchase_Order
             End Try
         End If
     End Sub
-    Private Sub BtnCetak_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnCetak_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         ' GetTotal starts from zero on every print, so a previous run's value does not carry over.
         GetTotal = 0
         OpenConnTrans()
@@ -184,7 +184,7 @@ Partial Public Class Purchase_Order
         TxtNoFaktur.Text = Format(TglFaktur.Value, "yyMMdd") & "PO" & General_Class.Get_Last_Number("Purchase_Order", "no_faktur", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_faktur,8)", Format(TglFaktur.Value, "yyMMdd") & "PO")
         CloseConn()
     End Sub
-    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNominal.KeyPress
         ' Enter runs ASK. The Enter key itself is then suppressed by the next line, because it is
         ' not a digit.
         If e.KeyChar = Chr(13) Then ASK()
@@ -193,12 +193,12 @@ Partial Public Class Purchase_Order
         If Not ((e.KeyChar >= "0"c And e.KeyChar <= "9"c) Or (e.KeyChar = Chr(8))) Then e.KeyChar = Chr(0)
     End Sub
 
-    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNominal.Leave
         ' An empty field becomes "0", so later calculations always see a number.
         If TxtNominal.Text.Trim.Length = 0 Then TxtNominal.Text = "0"
     End Sub
 
-    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtNominal.TextChanged
         ' Totals are recalculated on every keystroke in the nominal discount field.
         HitungAll()
     End Sub

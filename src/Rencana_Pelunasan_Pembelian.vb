@@ -422,6 +422,14 @@ Public Class Rencana_Pelunasan_Pembelian
             MessageBox.Show(ex.Message)
         End Try
     End Sub
+    ''' <summary>
+    ''' A date cell as an SQL value: NULL when blank (a return has no due date), else the quoted
+    ''' yyyy-MM-dd text.
+    ''' </summary>
+    Private Function CekTglKosong(ByVal Tanggal As String) As String
+        If Tanggal.Trim.Length = 0 Then Return "NULL"
+        Return "'" & Tanggal.Replace("'", "''") & "'"
+    End Function
     Private Sub Cetak(ByVal KodePP As String)
         SQL = "select top 1 kode_perusahaan from pelunasan_pembelian_rencana where kode_perusahaan = '" + KodePerusahaan + "' and "
         SQL = SQL + "kode_pp = '" + KodePP.Replace("'", "''") + "'"

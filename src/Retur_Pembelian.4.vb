@@ -320,7 +320,7 @@ Partial Public Class Retur_Pembelian
     ''' recalculates totals without it. Columns here differ from LBarang: 7 is the purchase price, 8
     ''' the quantity, 10 to 17 the discounts, 18 the nominal and 19 the purchase invoice.
     ''' </summary>
-    Private Sub LvItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvItems.DoubleClick
         If LvItems.Items.Count = 0 Then Exit Sub
 
         TxtKdBarang.Text = LvItems.FocusedItem.Text
@@ -383,13 +383,13 @@ Partial Public Class Retur_Pembelian
         CloseConn()
     End Sub
 
-    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtKdBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtKdBarang.KeyDown
         If e.KeyCode = Keys.Down Then
             LBarang.Focus()
         End If
     End Sub
 
-    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKdBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKdBarang.KeyPress
         If e.KeyChar = ChrW(13) Then
             ' Enter on an empty item code skips to the price field. The lookup list is hidden
             ' either way.

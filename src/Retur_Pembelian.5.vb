@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Retur_Pembelian
     Inherits System.Windows.Forms.Form
 
-    Private Sub TxtKdBarang_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtKdBarang_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKdBarang.TextChanged
 
         If TxtNoFak.Text.Trim.Length = 0 Then
             MessageBox.Show("Nomor faktur pembelian harus diisi terlebih dahulu.", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -60,7 +60,7 @@ Partial Public Class Retur_Pembelian
         End If
     End Sub
 
-    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNominal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNominal.KeyPress
         If e.KeyChar = Chr(13) Then
             ASK()
         End If
@@ -71,22 +71,22 @@ Partial Public Class Retur_Pembelian
         End If
     End Sub
 
-    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNominal.Leave
         ' A cleared amount becomes "0", which raises TextChanged and recalculates totals.
         If TxtNominal.Text.Trim.Length = 0 Then TxtNominal.Text = "0"
     End Sub
 
-    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtNominal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtNominal.TextChanged
         HitungALL()
     End Sub
 
-    Private Sub CmbJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJenis.KeyPress
         If e.KeyChar = Chr(13) Then
             ChkPPn.Focus()
         End If
     End Sub
 
-    Private Sub TxtNoFak_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNoFak_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNoFak.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtKdBarang.Focus()
         End If
