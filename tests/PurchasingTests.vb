@@ -1,0 +1,198 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' Purchasing and payables (menu "Pembelian"): orders, receipts, returns to suppliers, payment
+''' plans, supplier payments and payment requests, each done on a screen as a user does it.
+''' </summary>
+Public Class PurchasingTests
+
+    <Fact>
+    Public Sub Scratch()
+        Dim Log As New List(Of String)
+        For Each Q As String In IO.File.ReadAllLines("/tmp/purch/q.txt")
+            Try
+                Dim T As DataTable = Rows(Q)
+                Log.Add("OK " & T.Rows.Count & ": " & String.Join(" | ", T.Rows.Cast(Of DataRow)().Take(5).Select(Function(R) String.Join(",", R.ItemArray.Select(Function(V) V.GetType().Name & ":" & V.ToString())))))
+            Catch ex As Exception
+                Log.Add("EX " & ex.Message)
+            End Try
+        Next
+        IO.File.WriteAllLines("/tmp/purch/q.out", Log)
+    End Sub
+
+    <Fact>
+    Public Sub Smoke()
+        Dim Log As New List(Of String)
+        Log.Add("login: " & String.Join("/", Login()) & " user=" & UserID)
+        For Each Caption As String In New String() {"Purchase Pre Order", "Purchase Order", "Otorisasi Purchase Order", "Daftar Purchase Invoice", "Stock In", "Daftar Stock In", "Retur Pembelian", "Daftar Retur Pembelian", "Retur Pembelian Kembali", "Rencana Pelunasan Pembelian", "Pelunasan Pembelian", "Pengeluaran Dana", "Approval Pengeluaran Dana", "No Ref Pengeluaran Dana", "Jurnal Pengeluaran Dana"}
+            Try
+                Dim Screen As Form = Nothing
+                Dim Messages = Dialogs(Sub() Screen = FromMenu(Of Form)("Pembelian", Caption))
+                Log.Add(Caption & " -> " & If(Screen Is Nothing, "NOTHING", Screen.GetType().Name & " " & Screen.Visible) & " | " & String.Join(" / ", Messages))
+                If Screen IsNot Nothing Then Screen.Close()
+            Catch ex As Exception
+                Log.Add(Caption & " EX " & ex.ToString())
+            End Try
+        Next
+        IO.File.WriteAllLines("/tmp/purch/smoke.txt", Log)
+    End Sub
+
+    ''' <summary>
+    ''' Purchase Pre Order: a supplier picked by code, two items picked from the lookup list with
+    ''' their quantities, saved; the order and its lines are written and its form is handed to the
+    ''' viewer. An order without items is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub PreOrderOfTwoItemsIsSavedAndPrinted()
+        Dim Screen As Purchase_Preorder = FromMenu(Of Purchase_Preorder)("Pembelian", "Purchase Pre Order")
+        Dim Supplier As String = NewSupplier()
+        Dim First As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Second As String = NewItem(Supplier, 0, 20000, 30000)
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        Assert.Equal(New String() {"Item yang dibeli belum diisi . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        PickItem(Screen.TxtKdBarang, Screen.LvBarang, First, Screen.TxtJlh, 2)
+        PickItem(Screen.TxtKdBarang, Screen.LvBarang, Second, Screen.TxtJlh, 5)
+        Dim Number As String = Screen.TxtNoFaktur.Text
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(300000.0, CDbl(Scalar("select gtotal - ppn from purchase_preorder where no_faktur = '" & Number & "'")))
+        Assert.Equal(New Integer() {2, 5}, Column(Of Integer)("select jumlah from purchase_preorder_details where no_faktur = '" & Number & "' order by urut"))
+        Assert.IsType(Of Purchase_Preorder_Faktur)(Shown())
+        Assert.Contains(Number, Shown().RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Purchase Order, then Otorisasi Purchase Order: an order of two items (one with a 10%
+    ''' discount) is saved and printed; it is approved from the list's menu and turned into a
+    ''' purchase invoice, which writes the invoice and its lots, raises the stock, lowers what is
+    ''' left on the order, posts a balanced journal and prints the invoice. A line without a
+    ''' quantity is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderIsApprovedAndTurnedIntoAPurchaseInvoice()
+        Dim Order As Purchase_Order = FromMenu(Of Purchase_Order)("Pembelian", "Purchase Order")
+        Grant("Otorisasi Purchase Order", "SIMPAN PURCHASE INVOICE")
+        Dim Supplier As String = NewSupplier()
+        Dim First As String = NewItem(Supplier, 1, 100000, 150000)
+        Dim Second As String = NewItem(Supplier, 0, 20000, 30000)
+        PickSupplier(Order.TxtKdSupplier, Supplier)
+        Order.TxtKdBarang.Text = First
+        DoubleClick(Order.LvBarang, Order.LvBarang.Items(0))
+        Assert.Equal(New String() {"Jumlah harus diisi . . ! !"}, Dialogs(Sub() Press(Order.TxtNominal, Chr(13))).ToArray())
+        Order.TxtDisc1.Text = "10"
+        PickItem(Order.TxtKdBarang, Order.LvBarang, First, Order.TxtJlh, 2, Order.TxtNominal)
+        PickItem(Order.TxtKdBarang, Order.LvBarang, Second, Order.TxtJlh, 5, Order.TxtNominal)
+        Assert.Equal("280.000", Order.TxtSubTotal.Text)
+        Dim Number As String = Order.TxtNoFaktur.Text
+        Dialogs(Sub() Order.BtnSimpan.PerformClick())
+        Assert.Equal(New Double() {180000, 100000}, Column(Of Double)("select total from purchase_order_details where no_faktur = '" & Number & "' order by urut"))
+        Assert.IsType(Of Purchase_Order_Faktur)(Shown())
+        Order.Close()
+
+        Dim Approval As Purchase_Order_Otorisasi = FromMenu(Of Purchase_Order_Otorisasi)("Pembelian", "Otorisasi Purchase Order")
+        Approval.BtnTampil.PerformClick()
+        Select_(Approval.LvPO, Number)
+        Dialogs(Sub() Approval.OtorisasiToolStripMenuItem.PerformClick())
+        Assert.Equal("Y", Scalar("select otorisasi1 from purchase_order where no_faktur = '" & Number & "'"))
+        Select_(Approval.LvPO, Number)
+        Raise(Approval.LvPO, "OnClick", EventArgs.Empty)
+        Approval.BtnChkAll.PerformClick()
+        Approval.TxtNoInv.Text = "INV-" & Number
+        Dim Messages As List(Of String) = Dialogs(Sub() Approval.BtnUpdate.PerformClick())
+
+        Assert.Equal(New String() {"Anda yakin akan update ke pembelian . . ? ?"}, Messages.ToArray())
+        Dim Invoice As String = CStr(Scalar("select no_faktur from purchase where no_faktur_po = '" & Number & "'"))
+        Assert.Equal(New Integer() {2, 5}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Invoice & "' order by urut"))
+        Assert.Equal(3, CInt(Scalar("select stock from barang where kode_barang = '" & First & "'")))
+        Assert.Equal(0, CInt(Scalar("select sum(sisa) from purchase_order_details where no_faktur = '" & Number & "'")))
+        Assert.Equal(New Double() {333000, 333000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Invoice & "' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Invoice & "'"))
+        Assert.IsType(Of Purchase_Invoice)(Shown())
+        Approval.Close()
+    End Sub
+
+
+    ''' <summary>A supplier with a payables account and a large credit limit.</summary>
+    Private Shared Function NewSupplier() As String
+        Dim Code As String = "S" & Unique()
+        ExecuteSql("insert into suppliers (kode_perusahaan, kode_supplier, nama, alamat, telepon, contact_person, hp, limit_kredit, nama_bank, no_rek, nama_rek, lama_jatuh_tempo, kode_account_hutang) " &
+                "values ('001', @code, @name, 'JL. PEMASOK 1', '021', 'BUDI', '0812', 1000000000, 'BANK A', '123', 'PT PEMASOK', 30, '210100')",
+                New SqlParameter("@code", Code), New SqlParameter("@name", "PEMASOK " & Code))
+        Return Code
+    End Function
+
+    ''' <summary>An authorised, active item of branch PST from Supplier, with Stock pieces.</summary>
+    Private Shared Function NewItem(ByVal Supplier As String, ByVal Stock As Integer, ByVal BuyPrice As Double, ByVal SellPrice As Double) As String
+        Dim Code As String = "B" & Unique()
+        ExecuteSql("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, harga_beli, harga_jual, stock, aktif, otorisasi, disc1, rp_disc1, disc2, rp_disc2, disc3, rp_disc3, disc4, rp_disc4) " &
+                "values ('001', 'PST', 'JAM', 'CASIO', 'PRIA', @code, 'KM', @supplier, @code, @buy, @sell, @stock, 'Y', 'Y', 0, 0, 0, 0, 0, 0, 0, 0)",
+                New SqlParameter("@code", Code), New SqlParameter("@supplier", Supplier), New SqlParameter("@buy", BuyPrice),
+                New SqlParameter("@sell", SellPrice), New SqlParameter("@stock", Stock))
+        Return Code
+    End Function
+
+    ''' <summary>Types Code into the supplier box and presses Enter.</summary>
+    Private Shared Sub PickSupplier(ByVal Box As TextBox, ByVal Code As String)
+        Box.Text = Code
+        Dialogs(Sub() Press(Box, Chr(13)))
+    End Sub
+
+    ''' <summary>
+    ''' Types Code into the item box, double-clicks the item in the lookup list, types the quantity
+    ''' and presses Enter in it (or in Last, the box that adds the line); the question for another
+    ''' item is answered Yes.
+    ''' </summary>
+    Private Shared Sub PickItem(ByVal Box As TextBox, ByVal Lookup As ListView, ByVal Code As String, ByVal Quantity As TextBox, ByVal Count As Integer, Optional ByVal Last As TextBox = Nothing)
+        Box.Text = Code
+        DoubleClick(Lookup, Lookup.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Code))
+        Quantity.Text = CStr(Count)
+        Dialogs(Sub() Press(If(Last, Quantity), Chr(13)))
+    End Sub
+
+    ''' <summary>Gives admin the permissions Names (table Auth_Center, as Grant_Oto reads it).</summary>
+    Private Shared Sub Grant(ByVal ParamArray Names As String())
+        For Each Name As String In Names
+            ExecuteSql("delete from auth_center where kode_perusahaan = '001' and userid = 'ADMIN' and auth_name = @name", New SqlParameter("@name", Name))
+            ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values ('001', 'ADMIN', 'PEMBELIAN', @name)", New SqlParameter("@name", Name))
+        Next
+    End Sub
+
+    ''' <summary>Clicks the row of List whose first column is Text.</summary>
+    Private Shared Sub Select_(ByVal List As ListView, ByVal Text As String)
+        Dim Row As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Text)
+        Row.Selected = True
+        Row.Focused = True
+    End Sub
+
+    ''' <summary>A key typed into Target (its KeyPress, as the keyboard raises it).</summary>
+    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
+        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
+    End Sub
+
+    ''' <summary>A double click on Row of List.</summary>
+    Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Row As ListViewItem)
+        Row.Selected = True
+        Row.Focused = True
+        Raise(List, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        GetType(Control).GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>The report the viewer (Print_Form) was handed last.</summary>
+    Private Shared Function Shown() As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Return IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource
+    End Function
+
+    ''' <summary>The first column of each row of Query.</summary>
+    Private Shared Function Column(Of T)(ByVal Query As String) As T()
+        Return Rows(Query).Rows.Cast(Of DataRow)().Select(Function(R) CType(R(0), T)).ToArray()
+    End Function
+
+    Private Shared Function Unique() As String
+        Threading.Thread.Sleep(2)
+        Return DateTime.Now.ToString("HHmmssfff")
+    End Function
+End Class
