@@ -9,16 +9,13 @@ Public Class PurchasingTests
 
     <Fact>
     Public Sub Scratch()
-        Dim Log As New List(Of String)
-        For Each Q As String In IO.File.ReadAllLines("/tmp/purch/q.txt")
-            Try
-                Dim T As DataTable = Rows(Q)
-                Log.Add("OK " & T.Rows.Count & ": " & String.Join(" | ", T.Rows.Cast(Of DataRow)().Take(5).Select(Function(R) String.Join(",", R.ItemArray.Select(Function(V) V.GetType().Name & ":" & V.ToString())))))
-            Catch ex As Exception
-                Log.Add("EX " & ex.Message)
-            End Try
-        Next
-        IO.File.WriteAllLines("/tmp/purch/q.out", Log)
+        Dim Screen As Form = FromMenu(Of Form)("Pembelian", IO.File.ReadAllText("/tmp/purch/screen.txt").Trim())
+        Screen.Location = New Drawing.Point(0, 0)
+        Application.DoEvents()
+        Threading.Thread.Sleep(500)
+        Application.DoEvents()
+        Process.Start("import", "-window root /tmp/purch/screen.png").WaitForExit()
+        Screen.Close()
     End Sub
 
     <Fact>
@@ -112,6 +109,44 @@ Public Class PurchasingTests
         Approval.Close()
     End Sub
 
+
+    ''' <summary>
+    ''' Stock In: goods received from a supplier without an order. Two items with their prices and
+    ''' quantities are saved; the receipt, a purchase with its lots (remaining = quantity) and the
+    ''' raised stock are written and the receipt is printed. A receipt without a supplier is
+    ''' refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub GoodsReceivedWithoutOrderBecomeLotsAndStock()
+        Dim Screen As Stock_In = FromMenu(Of Stock_In)("Pembelian", "Stock In")
+        Dim Supplier As String = NewSupplier()
+        Dim First As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Second As String = NewItem(Supplier, 0, 20000, 30000)
+
+        Screen.TxtKdBarang.Text = First
+        DoubleClick(Screen.LvBarang, Screen.LvBarang.Items(0))
+        Screen.TxtJlh.Text = "2"
+        Assert.Equal(New String() {"Kode supplier harus diisi . . ! !"}, Dialogs(Sub() Press(Screen.TxtJlh, Chr(13))).ToArray())
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        Screen.TxtKet.Text = "TERIMA TANPA PO"
+        PickItem(Screen.TxtKdBarang, Screen.LvBarang, First, Screen.TxtJlh, 2)
+        Screen.TxtKdBarang.Text = Second
+        DoubleClick(Screen.LvBarang, Screen.LvBarang.Items(0))
+        Screen.TxtHBeli.Text = "25000"
+        Screen.TxtJlh.Text = "4"
+        Dialogs(Sub() Press(Screen.TxtJlh, Chr(13)))
+        Assert.Equal("300.000", Screen.TxtSubTotal.Text)
+        Dim Number As String = Screen.TxtNoFaktur.Text
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal("TERIMA TANPA PO", Scalar("select keterangan from stock_in where no_faktur = '" & Number & "'"))
+        Assert.Equal(300000.0, CDbl(Scalar("select gtotal from purchase where no_faktur = '" & Number & "'")))
+        Assert.Equal(New Integer() {2, 4}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Number & "' order by urut"))
+        Assert.Equal(New Integer() {2, 4}, Column(Of Integer)("select stock from barang where kode_supplier = '" & Supplier & "' order by kode_barang"))
+        Assert.IsType(Of Stock_In_Faktur)(Shown())
+        Assert.Contains(Number, Shown().RecordSelectionFormula)
+        Screen.Close()
+    End Sub
 
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
     Private Shared Function NewSupplier() As String
