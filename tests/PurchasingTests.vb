@@ -148,6 +148,67 @@ Public Class PurchasingTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' Retur Pembelian, then Retur Pembelian Kembali: two items of a purchase go back to the
+    ''' supplier to be replaced; the return and its lines are written, stock and the lots'
+    ''' remaining quantities go down, the payable is debited against stock in a balanced journal
+    ''' and the return is printed; the return is found in Daftar Retur Pembelian and opens there.
+    ''' When the goods come back, the return is marked so and stock and lots go up again. A return
+    ''' whose kind is not chosen is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub ReturnToSupplierGoesBackAndComesBack()
+        Dim Screen As Retur_Pembelian = FromMenu(Of Retur_Pembelian)("Pembelian", "Retur Pembelian")
+        Dim Supplier As String = NewSupplier()
+        Dim First As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Second As String = NewItem(Supplier, 0, 20000, 30000)
+        Dim Invoice As String = NewPurchase(Supplier, First, 3, 100000)
+        NewPurchase(Supplier, Second, 5, 20000, Invoice)
+
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        Assert.Equal("210100 | HUTANG DAGANG", Screen.TxtKA.Text)
+        Screen.TxtKet.Text = "RUSAK"
+        Screen.TxtNoFak.Text = Invoice
+        PickItem(Screen.TxtKdBarang, Screen.LBarang, First, Screen.TxtJlh, 2, Screen.TxtNominal)
+        PickItem(Screen.TxtKdBarang, Screen.LBarang, Second, Screen.TxtJlh, 5, Screen.TxtNominal)
+        Assert.Equal("7", Screen.TxtTotalJlh.Text)
+        Assert.Equal("333.000", Screen.TxtGrandTotal.Text)
+        Assert.Equal(New String() {"Jenis retur belum diisi . . ! !"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Screen.CmbJenis.SelectedIndex = 1
+        Dim Number As String = Screen.TxtNoFaktur.Text
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New Object() {"2", "T", 333000D}, Rows("select jenis_retur, kembali, gtotal from retur_pembelian where no_retur_beli = '" & Number & "'").Rows(0).ItemArray)
+        Assert.Equal(New Integer() {1, 0}, Column(Of Integer)("select stock from barang where kode_supplier = '" & Supplier & "' order by kode_barang"))
+        Assert.Equal(New Integer() {1, 0}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Invoice & "' order by urut"))
+        Assert.Equal(New Double() {333000, 333000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '210100' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '110400'"))
+        Assert.IsType(Of Retur_Pembelian_Invoice)(Shown())
+        Screen.Close()
+
+        Dim List As Retur_Pembelian_Display = FromMenu(Of Retur_Pembelian_Display)("Pembelian", "Daftar Retur Pembelian")
+        List.BtnCari.PerformClick()
+        Select_(List.LvRetur, Number)
+        Raise(List.LvRetur, "OnDoubleClick", EventArgs.Empty)
+        Dim Opened As Retur_Pembelian = IxsaDex.My.MyProject.Forms.Retur_Pembelian
+        Assert.Equal(Supplier, Opened.TxtKdSupplier.Text)
+        Assert.Equal(2, Opened.LvItems.Items.Count)
+        Opened.Close()
+        List.Close()
+
+        Dim Back As Retur_Pembelian_Kembali = FromMenu(Of Retur_Pembelian_Kembali)("Pembelian", "Retur Pembelian Kembali")
+        Select_(Back.LvRetur, Number)
+        Raise(Back.LvRetur, "OnClick", EventArgs.Empty)
+        Assert.Equal(New String() {"Pilih terlebih dahulu barang yang diterima . . ! !"}, Dialogs(Sub() Back.BtnSimpan.PerformClick()).ToArray())
+        Back.ChkAll.Checked = True
+        Dialogs(Sub() Back.BtnSimpan.PerformClick())
+
+        Assert.Equal("Y", Scalar("select kembali from retur_pembelian where no_retur_beli = '" & Number & "'"))
+        Assert.Equal(7, CInt(Scalar("select sum(jumlah) from retur_pembelian_kembali_details where ref_no = '" & Number & "'")))
+        Assert.Equal(New Integer() {3, 5}, Column(Of Integer)("select stock from barang where kode_supplier = '" & Supplier & "' order by kode_barang"))
+        Assert.Equal(New Integer() {3, 5}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Invoice & "' order by urut"))
+        Back.Close()
+    End Sub
+
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
     Private Shared Function NewSupplier() As String
         Dim Code As String = "S" & Unique()
@@ -165,6 +226,26 @@ Public Class PurchasingTests
                 New SqlParameter("@code", Code), New SqlParameter("@supplier", Supplier), New SqlParameter("@buy", BuyPrice),
                 New SqlParameter("@sell", SellPrice), New SqlParameter("@stock", Stock))
         Return Code
+    End Function
+
+    ''' <summary>
+    ''' A purchase invoice of this month (number with PI, as the stock checks count them) with one
+    ''' lot of Count pieces of Item, added to Invoice when given; the item's stock goes up by Count.
+    ''' </summary>
+    Private Shared Function NewPurchase(ByVal Supplier As String, ByVal Item As String, ByVal Count As Integer, ByVal Price As Double, Optional ByVal Invoice As String = Nothing) As String
+        If Invoice Is Nothing Then
+            Invoice = DateTime.Now.ToString("yyMMdd") & "PI" & Unique()
+            ExecuteSql("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid, flag_ppn, ppn, gtotal, no_faktur_po, lunas, tgl_jt) " &
+                       "values ('001', @invoice, getdate(), @supplier, 'ADMIN', 'T', 0, 0, '', 'T', getdate())",
+                       New SqlParameter("@invoice", Invoice), New SqlParameter("@supplier", Supplier))
+        End If
+        ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, persen_diskon1, nilai_diskon1, persen_diskon2, nilai_diskon2, persen_diskon3, nilai_diskon3, persen_diskon4, nilai_diskon4, diskon_nominal, total, harga_jual, sisa, tgl_beli) " &
+                   "values ('001', @invoice, 'PST', 'JAM', 'CASIO', 'PRIA', @item, 'KM', @supplier, @count, @price, 0, 0, 0, 0, 0, 0, 0, 0, 0, @total, @price, @count, getdate())",
+                   New SqlParameter("@invoice", Invoice), New SqlParameter("@item", Item), New SqlParameter("@supplier", Supplier),
+                   New SqlParameter("@count", Count), New SqlParameter("@price", Price), New SqlParameter("@total", Count * Price))
+        ExecuteSql("update purchase set gtotal = gtotal + @total where no_faktur = @invoice", New SqlParameter("@total", Count * Price), New SqlParameter("@invoice", Invoice))
+        ExecuteSql("update barang set stock = stock + @count where kode_barang = @item", New SqlParameter("@count", Count), New SqlParameter("@item", Item))
+        Return Invoice
     End Function
 
     ''' <summary>Types Code into the supplier box and presses Enter.</summary>
