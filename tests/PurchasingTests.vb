@@ -209,6 +209,57 @@ Public Class PurchasingTests
         Back.Close()
     End Sub
 
+    ''' <summary>
+    ''' Rencana Pelunasan Pembelian, then Pelunasan Pembelian: a supplier's open invoice and return
+    ''' are planned (the plan is printed with its amount in words) and then paid from the plan in
+    ''' cash for the invoice less the return; the invoice becomes paid, the return used, and the
+    ''' journal debits the payable against the cash. A plan with nothing ticked and a payment that
+    ''' does not cover the plan are refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentPlanIsPaidWithTheReturnOffset()
+        Dim Plan As Rencana_Pelunasan_Pembelian = FromMenu(Of Rencana_Pelunasan_Pembelian)("Pembelian", "Rencana Pelunasan Pembelian")
+        Dim Supplier As String = NewSupplier()
+        Dim Invoice As String = NewPurchase(Supplier, NewItem(Supplier, 0, 100000, 150000), 10, 100000)
+        Dim Return_ As String = DateTime.Now.ToString("yyMMdd") & "RB" & Unique()
+        ExecuteSql("insert into retur_pembelian (kode_perusahaan, no_retur_beli, tanggal, kode_supplier, keterangan, userid, flag_pakai, flag_ppn, ppn, gtotal, jenis_retur, kembali) " &
+                   "values ('001', @number, getdate(), @supplier, 'RUSAK', 'ADMIN', 'T', 'T', 0, 250000, '1', '')", New SqlParameter("@number", Return_), New SqlParameter("@supplier", Supplier))
+
+        Plan.TxtKdSupplier.Text = Supplier
+        Raise(Plan.TxtKdSupplier, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {Invoice, Return_}, Plan.LHutang.Items.Cast(Of ListViewItem)().Select(Function(I) I.Text).ToArray())
+        Assert.Equal(New String() {"Anda belum mencentang salah satu faktur . . ! !"}, Dialogs(Sub() Plan.BtnSimpan.PerformClick()).ToArray())
+        For Each Row As ListViewItem In Plan.LHutang.Items
+            Row.Checked = True
+        Next
+        Assert.Equal("750.000", Plan.TxtGTotal.Text)
+        Dim Code As String = Plan.TxtKodePP.Text
+        Dialogs(Sub() Plan.BtnSimpan.PerformClick())
+        Assert.Equal(New Double() {1000000, -250000}, Column(Of Double)("select nilai_faktur from pelunasan_pembelian_rencana where kode_pp = '" & Code & "' order by no_faktur"))
+        Assert.IsType(Of Rencana_Pelunasan_Pembelian_Rpt)(Shown())
+        Assert.Equal("TUJUH RATUS LIMA PULUH RIBU RUPIAH", CStr(Shown().DataDefinition.ParameterFields("Terbilang").CurrentValues(0).Value).Trim(""""c).Trim().ToUpper())
+        Plan.Close()
+
+        Dim Payment As Pelunasan_Pembelian = FromMenu(Of Pelunasan_Pembelian)("Pembelian", "Pelunasan Pembelian")
+        Payment.TxtKeterangan.Text = "BAYAR " & Supplier
+        Payment.TxtKodePP.Text = Code
+        Raise(Payment.TxtKodePP, "OnLeave", EventArgs.Empty)
+        Assert.Equal("750.000", Payment.TxtTHutang.Text)
+        Assert.Equal(New String() {"Total nilai faktur yang dilunasi dengan pembayaran tidak sama . . ! !"}, Dialogs(Sub() Payment.BtnSimpan.PerformClick()).ToArray())
+        Payment.CmbCB.SelectedIndex = Payment.CmbCB.Items.IndexOf("TUNAI | 110100")
+        Payment.TxtJumlah.Text = "750000"
+        Payment.TxtKet.Text = "KAS"
+        Dialogs(Sub() Press(Payment.TxtKet, Chr(13)), New DialogResult() {DialogResult.No})
+        Dim Number As String = Payment.TxtNoVal.Text
+        Dialogs(Sub() Payment.BtnSimpan.PerformClick())
+
+        Assert.Equal("Y", Scalar("select lunas from purchase where no_faktur = '" & Invoice & "'"))
+        Assert.Equal("Y", Scalar("select flag_pakai from retur_pembelian where no_retur_beli = '" & Return_ & "'"))
+        Assert.Equal(750000.0, CDbl(Scalar("select total from pelunasan_pembelian_bayar where no_pelunasan = '" & Number & "'")))
+        Assert.Equal(New Double() {750000, 750000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '210100' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '110100'"))
+        Payment.Close()
+    End Sub
+
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
     Private Shared Function NewSupplier() As String
         Dim Code As String = "S" & Unique()

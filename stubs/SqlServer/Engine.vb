@@ -350,7 +350,7 @@ Friend Class Session
 
     ''' <summary>The type of a computed column, from its values.</summary>
     Private Shared Function InferType(rows As List(Of Object()), i As Integer) As String
-        Dim ints = 0, reals = 0, texts = 0, blobs = 0, dates = 0, maxLen = 1
+        Dim ints = 0, reals = 0, texts = 0, blanks = 0, blobs = 0, dates = 0, maxLen = 1
         Dim big = False
         For Each r In rows
             Dim v = r(i)
@@ -361,6 +361,7 @@ Friend Class Session
                 reals += 1
             ElseIf TypeOf v Is String Then
                 texts += 1
+                If CStr(v).Trim() = "" Then blanks += 1
                 Dim d As DateTime
                 If Regex.IsMatch(CStr(v), "^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d(\.\d{3})?$") AndAlso TryParseDate(CStr(v), d) Then dates += 1
                 maxLen = Math.Max(maxLen, CStr(v).Length)
@@ -370,6 +371,8 @@ Friend Class Session
         Next
         If blobs > 0 Then Return "varbinary(max)"
         If texts > 0 AndAlso dates = texts AndAlso ints + reals = 0 Then Return "datetime"
+        ' numbers outrank text (ISNULL(number, '')): blank text is then the number 0
+        If texts > 0 AndAlso blanks = texts AndAlso ints + reals > 0 Then texts = 0
         If texts > 0 Then Return If(maxLen <= 4000, "nvarchar(" & Math.Max(maxLen, 1) & ")", "nvarchar(max)")
         If reals > 0 Then Return "float"
         Return If(big, "bigint", "int")
