@@ -260,6 +260,65 @@ Public Class PurchasingTests
         Payment.Close()
     End Sub
 
+    ''' <summary>
+    ''' Pengeluaran Dana, Approval, No Ref, Jurnal: a request to pay an expense from the bank is
+    ''' entered (status 1) and its proof printed; it is approved (2), given the bank's reference
+    ''' through the input box with its blank proof printed (3), and journalled, debiting the
+    ''' expense and crediting the bank under the bank's voucher initial (4). A request without a
+    ''' description is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentRequestGoesThroughApprovalReferenceAndJournal()
+        Dim Request As Pengeluaran_Dana = FromMenu(Of Pengeluaran_Dana)("Pembelian", "Pengeluaran Dana")
+        ExecuteSql("delete from bank_keluar where kode_perusahaan = '001' and kode_account = '110200'")
+        ExecuteSql("insert into bank_keluar (kode_perusahaan, kode_account, inisial) values ('001', '110200', 'BK01')")
+        Request.BtnBersih.PerformClick()
+        Dim Code As String = Request.TxtKdTrans.Text
+        Press(Request.TxtKdTrans, Chr(13))
+        Dim Amount As String = CStr(1000 + CInt(Unique().Substring(5)))
+        Request.TxtRek.Text = "BANK A | 123 | PT JASA"
+        Request.CmbDebit.SelectedIndex = Request.CmbDebit.Items.IndexOf("610100 | BIAYA CHARGE EDC")
+        Request.CmbKasBank.SelectedIndex = Request.CmbKasBank.Items.IndexOf("110200 | BANK")
+        Request.TxtJlh.Text = Amount
+        Request.CmbJenis.SelectedIndex = 0
+        Assert.Equal(New String() {"Keterangan transaksi harus diisi . . ! !"}, Dialogs(Sub() Request.BtnSimpan.PerformClick()).ToArray())
+        Request.TxtKet.Text = "BIAYA " & Code
+        Assert.Equal(New String() {"Anda yakin akan simpan?"}, Dialogs(Sub() Request.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(New Object() {"1", CDec(Amount)}, Rows("select status, jumlah from pengeluaran_dana where kode_transaksi = '" & Code & "'").Rows(0).ItemArray)
+        Request.BtnTampil.PerformClick()
+        Request.Lv1.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Code).Checked = True
+        Request.BtnCetak.PerformClick()
+        Assert.IsType(Of Pengeluaran_Dana_Bukti_Rpt)(Shown())
+        Assert.Contains(Code, Shown().RecordSelectionFormula)
+        Request.Close()
+
+        Dim Approval As Pengeluaran_Dana_Approval = FromMenu(Of Pengeluaran_Dana_Approval)("Pembelian", "Approval Pengeluaran Dana")
+        Approval.Lv1.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Code).Checked = True
+        Dialogs(Sub() Approval.BtnOto.PerformClick())
+        Assert.Equal(New Object() {"2", "Y"}, Rows("select status, approval from pengeluaran_dana where kode_transaksi = '" & Code & "'").Rows(0).ItemArray)
+        Approval.Close()
+
+        Dim Reference As Pengeluaran_Dana_No_Ref = FromMenu(Of Pengeluaran_Dana_No_Ref)("Pembelian", "No Ref Pengeluaran Dana")
+        Select_(Reference.Lv1, Code)
+        Dialogs(Sub() Reference.InputNoReferensiToolStripMenuItem.PerformClick(), Nothing,
+                Sub(Box As Form)
+                    Box.Controls.OfType(Of TextBox)().Single().Text = "TRF" & Amount
+                    Box.Controls.OfType(Of Button)().First(Function(B) B.DialogResult = DialogResult.OK).PerformClick()
+                End Sub)
+        Assert.Equal(New Object() {"3", "TRF" & Amount}, Rows("select status, no_ref from pengeluaran_dana where kode_transaksi = '" & Code & "'").Rows(0).ItemArray)
+        Assert.IsType(Of Pengeluaran_Dana_Bukti_Blank)(Shown())
+        Reference.Close()
+
+        Dim Journal As Pengeluaran_Dana_Jurnal = FromMenu(Of Pengeluaran_Dana_Jurnal)("Pembelian", "Jurnal Pengeluaran Dana")
+        Select_(Journal.Lv1, Code)
+        Journal.Lv1.FocusedItem.Checked = True
+        Dialogs(Sub() Journal.BtnBuat.PerformClick())
+        Dim Voucher As String = CStr(Scalar("select kode_voucher from pengeluaran_dana where kode_transaksi = '" & Code & "' and status = '4'"))
+        Assert.StartsWith("BK01", Voucher)
+        Assert.Equal(New Object() {"610100", CDec(Amount), 0D, "110200", 0D, CDec(Amount)}, Rows("select kode_account, debit, kredit from detail_jurnal where kode_voucher = '" & Voucher & "' order by nomor").Rows.Cast(Of DataRow)().SelectMany(Function(R) R.ItemArray).ToArray())
+        Journal.Close()
+    End Sub
+
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
     Private Shared Function NewSupplier() As String
         Dim Code As String = "S" & Unique()
