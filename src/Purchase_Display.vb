@@ -242,7 +242,10 @@ Public Class Purchase_Display
     Private Sub CetakPurchaseInvoiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CetakPurchaseInvoiceToolStripMenuItem.Click
         If LvPI.Items.Count = 0 Then Exit Sub
 
+        ' Cetak_Faktur reads through BindingTrans, which needs the session OpenConnTrans opens.
+        OpenConnTrans()
         Cetak_Faktur(LvPI.FocusedItem.SubItems(1).Text)
+        CloseTrans()
     End Sub
 
     Private Sub Cetak_Faktur(ByVal Nomor_Faktur As String)

@@ -136,7 +136,10 @@ Public Class Stock_In_Display
         If LvPI.Items.Count = 0 OrElse LvPI.FocusedItem Is Nothing Then
             Exit Sub
         Else
+            ' Cetak_Faktur reads through BindingTrans, which needs the session OpenConnTrans opens.
+            OpenConnTrans()
             Cetak_Faktur(LvPI.FocusedItem.Text)
+            CloseTrans()
         End If
     End Sub
     Private Sub Cetak_Faktur(ByVal Nomor_Faktur As String)

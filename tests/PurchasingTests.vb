@@ -319,6 +319,61 @@ Public Class PurchasingTests
         Journal.Close()
     End Sub
 
+    ''' <summary>
+    ''' Daftar Purchase Invoice and Daftar Stock In: a supplier's invoice is found by its supplier
+    ''' code, its lots are shown, it is marked checked and unchecked, reprinted, and the unchecked
+    ''' list is printed; today's receipt is found, its lines shown and it is reprinted. A search by
+    ''' column without a column is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub PurchasesAndReceiptsAreBrowsedAndReprinted()
+        Dim Purchases As Purchase_Display = FromMenu(Of Purchase_Display)("Pembelian", "Daftar Purchase Invoice")
+        Grant("CEK PURCHASE INVOICE")
+        Dim Supplier As String = NewSupplier()
+        Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Invoice As String = NewPurchase(Supplier, Item, 4, 100000)
+        Dim Receipt As String = DateTime.Now.ToString("yyMMdd") & "SI" & Unique()
+        ExecuteSql("insert into stock_in (kode_perusahaan, no_faktur, tanggal, kode_supplier, keterangan, userid) values ('001', @number, getdate(), @supplier, 'KIRIMAN', 'ADMIN')",
+                   New SqlParameter("@number", Receipt), New SqlParameter("@supplier", Supplier))
+        ExecuteSql("insert into stock_in_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_modal, kode_supplier, kode_barang, jumlah, harga_beli, harga_jual, total) " &
+                   "values ('001', @number, 'PST', 'JAM', 'CASIO', 'PRIA', 'KM', @supplier, @item, 3, 100000, 150000, 300000)",
+                   New SqlParameter("@number", Receipt), New SqlParameter("@supplier", Supplier), New SqlParameter("@item", Item))
+
+        Purchases.ChkFilter.Checked = True
+        Purchases.CmbKolom.SelectedIndex = -1
+        Assert.Equal(New String() {"Kolom harus diisi . . ! !"}, Dialogs(Sub() Purchases.BtnCari.PerformClick()).ToArray())
+        Purchases.CmbKolom.SelectedIndex = Purchases.CmbKolom.Items.IndexOf("Kode_Supplier")
+        Purchases.TxtValue.Text = Supplier
+        Purchases.BtnCari.PerformClick()
+        Dim Row As ListViewItem = Purchases.LvPI.Items.Cast(Of ListViewItem)().Single()
+        Assert.Equal(Invoice, Row.SubItems(1).Text)
+        Row.Selected = True
+        Row.Focused = True
+        Raise(Purchases.LvPI, "OnClick", EventArgs.Empty)
+        Assert.Equal("4", Purchases.LvDetails.Items(0).SubItems(2).Text)
+        Purchases.CheckPurchaseInvoiceToolStripMenuItem.PerformClick()
+        Assert.Equal("Y", Scalar("select checked from purchase where no_faktur = '" & Invoice & "'"))
+        Purchases.UncheckPurchaseInvoiceToolStripMenuItem.PerformClick()
+        Assert.Equal(DBNull.Value, Scalar("select checked from purchase where no_faktur = '" & Invoice & "'"))
+        Purchases.CetakPurchaseInvoiceToolStripMenuItem.PerformClick()
+        Assert.IsType(Of Purchase_Invoice)(Shown())
+        Assert.Contains(Invoice, Shown().RecordSelectionFormula)
+        Purchases.BtnCetak.PerformClick()
+        Assert.IsType(Of Purchase_Display_Unchecked)(Shown())
+        Assert.Contains("ISNULL({Purchase.Checked}) and {Purchase.Kode_Supplier} like '*" & Supplier & "*'", Shown().RecordSelectionFormula)
+        Purchases.Close()
+
+        Dim Receipts As Stock_In_Display = FromMenu(Of Stock_In_Display)("Pembelian", "Daftar Stock In")
+        Receipts.BtnCari.PerformClick()
+        Select_(Receipts.LvPI, Receipt)
+        Raise(Receipts.LvPI, "OnClick", EventArgs.Empty)
+        Assert.Equal(Item, Receipts.LvDetails.Items(0).SubItems(4).Text)
+        Receipts.CetakPurchaseInvoiceToolStripMenuItem.PerformClick()
+        Assert.IsType(Of Stock_In_Faktur)(Shown())
+        Assert.Contains(Receipt, Shown().RecordSelectionFormula)
+        Receipts.Close()
+    End Sub
+
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
     Private Shared Function NewSupplier() As String
         Dim Code As String = "S" & Unique()
