@@ -7,34 +7,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class PurchasingTests
 
-    <Fact>
-    Public Sub Scratch()
-        Dim Screen As Form = FromMenu(Of Form)("Pembelian", IO.File.ReadAllText("/tmp/purch/screen.txt").Trim())
-        Screen.Location = New Drawing.Point(0, 0)
-        Application.DoEvents()
-        Threading.Thread.Sleep(500)
-        Application.DoEvents()
-        Process.Start("import", "-window root /tmp/purch/screen.png").WaitForExit()
-        Screen.Close()
-    End Sub
-
-    <Fact>
-    Public Sub Smoke()
-        Dim Log As New List(Of String)
-        Log.Add("login: " & String.Join("/", Login()) & " user=" & UserID)
-        For Each Caption As String In New String() {"Purchase Pre Order", "Purchase Order", "Otorisasi Purchase Order", "Daftar Purchase Invoice", "Stock In", "Daftar Stock In", "Retur Pembelian", "Daftar Retur Pembelian", "Retur Pembelian Kembali", "Rencana Pelunasan Pembelian", "Pelunasan Pembelian", "Pengeluaran Dana", "Approval Pengeluaran Dana", "No Ref Pengeluaran Dana", "Jurnal Pengeluaran Dana"}
-            Try
-                Dim Screen As Form = Nothing
-                Dim Messages = Dialogs(Sub() Screen = FromMenu(Of Form)("Pembelian", Caption))
-                Log.Add(Caption & " -> " & If(Screen Is Nothing, "NOTHING", Screen.GetType().Name & " " & Screen.Visible) & " | " & String.Join(" / ", Messages))
-                If Screen IsNot Nothing Then Screen.Close()
-            Catch ex As Exception
-                Log.Add(Caption & " EX " & ex.ToString())
-            End Try
-        Next
-        IO.File.WriteAllLines("/tmp/purch/smoke.txt", Log)
-    End Sub
-
     ''' <summary>
     ''' Purchase Pre Order: a supplier picked by code, two items picked from the lookup list with
     ''' their quantities, saved; the order and its lines are written and its form is handed to the
@@ -63,9 +35,9 @@ Public Class PurchasingTests
     ''' <summary>
     ''' Purchase Order, then Otorisasi Purchase Order: an order of two items (one with a 10%
     ''' discount) is saved and printed; it is approved from the list's menu and turned into a
-    ''' purchase invoice, which writes the invoice and its lots, raises the stock, lowers what is
-    ''' left on the order, posts a balanced journal and prints the invoice. A line without a
-    ''' quantity is refused first.
+    ''' purchase invoice (priced with the items' own discounts, none here), which writes the
+    ''' invoice and its lots, raises the stock, lowers what is left on the order, posts a balanced
+    ''' journal and prints the invoice. A line without a quantity is refused first.
     ''' </summary>
     <Fact>
     Public Sub OrderIsApprovedAndTurnedIntoAPurchaseInvoice()
@@ -372,6 +344,134 @@ Public Class PurchasingTests
         Assert.IsType(Of Stock_In_Faktur)(Shown())
         Assert.Contains(Receipt, Shown().RecordSelectionFormula)
         Receipts.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Rules of Purchase Order: an order past the supplier's credit limit is refused; a saved
+    ''' order loaded again by its number comes back in update mode with its lines and cannot be
+    ''' updated without the permission, nor once it has become a purchase invoice; deleting it
+    ''' removes the order and its lines.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderRulesCreditLimitUpdateAndDelete()
+        Dim Order As Purchase_Order = FromMenu(Of Purchase_Order)("Pembelian", "Purchase Order")
+        Dim Supplier As String = NewSupplier()
+        Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        NewPurchase(Supplier, Item, 1, 100000)
+        ExecuteSql("update suppliers set limit_kredit = 150000 where kode_supplier = @supplier", New SqlParameter("@supplier", Supplier))
+        PickSupplier(Order.TxtKdSupplier, Supplier)
+        PickItem(Order.TxtKdBarang, Order.LvBarang, Item, Order.TxtJlh, 1, Order.TxtNominal)
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?", "Hutang melebihi limit kredit supplier . . ! !"}, Dialogs(Sub() Order.BtnSimpan.PerformClick()).ToArray())
+        ExecuteSql("update suppliers set limit_kredit = 1000000000 where kode_supplier = @supplier", New SqlParameter("@supplier", Supplier))
+        Dim Number As String = Order.TxtNoFaktur.Text
+        Dialogs(Sub() Order.BtnSimpan.PerformClick())
+
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = 'UPDATE DATA PURCHASE ORDER'")
+        Order.TxtNoFaktur.Text = Number
+        Raise(Order.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal("&Update", Order.BtnSimpan.Text)
+        Assert.Equal(Item, Order.LvItems.Items(0).Text)
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?", "Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "UPDATE DATA PURCHASE ORDER!"}, Dialogs(Sub() Order.BtnSimpan.PerformClick()).ToArray())
+        Grant("UPDATE DATA PURCHASE ORDER")
+        ExecuteSql("update purchase set no_faktur_po = @number where kode_supplier = @supplier", New SqlParameter("@number", Number), New SqlParameter("@supplier", Supplier))
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?", "Nomor faktur PO sudah jadi pembelian," & vbCr & "update tidak dapat dilakukan!"}, Dialogs(Sub() Order.BtnSimpan.PerformClick()).ToArray())
+
+        Order.TxtNoFaktur.Text = Number
+        Raise(Order.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Dialogs(Sub() Order.BtnHapus.PerformClick())
+        Assert.Equal(0, CInt(Scalar("select count(*) from purchase_order where no_faktur = '" & Number & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from purchase_order_details where no_faktur = '" & Number & "'")))
+        Order.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Deleting a receipt (Stock In): it needs the permission, and it is refused once part of its
+    ''' lots has been used; otherwise the receipt, its purchase and lots go and the stock falls back.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceiptIsDeletedOnlyWithPermissionAndUnusedLots()
+        Dim Screen As Stock_In = FromMenu(Of Stock_In)("Pembelian", "Stock In")
+        Dim Supplier As String = NewSupplier()
+        Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        PickItem(Screen.TxtKdBarang, Screen.LvBarang, Item, Screen.TxtJlh, 3)
+        Dim Number As String = Screen.TxtNoFaktur.Text
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = 'HAPUS DATA STOCK IN'")
+
+        Screen.TxtNoFaktur.Text = Number
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "HAPUS DATA STOCK IN!"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Grant("HAPUS DATA STOCK IN")
+        ExecuteSql("update purchase_details set sisa = 2 where no_faktur = @number", New SqlParameter("@number", Number))
+        Assert.Equal("Stock hasil adjust masuk sudah dipakai," & vbCr & "update adjustment tidak dapat dilakukan..!!", Dialogs(Sub() Screen.BtnHapus.PerformClick()).Last())
+        ExecuteSql("update purchase_details set sisa = 3 where no_faktur = @number", New SqlParameter("@number", Number))
+        Dialogs(Sub() Screen.BtnHapus.PerformClick())
+
+        Assert.Equal(0, CInt(Scalar("select count(*) from stock_in where no_faktur = '" & Number & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from purchase_details where no_faktur = '" & Number & "'")))
+        Assert.Equal(0, CInt(Scalar("select stock from barang where kode_barang = '" & Item & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Rules of Retur Pembelian: items are looked up only after the purchase invoice number is
+    ''' given, and a return of more pieces than are in stock is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ReturnNeedsTheInvoiceNumberAndEnoughStock()
+        Dim Screen As Retur_Pembelian = FromMenu(Of Retur_Pembelian)("Pembelian", "Retur Pembelian")
+        Dim Supplier As String = NewSupplier()
+        Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Invoice As String = NewPurchase(Supplier, Item, 2, 100000)
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        Screen.TxtKet.Text = "RUSAK"
+
+        Assert.Contains("Nomor faktur pembelian harus diisi terlebih dahulu.", Dialogs(Sub() Screen.TxtKdBarang.Text = Item))
+        Assert.Equal("", Screen.TxtKdBarang.Text)
+        Screen.TxtNoFak.Text = Invoice
+        PickItem(Screen.TxtKdBarang, Screen.LBarang, Item, Screen.TxtJlh, 3, Screen.TxtNominal)
+        Screen.CmbJenis.SelectedIndex = 0
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?", "Stock tidak mencukupi untuk item : " & vbCr & Item & vbCr}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from retur_pembelian where kode_supplier = '" & Supplier & "'")))
+        Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Item & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Rules of paying suppliers: an invoice cannot be paid above what is owed and a return only
+    ''' by its (negative) amount; a payment request marked rejected in Approval ends as status 5.
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentsStayWithinTheDebtAndRejectedRequestsEnd()
+        Dim Payment As Pelunasan_Pembelian = FromMenu(Of Pelunasan_Pembelian)("Pembelian", "Pelunasan Pembelian")
+        Dim Supplier As String = NewSupplier()
+        Dim Invoice As String = NewPurchase(Supplier, NewItem(Supplier, 0, 100000, 150000), 2, 100000)
+        Dim Return_ As String = DateTime.Now.ToString("yyMMdd") & "RB" & Unique()
+        ExecuteSql("insert into retur_pembelian (kode_perusahaan, no_retur_beli, tanggal, kode_supplier, keterangan, userid, flag_pakai, flag_ppn, ppn, gtotal, jenis_retur, kembali) " &
+                   "values ('001', @number, getdate(), @supplier, 'RUSAK', 'ADMIN', 'T', 'T', 0, 50000, '1', '')", New SqlParameter("@number", Return_), New SqlParameter("@supplier", Supplier))
+
+        Payment.TxtNoFaktur.Text = Invoice
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal("200.000", Payment.TxtNilai.Text)
+        Payment.TxtBayar.Text = "250000"
+        Assert.Equal(New String() {"Jumlah bayar anda tidak boleh lebih dari nilai hutang . . ! !"}, Dialogs(Sub() Press(Payment.TxtBayar, Chr(13))).ToArray())
+        Payment.TxtNoFaktur.Text = Return_
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Payment.TxtBayar.Text = "50000"
+        Assert.Equal(New String() {"Pembayaran retur harus negatif . . ! !"}, Dialogs(Sub() Press(Payment.TxtBayar, Chr(13))).ToArray())
+        Assert.Equal(0, Payment.LFaktur.Items.Count)
+        Payment.Close()
+
+        Dim Code As String = Unique() & "/MSV/" & DateTime.Now.ToString("MM/yy")
+        ExecuteSql("insert into pengeluaran_dana (kode_perusahaan, kode_transaksi, tanggal, keterangan, rekening_tujuan, acc_debit, acc_kas_bank, jumlah, status, jenis, kode_proyek, kode_stock_owner) " &
+                   "values ('001', @code, getdate(), 'BIAYA', 'BANK A', '610100', '110200', 1000, '1', 'B', 'PUSAT', 'PST')", New SqlParameter("@code", Code))
+        Dim Approval As Pengeluaran_Dana_Approval = FromMenu(Of Pengeluaran_Dana_Approval)("Pembelian", "Approval Pengeluaran Dana")
+        Select_(Approval.Lv1, Code)
+        Approval.RejectToolStripMenuItem.PerformClick()
+        Dialogs(Sub() Approval.BtnOto.PerformClick())
+        Assert.Equal(New Object() {"5", "T"}, Rows("select status, approval from pengeluaran_dana where kode_transaksi = '" & Code & "'").Rows(0).ItemArray)
+        Approval.Close()
     End Sub
 
     ''' <summary>A supplier with a payables account and a large credit limit.</summary>
