@@ -72,7 +72,7 @@ Public Class PurchasingTests
         Dim Messages As List(Of String) = Dialogs(Sub() Approval.BtnUpdate.PerformClick())
 
         Assert.Equal(New String() {"Anda yakin akan update ke pembelian . . ? ?"}, Messages.ToArray())
-        Dim Invoice As String = CStr(Scalar("select no_faktur from purchase where no_faktur_po = '" & Number & "'"))
+        Dim Invoice As String = CStr(Scalar("select no_faktur from purchase where no_faktur_po = '" & Number & "' and kode_supplier = '" & Supplier & "'"))
         Assert.Equal(New Integer() {2, 5}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Invoice & "' order by urut"))
         Assert.Equal(3, CInt(Scalar("select stock from barang where kode_barang = '" & First & "'")))
         Assert.Equal(0, CInt(Scalar("select sum(sisa) from purchase_order_details where no_faktur = '" & Number & "'")))
@@ -228,7 +228,8 @@ Public Class PurchasingTests
         Assert.Equal("Y", Scalar("select lunas from purchase where no_faktur = '" & Invoice & "'"))
         Assert.Equal("Y", Scalar("select flag_pakai from retur_pembelian where no_retur_beli = '" & Return_ & "'"))
         Assert.Equal(750000.0, CDbl(Scalar("select total from pelunasan_pembelian_bayar where no_pelunasan = '" & Number & "'")))
-        Assert.Equal(New Double() {750000, 750000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '210100' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '110100'"))
+        Dim Voucher As String = CStr(Scalar("select kode_voucher from jurnal where ref_no = '" & Number & "' and kode_voucher = (select max(kode_voucher) from pelunasan_pembelian_rencana where kode_pp = '" & Code & "')"))
+        Assert.Equal(New Double() {750000, 750000}, Column(Of Double)("select sum(debit) from detail_jurnal where kode_voucher = '" & Voucher & "' and kode_account = '210100' union all select sum(kredit) from detail_jurnal where kode_voucher = '" & Voucher & "' and kode_account = '110100'"))
         Payment.Close()
     End Sub
 
