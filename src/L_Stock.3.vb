@@ -10,7 +10,8 @@ Partial Public Class L_Stock
     ''' <summary>
     ''' The stock movements of one item between @awal and @akhir, one row per document line:
     ''' tanggal, no_faktur, keterangan and jumlah (in positive, out negative), from the documents
-    ''' L_Kepala_Rekap counts.
+    ''' the stock movement summaries (L_Kepala_Rekap, L_Kepala_Rekap_Gabungan) count; a transfer
+    ''' leaves the sending branch on its date and reaches the receiving one when received.
     ''' </summary>
     Private Shared ReadOnly SqlMutasi As String = String.Join(" union all ", New String() {
         Bagian("purchase", "purchase_details", "no_faktur", "PEMBELIAN", 1, "kode_stock_owner", "tanggal", " and substring(a.no_faktur,7,2) = 'PI'"),
