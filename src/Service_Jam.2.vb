@@ -3,22 +3,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Service_Jam
     Inherits System.Windows.Forms.Form
 
-    Private Const WM_CAP_DRIVER_CONNECT As Integer = 1034
-    Private Const WM_CAP_DRIVER_DISCONNECT As Integer = 1035
-    Private Const WM_CAP_SET_PREVIEWRATE As Integer = 1076
-    Private Const WM_CAP_SET_SCALE As Integer = 1077
-    Private Const WM_CAP_SET_PREVIEW As Integer = 1074
-    Private Const WM_CAP_EDIT_COPY As Integer = 1054
-
-    Declare Function SendMessage Lib "user32" _
-        Alias "SendMessageA" (ByVal hwnd As Integer, _
-        ByVal wMsg As Integer, ByVal wParam As Integer, _
-        <MarshalAs(UnmanagedType.AsAny)> ByVal lParam As Object) As Integer
-    Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
-    Declare Function DestroyWindow Lib "user32" (ByVal hndw As Integer) As Boolean
-    Declare Function capCreateCaptureWindowA Lib "avicap32.dll" (ByVal lpszWindowName As String, ByVal dwStyle As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Short, ByVal hWndParent As Integer, ByVal nID As Integer) As Integer
-    Declare Function capGetDriverDescriptionA Lib "avicap32.dll" (ByVal wDriver As Short, ByVal lpszName As String, ByVal cbName As Integer, ByVal lpszVer As String, ByVal cbVer As Integer) As Boolean
-
     Private Sub LoadDeviceList()
         Dim strName As String = Space(100)
         Dim strVer As String = Space(100)
