@@ -222,11 +222,11 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub Service_Jam_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Service_Jam_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         LService.Focus()
     End Sub
 
-    Private Sub Service_Jam_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Service_Jam_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         LBarang.Location = New System.Drawing.Point(22, 304)
         LCustomer.Location = New System.Drawing.Point(19, 46)
         LJasaCari.Location = New System.Drawing.Point(22, 453)

@@ -411,7 +411,7 @@ Partial Public Class Service_Jam
     ''' The Enter key walks the search controls in order and skips any that are disabled or
     ''' read-only, ending on BtnCari.
     ''' </summary>
-    Private Sub ChkTgl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkTgl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkTgl.KeyPress
         If e.KeyChar = Chr(13) Then
             If Tgl1.Enabled = True Then
                 Tgl1.Focus()
@@ -421,7 +421,7 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl1.KeyPress
         If e.KeyChar = Chr(13) Then
             If Tgl2.Enabled = True Then
                 Tgl2.Focus()
@@ -431,13 +431,13 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl2.KeyPress
         If e.KeyChar = Chr(13) Then
             ChkParam.Focus()
         End If
     End Sub
 
-    Private Sub ChkParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkParam.KeyPress
         If e.KeyChar = Chr(13) Then
             If CmbParam.Enabled = True Then
                 CmbParam.Focus()
@@ -447,7 +447,7 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub CmbParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbParam.KeyPress
         If e.KeyChar = Chr(13) Then
             If Not TxtValue.ReadOnly Then
                 TxtValue.Focus()
@@ -457,13 +457,13 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub TxtValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtValue.KeyPress
         If e.KeyChar = Chr(13) Then
             BtnCari.Focus()
         End If
     End Sub
 
-    Private Sub BtnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCari.Click
         If ChkTgl.Checked Then
             ' A reversed range is rejected before any query runs. Both pickers reset to the local
             ' date, and the list keeps its previous results.
@@ -537,7 +537,7 @@ Partial Public Class Service_Jam
     ''' Unchecking resets both pickers to the local date, so re-checking starts from today rather
     ''' than the old range.
     ''' </summary>
-    Private Sub ChkTgl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkTgl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkTgl.CheckedChanged
         If ChkTgl.Checked Then
             Tgl1.Enabled = True
             Tgl2.Enabled = True
@@ -553,7 +553,7 @@ Partial Public Class Service_Jam
     ''' Unchecking clears the field and the value. Checking again does not reselect an item, so the
     ''' search skips the field filter until one is picked.
     ''' </summary>
-    Private Sub ChkParam_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkParam_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkParam.CheckedChanged
         If ChkParam.Checked Then
             CmbParam.Enabled = True
             TxtValue.ReadOnly = False

@@ -42,7 +42,7 @@ Partial Public Class Service_Jam
         CloseConn()
     End Sub
 
-    Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
         ' Subitem 1 is kode_customer, matching the column order filled in TxtNamaCust_TextChanged.
         Dim ss As String = LCustomer.FocusedItem.SubItems(1).Text
         TxtKdCust.Text = ss
@@ -52,7 +52,7 @@ Partial Public Class Service_Jam
         TxtKdCust_Leave(LCustomer, e)   'pemanggilan leave
     End Sub
 
-    Private Sub LCustomer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub LCustomer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LCustomer.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter on a highlighted row acts as a double-click.
             LCustomer_DoubleClick(LCustomer, e)
@@ -83,7 +83,7 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub TxtJenisTali_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtJenisTali_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJenisTali.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtWarnaTali.Focus()
         End If

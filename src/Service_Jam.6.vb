@@ -342,7 +342,7 @@ Partial Public Class Service_Jam
     ''' <summary>
     ''' The kind is blank when the chosen row came from the general service query.
     ''' </summary>
-    Private Sub LJasaCari_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LJasaCari_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LJasaCari.DoubleClick
         Dim xKdJasa, xKdJenis, xHjual As String
 
         xKdJasa = LJasaCari.FocusedItem.Text
@@ -426,7 +426,7 @@ Partial Public Class Service_Jam
         Kosong(False)
         LService.Focus()
     End Sub
-    Private Sub TxtTDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtTDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtTDP.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbGCB.Focus()
         End If
@@ -435,7 +435,7 @@ Partial Public Class Service_Jam
             e.KeyChar = Chr(0)
         End If
     End Sub
-    Private Sub TxtTDP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtTDP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtTDP.TextChanged
         HitungAll()
     End Sub
 

@@ -135,7 +135,7 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub TxtDiskonJasa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtDiskonJasa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDiskonJasa.KeyPress
         If e.KeyChar = Chr(13) Then
             If Grant_Oto("TAMBAH DATA SERVICE JAM JASA", True) = False Then Exit Sub
 
@@ -369,11 +369,11 @@ Partial Public Class Service_Jam
         Call HitungAll()
     End Sub
 
-    Private Sub TxtDiskonJasa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiskonJasa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtDiskonJasa.TextChanged
         Call HitungAll()
     End Sub
 
-    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbGCB.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbCB.Focus()
         End If
@@ -384,7 +384,7 @@ Partial Public Class Service_Jam
     ''' ordered by cara_bayar. Each item reads "cara_bayar | kode_account | charge", with the charge
     ''' in N2 format, so 2.5 shows as 2.50.
     ''' </summary>
-    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbGCB.SelectedIndexChanged
         Call OpenConn()
 
         CmbCB.Items.Clear()

@@ -10,7 +10,7 @@ Partial Public Class Service_Jam
     ''' Enter validates and appends one payment-method row to LCB. DP, group, method, amount and
     ''' charge must all be filled first.
     ''' </summary>
-    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCBJlh.KeyPress
         If e.KeyChar = Chr(13) Then
             If TxtTDP.Text.Trim.Length = 0 Or Val(TxtTDP.Text) = 0 Then
                 MessageBox.Show("Down payment harus diisi terlebih dahulu!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -101,7 +101,7 @@ Partial Public Class Service_Jam
     ''' Editing works as take-out-and-re-add. The focused row fills the group, method, amount and
     ''' charge editors and is removed. The user must press Enter again to put it back.
     ''' </summary>
-    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCB.DoubleClick
         If LCB.Items.Count = 0 Then Exit Sub
         For i As Integer = 0 To CmbGCB.Items.Count - 1
             If CmbGCB.Items(i).ToString.ToUpper = LCB.FocusedItem.SubItems(5).Text.ToUpper Then
@@ -127,13 +127,13 @@ Partial Public Class Service_Jam
         HitungAll()
     End Sub
 
-    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbCB.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtCBJlh.Focus()
         End If
     End Sub
 
-    Private Sub TxtCBJlh_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtCBJlh_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCBJlh.TextChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
         xSplit = CmbCB.Text.Split("|")
         ' Charge = percent from segment 2 × amount / 100, rounded to 2 places. Example: 2.5
@@ -141,7 +141,7 @@ Partial Public Class Service_Jam
         TxtCharge.Text = Math.Round(ChangeDotToComma(xSplit(2).Trim) * ChangeDotToNothing(TxtCBJlh.Text) / 100, 2)
     End Sub
 
-    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbCB.SelectedIndexChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
 
         ' A newly chosen method defaults to the unpaid part of the DP. Example: DP 1.000.000 with
@@ -152,7 +152,7 @@ Partial Public Class Service_Jam
         TxtCharge.Text = Math.Round(ChangeDotToComma(xSplit(2).Trim) * ChangeDotToNothing(TxtCBJlh.Text) / 100, 2)
     End Sub
 
-    Private Sub TxtDiskonBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtDiskonBarang_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDiskonBarang.KeyPress
         If e.KeyChar = Chr(13) Then
             ' Enter needs the grant check before ASK runs.
             If Not Grant_Oto("TAMBAH DATA SERVICE JAM BARANG", True) Then Exit Sub
@@ -162,11 +162,11 @@ Partial Public Class Service_Jam
         If Not (e.KeyChar >= "0" And e.KeyChar <= "9" Or e.KeyChar = vbBack) Then e.KeyChar = ""
     End Sub
 
-    Private Sub TxtDiskonBarang_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiskonBarang_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiskonBarang.TextChanged
         HitungAll()
     End Sub
 
-    Private Sub LJasaCari_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub LJasaCari_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LJasaCari.KeyDown
         ' Enter reuses the double-click handler.
         If e.KeyCode = Keys.Enter Then LJasaCari_DoubleClick(LJasaCari, e)
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class Service_Jam_AAAA
     ''' </summary>
     Dim Lv As ListViewItem
 
-    Private Sub Service_Jam_NT_1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Service_Jam_NT_1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The customer lookup list is placed at a fixed spot and stays hidden until it is needed.
         Dim xLoc As New Point

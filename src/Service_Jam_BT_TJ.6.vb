@@ -289,13 +289,13 @@ Partial Public Class Service_Jam_BT_TJ
             LvKet_DoubleClick(LvKet, e)
         End If
     End Sub
-    Private Sub CmbId_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbId_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbId.KeyPress
         If e.KeyChar = Chr(13) Then ASK1()
     End Sub
-    Private Sub CmbGaransi_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbGaransi_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbGaransi.KeyPress
         If e.KeyChar = Chr(13) Then CmbId.Focus()
     End Sub
-    Private Sub CmbGaransi_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbGaransi_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbGaransi.SelectedIndexChanged
         ' Warranty expiry is counted from the server date, not the local clock. Choosing "24"
         ' gives the server date plus 24 months; an empty choice gives the server date itself.
         Dim n As DateTime = GetServerDate()
@@ -313,7 +313,7 @@ Partial Public Class Service_Jam_BT_TJ
     ''' This acts as a toggle. Closing the panel clears the form and switches controls back; opening
     ''' it reloads the ticket list.
     ''' </summary>
-    Private Sub BtnTampil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnTampil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTampil.Click
         If GroupBox2.Visible = True Then
             GroupBox2.Visible = False
             KoSoNg1()
@@ -353,7 +353,7 @@ Partial Public Class Service_Jam_BT_TJ
     ''' <summary>
     ''' This reloads the same open-ticket list without toggling the panel.
     ''' </summary>
-    Private Sub BtnRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRef.Click
         LvHeader.Items.Clear()
         LvDetail.Items.Clear()
         Pic1.Image = Nothing

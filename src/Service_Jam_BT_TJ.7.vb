@@ -6,7 +6,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class Service_Jam_BT_TJ
     Inherits System.Windows.Forms.Form
 
-    Private Sub LvHeader_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvHeader_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvHeader.Click
         If LvHeader.Items.Count = 0 Then Exit Sub
         LvDetail.Items.Clear()
 
@@ -68,7 +68,7 @@ Partial Public Class Service_Jam_BT_TJ
         Call CloseConn()
     End Sub
 
-    Private Sub LvHeader_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvHeader_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvHeader.DoubleClick
         If LvHeader.Items.Count = 0 Then Exit Sub
 
         LblID.Text = LvHeader.FocusedItem.Text
@@ -128,7 +128,7 @@ Partial Public Class Service_Jam_BT_TJ
         TxtNoFaktur.Text = "SV" & xInitial & Format(TglFaktur.Value, "yyMMdd") & General_Class.Get_Last_Number("service_jam", "no_faktur", 2, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_faktur,10)", "SV" & xInitial & Format(TglFaktur.Value, "yyMMdd"))
     End Sub
 
-    Private Sub HapusToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HapusToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HapusToolStripMenuItem.Click
         If LvHeader.Items.Count = 0 Then Exit Sub
         Dim Isi As String
         Isi = MessageBox.Show("Anda yakin akan batalkan data ini?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
