@@ -269,7 +269,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
         End Try
     End Sub
 
-    Private Sub Service_Jam_Ditinggal_Selesai_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Service_Jam_Ditinggal_Selesai_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LBarang.Location = New System.Drawing.Point(33, 71)
         LvFinal.Location = New System.Drawing.Point(12, 12)
 
