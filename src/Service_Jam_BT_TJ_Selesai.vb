@@ -265,7 +265,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
         End Try
     End Sub
 
-    Private Sub Service_Jam_BT_TJ_Selesai_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Service_Jam_BT_TJ_Selesai_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Stretching makes the 640x480 frames fill both boxes whatever their size.
         picCapture.SizeMode = PictureBoxSizeMode.StretchImage
         Preview.SizeMode = PictureBoxSizeMode.StretchImage
