@@ -53,7 +53,7 @@ Partial Public Class Service_Jam_Selesai
         Return Replace(value, "'", "''")
     End Function
 
-    Private Sub TxtNoFaktur_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNoFaktur_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNoFaktur.Leave
         ' A blank number loads nothing, so the screen keeps what it showed before.
         If TxtNoFaktur.Text.Trim.Length = 0 Then Exit Sub
         OpenConn()
@@ -280,7 +280,7 @@ Partial Public Class Service_Jam_Selesai
         TxtTotal.Text = Format(TCB, "N0")
     End Sub
 
-    Private Sub CmbJenis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbJenis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbJenis.SelectedIndexChanged
         OpenConn()
         Dim dr As SqlDataReader
         CmbMerk.Items.Clear()
@@ -299,16 +299,16 @@ Partial Public Class Service_Jam_Selesai
         CmbMerk.SelectedIndex = -1
     End Sub
 
-    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 
-    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
         Kosong()
         LService.Focus()
     End Sub
 
-    Private Sub TxtTDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtTDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtTDP.KeyPress
         If e.KeyChar = Chr(13) Then
             BtnSimpan.Focus()
         End If
@@ -320,7 +320,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub TxtTDP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtTDP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtTDP.TextChanged
         ' Also runs when loading sets the deposit, before the lists are reloaded, and again once
         ' the load finishes.
         HitungAll()

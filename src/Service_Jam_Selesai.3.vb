@@ -15,7 +15,7 @@ Partial Public Class Service_Jam_Selesai
     Friend WithEvents CmbCB As System.Windows.Forms.ComboBox
     Friend WithEvents TxtCBJlh As System.Windows.Forms.TextBox
 
-    Private Sub BtnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSimpan.Click
         If TxtNoFaktur.Text.Trim.Length = 0 Then
             MessageBox.Show("Nomor faktur harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             LService.Focus() : Exit Sub
@@ -222,7 +222,7 @@ Partial Public Class Service_Jam_Selesai
         Cmd.Parameters.AddWithValue(name, value)
     End Sub
 
-    Private Sub ChkSelesai_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChkSelesai_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkSelesai.CheckedChanged
         If ChkSelesai.Checked = True Then
             TglSelesai.Enabled = True
         Else
@@ -231,7 +231,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub ChkAmbil_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChkAmbil_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkAmbil.CheckedChanged
         If ChkAmbil.Checked = True Then
             TglAmbil.Enabled = True
             TabControl1.SelectedTab = TabPage6
@@ -241,7 +241,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub ChkSelesai_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkSelesai_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkSelesai.KeyPress
         If e.KeyChar = Chr(13) Then
             If TglSelesai.Enabled = True Then
                 TglSelesai.Focus()
@@ -251,7 +251,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub ChkAmbil_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkAmbil_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkAmbil.KeyPress
         If e.KeyChar = Chr(13) Then
             If TglAmbil.Enabled = True Then
                 TglAmbil.Focus()
@@ -261,13 +261,13 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbGCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbGCB.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbCB.Focus()
         End If
     End Sub
 
-    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LCB_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCB.DoubleClick
         If LCB.Items.Count = 0 Then Exit Sub
 
         Dim i, n As Integer
@@ -295,7 +295,7 @@ Partial Public Class Service_Jam_Selesai
         HitungAll()
     End Sub
 
-    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbGCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbGCB.SelectedIndexChanged
         OpenConn()
 
         CmbCB.Items.Clear()
@@ -316,13 +316,13 @@ Partial Public Class Service_Jam_Selesai
         CloseConn()
     End Sub
 
-    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbCB_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbCB.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtCBJlh.Focus()
         End If
     End Sub
 
-    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtCBJlh_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCBJlh.KeyPress
         If e.KeyChar = Chr(13) Then
             If CmbGCB.SelectedIndex = -1 Then
                 MessageBox.Show("Group cara bayar harus diisi terlebih dahulu . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -391,14 +391,14 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub TxtCBJlh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtCBJlh_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtCBJlh.TextChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
 
         xSplit = Me.CmbCB.Text.Split("|")
         TxtCharge.Text = Math.Round(CDbl(ChangeDotToComma(xSplit(2).Trim)) * ChangeDotToNothing(TxtCBJlh.Text) / 100, 2)
     End Sub
 
-    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbCB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbCB.SelectedIndexChanged
         If CmbCB.Text.Trim.Length = 0 Then Exit Sub
         TxtCBJlh.Text = ChangeDotToNothing(TxtTBJ.Text) - ChangeDotToNothing(TxtTotal.Text)
         TxtCharge.Text = "0"
@@ -406,7 +406,7 @@ Partial Public Class Service_Jam_Selesai
         TxtCharge.Text = Math.Round(CDbl(ChangeDotToComma(xSplit(2).Trim)) * ChangeDotToNothing(TxtCBJlh.Text) / 100, 2)
     End Sub
 
-    Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCetak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
         If Grant_Oto("CETAK ULANG FAKTUR SERVICE JAM", True) = False Then
             Exit Sub
         End If

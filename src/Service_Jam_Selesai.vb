@@ -12,7 +12,7 @@ Partial Public Class Service_Jam_Selesai
         SendMessage(hHwnd, WM_CAP_DRIVER_DISCONNECT, iDevice, 0)
         DestroyWindow(hHwnd)
     End Sub
-    Private Sub BtnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnStart.Click
         If TxtNoFaktur.Text.Trim.Length = 0 Then
             MessageBox.Show("Nomor faktur belum dipilih!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             LService.Focus()
@@ -24,14 +24,14 @@ Partial Public Class Service_Jam_Selesai
         DestroyWindow(hHwnd)
         OpenPreviewWindow()
     End Sub
-    Private Sub BtnStop_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnStop.Click
         ClosePreviewWindow()
         BtnCapture.Enabled = False
         BtnStart.Enabled = True
         BtnStop.Enabled = False
     End Sub
 
-    Private Sub BtnCapture_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnCapture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCapture.Click
         Dim MyImage As System.Drawing.Image
         Dim MyData As IDataObject
         ' Cleared first so a capture that yields no bitmap cannot leave the previous frame for
@@ -56,7 +56,7 @@ Partial Public Class Service_Jam_Selesai
             BtnAdd.Enabled = True
         End If
     End Sub
-    Private Sub BtnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAdd.Click
         If TxtNoFaktur.Text.Trim.Length = 0 Then
             MessageBox.Show("Nomor faktur belum dipilih!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             LService.Focus()
@@ -92,7 +92,7 @@ Partial Public Class Service_Jam_Selesai
         BtnAdd.Enabled = False
         Preview.Image = Nothing
     End Sub
-    Private Sub LvFoto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvFoto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvFoto.DoubleClick
         If LvFoto.Items.Count = 0 Then Exit Sub
         Dim xmsg As String = MessageBox.Show("Anda yakin akan hapus " & LvFoto.FocusedItem.Text & "?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If xmsg = vbNo Then Exit Sub
@@ -119,7 +119,7 @@ Partial Public Class Service_Jam_Selesai
             MessageBox.Show(ex.Message)
         End Try
     End Sub
-    Private Sub LvFoto_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvFoto_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvFoto.SelectedIndexChanged
         If LvFoto.Items.Count = 0 Then Exit Sub
         ' While the save button reads "&Simpan", as Kosong leaves it, photos come from the jpg
         ' files only. Otherwise the database row is tried first and the file is the fallback.
@@ -158,10 +158,10 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub Service_Jam_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Service_Jam_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         LService.Focus()
     End Sub
-    Private Sub Service_Jam_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Service_Jam_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         picCapture.SizeMode = PictureBoxSizeMode.StretchImage
         Preview.SizeMode = PictureBoxSizeMode.StretchImage
         Kosong()
@@ -318,7 +318,7 @@ Partial Public Class Service_Jam_Selesai
             TxtNoFaktur.ReadOnly = False
         End If
     End Sub
-    Private Sub ChkTgl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkTgl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkTgl.KeyPress
         If e.KeyChar = Chr(13) Then
             If Tgl1.Enabled Then
                 Tgl1.Focus()
@@ -328,7 +328,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl1.KeyPress
         If e.KeyChar = Chr(13) Then
             If Tgl2.Enabled Then
                 Tgl2.Focus()
@@ -338,13 +338,13 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Tgl2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tgl2.KeyPress
         If e.KeyChar = Chr(13) Then
             ChkParam.Focus()
         End If
     End Sub
 
-    Private Sub ChkParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ChkParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ChkParam.KeyPress
         If e.KeyChar = Chr(13) Then
             If CmbParam.Enabled Then
                 CmbParam.Focus()
@@ -354,7 +354,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub CmbParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CmbParam_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbParam.KeyPress
         If e.KeyChar = Chr(13) Then
             If TxtValue.ReadOnly = False Then
                 TxtValue.Focus()
@@ -364,12 +364,12 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub TxtValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtValue.KeyPress
         If e.KeyChar = Chr(13) Then
             BtnCari.Focus()
         End If
     End Sub
-    Private Sub BtnCari_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnCari_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCari.Click
         If ChkTgl.Checked Then
             ' A reversed range is rejected and both dates are reset to today.
             If Tgl1.Value > Tgl2.Value Then
@@ -426,7 +426,7 @@ Partial Public Class Service_Jam_Selesai
         CloseConn()
     End Sub
 
-    Private Sub ChkTgl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkTgl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkTgl.CheckedChanged
         If ChkTgl.Checked Then
             Tgl1.Enabled = True : Tgl2.Enabled = True
         Else
@@ -436,7 +436,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub ChkParam_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChkParam_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkParam.CheckedChanged
         If ChkParam.Checked Then
             CmbParam.Enabled = True : TxtValue.ReadOnly = False
         Else
@@ -447,7 +447,7 @@ Partial Public Class Service_Jam_Selesai
         End If
     End Sub
 
-    Private Sub LService_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LService_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LService.SelectedIndexChanged
         If LService.Items.Count = 0 Then
             Exit Sub
         End If
@@ -456,7 +456,7 @@ Partial Public Class Service_Jam_Selesai
         ' handling as leaving the field.
         TxtNoFaktur_Leave(LService, e)
     End Sub
-    Private Sub TxtNoFaktur_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNoFaktur_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNoFaktur.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbKCust.Focus()
             Exit Sub
