@@ -244,23 +244,23 @@ Partial Public Class Service_Jam_Klaim_Garansi
         TxtKodeBarang.Focus()
     End Sub
 
-    Private Sub BtnExit_Click(sender As Object, e As EventArgs)
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 
-    Private Sub TxtKondisiKlaim_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtKondisiKlaim_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtKondisiKlaim.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtPermintaanKlaim.Focus()
         End If
     End Sub
 
-    Private Sub TxtPermintaanKlaim_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtPermintaanKlaim_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtPermintaanKlaim.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbGCB.Focus()
         End If
     End Sub
 
-    Private Sub LvKlaim_Click(sender As Object, e As EventArgs)
+    Private Sub LvKlaim_Click(sender As Object, e As EventArgs) Handles LvKlaim.Click
         If LvKlaim.Items.Count = 0 Then Exit Sub
         OpenConn()
         LvKlaimDetails.Items.Clear()
@@ -285,19 +285,19 @@ Partial Public Class Service_Jam_Klaim_Garansi
         CloseConn()
     End Sub
 
-    Private Sub CmbTeknisi_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub CmbTeknisi_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbTeknisi.KeyPress
         If e.KeyChar = Chr(13) Then
             TxtKondisiKlaim.Focus()
         End If
     End Sub
 
-    Private Sub CmbGCB_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub CmbGCB_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbGCB.KeyPress
         If e.KeyChar = Chr(13) Then
             CmbCB.Focus()
         End If
     End Sub
 
-    Private Sub CmbGCB_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbGCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbGCB.SelectedIndexChanged
         OpenConn()
         CmbCB.Items.Clear()
         SQL = "Select a.* "
@@ -319,13 +319,13 @@ Partial Public Class Service_Jam_Klaim_Garansi
         CloseConn()
     End Sub
 
-    Private Sub CmbCB_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub CmbCB_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbCB.KeyPress
         If e.KeyChar = Chr(13) Then
             BtnSimpan.Focus()
         End If
     End Sub
 
-    Private Sub CetakTandaTerimaBarangKonsumenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CetakTandaTerimaBarangKonsumenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CetakTandaTerimaBarangKonsumenToolStripMenuItem.Click
         If LvService.Items.Count = 0 Then Exit Sub
         Dim msg As String = MessageBox.Show("Cetak tanda terima barang konsumen klaim garansi?", _
                                             "Perhatian", _
@@ -335,7 +335,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
         LvService.Focus()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         If LvService.Items.Count = 0 Then Exit Sub
         Dim jenis As String
         ' Column 7 holds the service type. Photos are only opened for the two types below.

@@ -180,7 +180,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
         CloseConn()
     End Sub
 
-    Private Sub LvDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LvDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvDetails.Click
         If LvDetails.Items.Count = 0 Then
             Exit Sub
         End If
@@ -216,7 +216,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
         CloseConn()
     End Sub
 
-    Private Sub LvDetailsBarang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LvDetailsBarang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvDetailsBarang.Click
         If LvDetailsBarang.Items.Count = 0 Then
             Exit Sub
         End If
