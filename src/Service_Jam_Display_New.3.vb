@@ -171,7 +171,7 @@ Partial Public Class Service_Jam_Display_New
 
         LService.Focus()
     End Sub
-    Private Sub CetakSuratPernyataanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CetakSuratPernyataanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CetakSuratPernyataanToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         ' cetak surat pernyataan (khusus yang nota FC diwakilkan/nota hilang)
@@ -210,7 +210,7 @@ Partial Public Class Service_Jam_Display_New
         LService.Focus()
         Print_Form1.Focus()
     End Sub
-    Private Sub KartuGaransiBateraiToolStripMenuItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub KartuGaransiBateraiToolStripMenuItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KartuGaransiBateraiToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG GARANSI BATERAI", True) Then Exit Sub
@@ -242,7 +242,7 @@ Partial Public Class Service_Jam_Display_New
         LService.Focus()
         Print_Form2.Focus()
     End Sub
-    Private Sub CetakUlangPemakaianAlatToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CetakUlangPemakaianAlatToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CetakUlangPemakaianAlatToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG PEMAKAIAN ALAT", True) Then Exit Sub
@@ -277,7 +277,7 @@ Partial Public Class Service_Jam_Display_New
     ''' This handler uses the same authorization key as the DP receipt reprint but prints the
     ''' settlement receipt.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG FAKTUR KWITANSI SERVICE JAM", True) Then Exit Sub
@@ -308,7 +308,7 @@ Partial Public Class Service_Jam_Display_New
         Cetak_Kwitansi(LService.FocusedItem.Text, False, False, "", False)
         LService.Focus()
     End Sub
-    Private Sub CetakUlangTandaTerimaBarangServiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CetakUlangTandaTerimaBarangServiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CetakUlangTandaTerimaBarangServiceToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG TANDA TERIMA SERVICE", True) Then Exit Sub
@@ -342,7 +342,7 @@ Partial Public Class Service_Jam_Display_New
         LService.Focus()
         Print_Form.Focus()
     End Sub
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG FAKTUR KWITANSI SERVICE JAM", True) Then Exit Sub
@@ -373,7 +373,7 @@ Partial Public Class Service_Jam_Display_New
         Cetak_Kwitansi(LService.FocusedItem.Text, True, True, "", False)
         LService.Focus()
     End Sub
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         If Not Grant_Oto("CETAK ULANG FAKTUR KWITANSI SERVICE JAM", True) Then Exit Sub
@@ -408,7 +408,7 @@ Partial Public Class Service_Jam_Display_New
     ''' Copies a chosen file into the "surat" folder under the application folder, named after the
     ''' invoice. The Buka handler below finds it again by that name.
     ''' </summary>
-    Private Sub SimpanSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SimpanSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimpanSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         Dim NoFaktur As String = LService.FocusedItem.Text
@@ -462,7 +462,7 @@ Partial Public Class Service_Jam_Display_New
     ''' <summary>
     ''' Opens the file stored for the focused invoice with its associated Windows program.
     ''' </summary>
-    Private Sub BukaSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BukaSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BukaSuratPernyataanNotaHilangAtauDiwakilkanToolStripMenuItem.Click
         If LService.Items.Count = 0 Then Exit Sub
 
         Dim NoFaktur As String = LService.FocusedItem.Text

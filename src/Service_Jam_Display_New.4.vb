@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Service_Jam_Display_New
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         If LService.Items.Count = 0 Then Exit Sub
         ' Column 8 holds the service type; quick-service jobs have no job order to reprint.
         If LService.FocusedItem.SubItems(8).Text.Trim.ToUpper = "SERVICE CEPAT" Then
@@ -48,7 +48,7 @@ Partial Public Class Service_Jam_Display_New
     End Sub
 
     '#####################################################################
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         If LService.Items.Count = 0 Then Exit Sub
         Dim Jwb As String = MessageBox.Show("Cetak ulang pembatalan service?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Jwb = DialogResult.No Then Exit Sub
@@ -58,7 +58,7 @@ Partial Public Class Service_Jam_Display_New
     End Sub
 
     '#####################################################################
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         If LService.Items.Count = 0 Then Exit Sub
         Dim Jwb As String = MessageBox.Show("Cetak tanda terima barang konsumen (PO)?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Jwb = DialogResult.No Then Exit Sub
@@ -68,7 +68,7 @@ Partial Public Class Service_Jam_Display_New
     End Sub
 
     '#####################################################################
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         If LService.Items.Count = 0 Then Exit Sub
 
 

@@ -5,7 +5,7 @@ Partial Public Class Service_Jam_Display_New
     Inherits System.Windows.Forms.Form
 
     Dim Lv As ListViewItem
-    Dim LTanggal, LParam As ArrayList
+    Dim LTanggal As New ArrayList, LParam As New ArrayList
 
     Friend WithEvents LvJasa As System.Windows.Forms.ListView
     Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
