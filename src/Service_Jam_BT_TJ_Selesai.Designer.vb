@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Service_Jam_BT_TJ_Selesai
     Inherits System.Windows.Forms.Form
 

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Service_Jam_Display_New
     Inherits System.Windows.Forms.Form
 

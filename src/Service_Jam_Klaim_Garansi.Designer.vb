@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Service_Jam_Klaim_Garansi
     Inherits System.Windows.Forms.Form
 
