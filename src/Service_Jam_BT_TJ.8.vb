@@ -13,6 +13,24 @@ Partial Public Class Service_Jam_BT_TJ
     Dim FileSize As UInt32
     Dim rawData() As Byte
 
+    Private Sub Service_Jam_BT_TJ_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        RBOld.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The customer list, the description list and the mobile-ticket panel are moved from where
+    ''' the designer parks them; then the form is reset.
+    ''' </summary>
+    Private Sub Service_Jam_BT_TJ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LCustomer.Location = New Point(451, 82)
+        LvKet.Location = New Point(20, 69)
+        GroupBox2.Location = New Point(15, 34)
+        picCapture.SizeMode = PictureBoxSizeMode.StretchImage
+        Preview.SizeMode = PictureBoxSizeMode.StretchImage
+        KoSoNg()
+        RBOld.Focus()
+    End Sub
+
     ''' <summary>
     ''' Customer and service inputs are enabled or disabled together; a ticket taken over from the
     ''' mobile list keeps its customer and watches.

@@ -1,0 +1,90 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Watch service: intake, finishing, cancelling with approval, browsing and reprints, warranty
+''' claims, driven through the service screens against the SQL Server stand-in.
+''' </summary>
+Public Class ServiceTests
+
+    ''' <summary>
+    ''' Every service screen opens from the Service menu of Dynamic_Menu; the ones with a photo tab
+    ''' find no camera here and say so.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryServiceScreenOpensFromTheMenu()
+        Dim Screens As New Dictionary(Of String, String) From {
+            {"Service Jam", "Service_Jam"}, {"Service Jam Selesai", "Service_Jam_Selesai"},
+            {"Daftar Service Jam", "Service_Jam_Display"}, {"Service Jam Lama", "Service_Jam_AAAA"},
+            {"Service Cepat", "Service_Jam_Cepat"}, {"Service Cepat Selesai", "Service_Jam_Cepat_Selesai"},
+            {"Service Baterai dan Tali", "Service_Jam_BT_TJ"}, {"Service Baterai dan Tali Selesai", "Service_Jam_BT_TJ_Selesai"},
+            {"Service Ditinggal", "Service_Jam_Ditinggal"}, {"Service Ditinggal Selesai", "Service_Jam_Ditinggal_Selesai"},
+            {"Daftar Service", "Service_Jam_Display_New"}, {"Klaim Garansi", "Service_Jam_Klaim_Garansi"},
+            {"Daftar Klaim Garansi", "Service_Jam_Klaim_Garansi_Display"}}
+        Masters()
+        Dim Failures As New List(Of String)
+        For Each Entry In Screens
+            Dim Messages As New List(Of String)
+            Dim Screen As Form = Nothing
+            Try
+                Screen = OpenFromMenu(Entry.Key, Messages)
+            Catch ex As Exception
+                Failures.Add(Entry.Key & ": " & ex.ToString())
+                Continue For
+            End Try
+            If Screen Is Nothing OrElse Screen.GetType().Name <> Entry.Value Then Failures.Add(Entry.Key & ": no screen")
+            If Messages.Count > 0 Then Failures.Add(Entry.Key & ": " & String.Join(" / ", Messages))
+            Dim Devices As ListBox = Screen.Controls.Find("lstDevices", True).OfType(Of ListBox)().FirstOrDefault()
+            If Devices IsNot Nothing AndAlso Not Devices.Items.Contains("No Capture Device") Then Failures.Add(Entry.Key & ": devices " & Devices.Items.Count)
+            Screen.Close()
+        Next
+        Assert.Empty(Failures)
+    End Sub
+
+    ''' <summary>
+    ''' The master rows the service screens list: two customer categories (the intake screens
+    ''' preselect the second), a technician, item types with a brand, payment groups.
+    ''' </summary>
+    Private Shared Sub Masters()
+        For Each Statement As String In New String() {
+            "insert into kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) values ('001', 'MEMBER', 'MEMBER', 'M')",
+            "insert into kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) values ('001', 'UMUM', 'UMUM', 'U')",
+            "insert into teknisi (kode_perusahaan, kode_stock_owner, kode_teknisi, nama, aktif) values ('001', 'PST', 'TEK1', 'TEKNISI SATU', 'Y')",
+            "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'JAM', 'JAM TANGAN', 'Y')",
+            "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'BT', 'BATERAI', 'Y')",
+            "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')"}
+            Try
+                Execute(Statement)
+            Catch ex As SqlException
+                ' already there from an earlier test
+            End Try
+        Next
+    End Sub
+
+    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
+        UseTestServer()
+        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
+            Connection.Open()
+            Using Command As New SqlCommand(Statement, Connection)
+                Command.Parameters.AddRange(Parameters)
+                Command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens a screen as a user does: the Service menu of Dynamic_Menu, then its caption.
+    ''' </summary>
+    Private Shared Function OpenFromMenu(ByVal Caption As String, Optional ByVal Messages As List(Of String) = Nothing) As Form
+        If String.IsNullOrEmpty(UserName) Then Login()
+        Dim Menu As Dynamic_Menu = IxsaDex.My.MyProject.Forms.Dynamic_Menu
+        Dim Strip As MenuStrip = Menu.Controls.OfType(Of MenuStrip)().First()
+        Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Service")
+        Top.PerformClick()
+        Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = Caption)
+        Dim Before As Form() = Menu.MdiChildren
+        Dim Seen As List(Of String) = Dialogs(Sub() Item.PerformClick())
+        If Messages IsNot Nothing Then Messages.AddRange(Seen)
+        Top.HideDropDown()
+        Return Menu.MdiChildren.Except(Before).FirstOrDefault()
+    End Function
+End Class
