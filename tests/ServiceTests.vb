@@ -41,6 +41,41 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Quick service intake: a new customer, a technician, the request and two service lines from
+    ''' the description list; saving first without a request is refused, then the order, its
+    ''' detail and lines and the customer are written with the total of the lines.
+    ''' </summary>
+    <Fact>
+    Public Sub QuickServiceIntakeSavesOrderLinesAndNewCustomer()
+        Masters()
+        Dim Name As String = "CEPAT " & Stamp()
+        Dim Screen As Service_Jam_Cepat = CType(OpenFromMenu("Service Cepat"), Service_Jam_Cepat)
+        Screen.RBNew.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtHP.Text = "0811" & Stamp()
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      AddServiceLine(Screen.TxtKet, Screen.TxtHarga, "GANTI BATERAI")
+                                                      AddServiceLine(Screen.TxtKet, Screen.TxtHarga, "POLES KACA")
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      Screen.TxtPermintaan.Text = "cepat selesai"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub)
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Input data item lain . . ? ?", "Permintaan service harus diisi!", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = Rows("select a.* from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where b.nama = '" & Name & "'").Rows(0)
+        Assert.Equal("1", Order("jenis_service"))
+        Assert.Equal("TEK1", Order("kode_teknisi"))
+        Assert.Equal(80000D, CDec(Order("grand_total")))
+        Assert.Equal("GANTI BATERAI, POLES KACA", Order("keterangan"))
+        Assert.Equal("CEPAT SELESAI", Scalar("select permintaan from service_jam_details where no_faktur = '" & CStr(Order("no_faktur")) & "'"))
+        Assert.Equal(2, Rows("select * from service_jam_details_ket where no_faktur = '" & CStr(Order("no_faktur")) & "'").Rows.Count)
+        Assert.StartsWith("U", CStr(Order("kode_customer")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
@@ -51,7 +86,9 @@ Public Class ServiceTests
             "insert into teknisi (kode_perusahaan, kode_stock_owner, kode_teknisi, nama, aktif) values ('001', 'PST', 'TEK1', 'TEKNISI SATU', 'Y')",
             "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'JAM', 'JAM TANGAN', 'Y')",
             "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'BT', 'BATERAI', 'Y')",
-            "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')"}
+            "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')",
+            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'GANTI BATERAI', 50000, 40000)",
+            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)"}
             Try
                 Execute(Statement)
             Catch ex As SqlException
@@ -86,5 +123,30 @@ Public Class ServiceTests
         If Messages IsNot Nothing Then Messages.AddRange(Seen)
         Top.HideDropDown()
         Return Menu.MdiChildren.Except(Before).FirstOrDefault()
+    End Function
+    ''' <summary>
+    ''' Picks a service description as a user does: typed into the description box (looked up when
+    ''' it is left, which fills its price), then Enter in the price box adds the line.
+    ''' </summary>
+    Private Shared Sub AddServiceLine(ByVal Description As TextBox, ByVal Price As TextBox, ByVal Text As String, Optional ByVal Amount As String = Nothing)
+        Description.Text = Text
+        Raise(Description, "OnLeave", EventArgs.Empty)
+        If Amount IsNot Nothing Then Price.Text = Amount
+        Press(Price, Chr(13))
+    End Sub
+
+    ''' <summary>A key typed into a control (its KeyPress handlers run).</summary>
+    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
+        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
+    End Sub
+
+    ''' <summary>Raises one of a control's events as the user's action would (OnLeave, OnDoubleClick ...).</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>A short unique suffix for the codes and names a test makes.</summary>
+    Private Shared Function Stamp() As String
+        Return DateTime.Now.ToString("HHmmssfff")
     End Function
 End Class
