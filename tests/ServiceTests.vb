@@ -76,6 +76,36 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Finishing a quick service: the open order is picked from the list, saving without a payment
+    ''' is refused, then a cash payment of the whole total with pickup closes the order (step 2,
+    ''' finish and pickup dates), books the settlement and prints the customer and merchant
+    ''' receipts on the PDF queue.
+    ''' </summary>
+    <Fact>
+    Public Sub QuickServiceFinishTakesPaymentAndPrintsReceipts()
+        Masters()
+        Dim Faktur As String = NewOrder("1", 80000, 0)
+        Dim Screen As Service_Jam_Cepat_Selesai = CType(OpenFromMenu("Service Cepat Selesai"), Service_Jam_Cepat_Selesai)
+        PickOrder(Screen.LvService, Faktur)
+        Assert.Equal("80.000", Screen.TxtBayar.Text)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Screen.TxtNoTrace, Screen.TxtCBJlh, "TUNAI")
+                                                      Screen.ChkAmbil.Checked = True
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.OK, DialogResult.No, DialogResult.Yes})
+
+        Assert.Equal(New String() {"Cara bayar harus diisi!", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(2, CInt(Scalar("select step_ke from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.IsNotType(Of DBNull)(Scalar("select tgl_ambil from service_jam_details where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(80000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
+        Assert.Equal("TUNAI", Scalar("select b.cara_bayar from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'"))
+        Assert.Equal(2, PrintedTexts(Before, CustomerName(Faktur), 2).Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
@@ -148,5 +178,82 @@ Public Class ServiceTests
     ''' <summary>A short unique suffix for the codes and names a test makes.</summary>
     Private Shared Function Stamp() As String
         Return DateTime.Now.ToString("HHmmssfff")
+    End Function
+    ''' <summary>
+    ''' An open service order of the given type made with SQL for the finishing screens: a customer,
+    ''' the header (step 1, this branch, TEK1), one watch line and one service line of Total.
+    ''' Returns its number.
+    ''' </summary>
+    Private Shared Function NewOrder(ByVal Jenis As String, ByVal Total As Decimal, ByVal DP As Decimal) As String
+        Dim Faktur As String = "SVT" & Stamp()
+        Dim Customer As String = "C" & Stamp()
+        Execute("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @n, '', '', '0812', '110300', 'T')",
+                New SqlParameter("@c", Customer), New SqlParameter("@n", "NAMA " & Customer))
+        Execute("insert into service_jam (kode_perusahaan, no_faktur, tanggal, kode_kategori, kode_customer, kode_stock_owner, kode_teknisi, keterangan, grand_total, dp, userid, jenis_service, step_ke, cetak_spk) " &
+                "values ('001', @f, getdate(), 'UMUM', @c, 'PST', 'TEK1', 'GANTI BATERAI', @t, @d, 'ADMIN', @j, 1, 1)",
+                New SqlParameter("@f", Faktur), New SqlParameter("@c", Customer), New SqlParameter("@t", Total), New SqlParameter("@d", DP), New SqlParameter("@j", Jenis))
+        Execute("insert into service_jam_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, biaya_service) " &
+                "values ('001', @f, 'PST', 'JAM', 'CASIO', 'MTP-1', 'HITAM', 'KULIT', 'COKLAT', 'MATI', 'GANTI BATERAI', @t)",
+                New SqlParameter("@f", Faktur), New SqlParameter("@t", Total))
+        Execute("insert into service_jam_details_ket (kode_perusahaan, no_faktur, urutan, keterangan, harga) select '001', @f, urutan, 'GANTI BATERAI', @t from service_jam_details where no_faktur = @f",
+                New SqlParameter("@f", Faktur), New SqlParameter("@t", Total))
+        Return Faktur
+    End Function
+
+    Private Shared Function CustomerName(ByVal Faktur As String) As String
+        Return CStr(Scalar("select b.nama from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where a.no_faktur = '" & Faktur & "'"))
+    End Function
+
+    ''' <summary>Selects an order in a screen's order list and double-clicks it, as a user picks it.</summary>
+    Private Shared Sub PickOrder(ByVal List As ListView, ByVal Faktur As String)
+        Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Faktur)
+        Item.Selected = True
+        Item.Focused = True
+        Raise(List, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' One payment line: the payment group, its first method, a trace number, then Enter in the
+    ''' amount box (the amount the screen proposes, or Amount) adds it to the payment list.
+    ''' </summary>
+    Private Shared Sub AddPayment(ByVal Group As ComboBox, ByVal Method As ComboBox, ByVal Trace As TextBox, ByVal Amount As TextBox, ByVal GroupName As String, Optional ByVal Value As String = Nothing)
+        Group.SelectedItem = GroupName
+        Method.SelectedIndex = 0
+        If Trace IsNot Nothing Then Trace.Text = "-"
+        If Value IsNot Nothing Then Amount.Text = Value
+        Press(Amount, Chr(13))
+    End Sub
+
+    ''' <summary>The folder the PDF queue writes to (IXSADEX_PDF_DIR, as stubs/printer/setup.sh has it).</summary>
+    Private Shared Function PdfFolder() As String
+        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
+        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
+    End Function
+
+    Private Shared Function PdfFiles() As String()
+        Return If(IO.Directory.Exists(PdfFolder()), IO.Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
+    End Function
+
+    ''' <summary>
+    ''' The texts (pdftotext) of the PDFs written after Before that show Marker, once Count of them
+    ''' have arrived (the queue writes them on its own time; at most a minute).
+    ''' </summary>
+    Private Shared Function PrintedTexts(ByVal Before As String(), ByVal Marker As String, ByVal Count As Integer) As List(Of String)
+        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
+        Dim Found As New List(Of String)
+        Do
+            Found.Clear()
+            For Each Pdf As String In PdfFiles().Except(Before)
+                Dim Start As New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Using Tool As Diagnostics.Process = Diagnostics.Process.Start(Start)
+                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
+                    Tool.WaitForExit()
+                    If Text.Contains(Marker) Then Found.Add(Text)
+                End Using
+            Next
+            If Found.Count >= Count Then Return Found
+            Threading.Thread.Sleep(250)
+        Loop While DateTime.Now < Limit
+        Return Found
     End Function
 End Class
