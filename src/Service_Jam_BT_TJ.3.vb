@@ -250,6 +250,7 @@ Partial Public Class Service_Jam_BT_TJ
                     If .Read Then
                         xUrut = .Item("urutan")
                     End If
+                    .Close()
                 End With
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
@@ -274,6 +275,7 @@ Partial Public Class Service_Jam_BT_TJ
                     If .Read Then
                         xUrut = .Item("urutan")
                     End If
+                    .Close()
                 End With
 
                 SQL = "Insert Into Service_Jam_Barang (kode_perusahaan,no_faktur,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,"
@@ -491,6 +493,7 @@ Partial Public Class Service_Jam_BT_TJ
                     If .Read Then
                         xUrut = .Item("urutan")
                     End If
+                    .Close()
                 End With
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
@@ -514,6 +517,7 @@ Partial Public Class Service_Jam_BT_TJ
                     If .Read Then
                         xUrut = .Item("urutan")
                     End If
+                    .Close()
                 End With
 
                 SQL = "Insert Into Service_Jam_Barang (kode_perusahaan,no_faktur,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,"
@@ -654,6 +658,7 @@ Partial Public Class Service_Jam_BT_TJ
                     xJlhStockGS = General_Class.CekZERO(.Item("stock"))
                     xJlhStockSS = General_Class.CekZERO(.Item("sisa"))
                 End If
+                .Close()
             End With
 
             If xJlhStockGS <> xJlhStockSS Then

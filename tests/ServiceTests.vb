@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Drawing
 
 ''' <summary>
 ''' Watch service: intake, finishing, cancelling with approval, browsing and reprints, warranty
@@ -106,6 +107,60 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Battery/strap intake: a new customer, the service description picked from its list, a
+    ''' watch, a battery from a lot for that watch and its photo; saving before the photo is
+    ''' refused, then the order, watch, part (taken from the lot and the stock), labour (the rest of
+    ''' the total) and photo are written.
+    ''' </summary>
+    <Fact>
+    Public Sub BatteryStrapIntakeTakesPartFromLotAndSavesPhoto()
+        Masters()
+        Grant("TAMBAH DATA SERVICE JAM BARANG")
+        Dim Battery As String = "BT" & Stamp()
+        Dim Lot As Integer = NewLot("BT", Battery, 3, 10000, 35000)
+        Dim Name As String = "BTTJ " & Stamp()
+        Dim Watch As String = "W" & Stamp()
+        Dim Screen As Service_Jam_BT_TJ = CType(OpenFromMenu("Service Baterai dan Tali"), Service_Jam_BT_TJ)
+        Screen.RBNew.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtHP.Text = "0812" & Stamp()
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Screen.TxtKet.Text = "GANTI BATERAI"
+        PickFromList(Screen.LvKet, "GANTI BATERAI")
+        Screen.CmbJenis.SelectedItem = "JAM"
+        Screen.CmbMerk.SelectedItem = "CASIO"
+        Screen.TxtKdBarang.Text = Watch
+        Screen.TxtPermintaan.Text = "baterai baru"
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Press(Screen.TxtBiayaService, Chr(13))
+                                                      Screen.TxtKodeBarang.Text = Battery
+                                                      PickFromList(Screen.LBarang, "PST")
+                                                      Screen.TxtJlhBarang.Text = "1"
+                                                      Screen.CmbId.SelectedItem = Watch
+                                                      Press(Screen.CmbId, Chr(13))
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      TakePhoto(Screen.TxtNoFaktur.Text, Screen.BtnAdd)
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
+
+        Assert.Equal(New String() {"Input data jam lain?", "Input data item lain . . ? ?", "Foto item perbaikan belum diambil!", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = OrderOf(Name)
+        Dim Faktur As String = CStr(Order("no_faktur"))
+        Assert.Equal("2", Order("jenis_service"))
+        Assert.Equal(50000D, CDec(Order("grand_total")))
+        Assert.Equal(Watch, Scalar("select kode_barang from service_jam_details where no_faktur = '" & Faktur & "'"))
+        Dim Part As DataRow = Rows("select * from service_jam_barang where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.Equal(Battery, Part("kode_barang"))
+        Assert.Equal(24, CInt(Part("lama_garansi")))
+        Assert.Equal(15000D, CDec(Scalar("select harga from service_jam_jasa where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(2, CInt(Scalar("select sisa from purchase_details where urut = " & Lot)))
+        Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Battery & "'")))
+        Assert.Equal(1, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "'").Rows.Count)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
@@ -117,7 +172,7 @@ Public Class ServiceTests
             "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'JAM', 'JAM TANGAN', 'Y')",
             "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'BT', 'BATERAI', 'Y')",
             "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')",
-            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'GANTI BATERAI', 50000, 40000)",
+            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum, flag_bt_tj) values ('001', 'GANTI BATERAI', 50000, 40000, 'Y')",
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)"}
             Try
                 Execute(Statement)
@@ -256,4 +311,55 @@ Public Class ServiceTests
         Loop While DateTime.Now < Limit
         Return Found
     End Function
+    ''' <summary>Gives the logged-in user one of the rights Grant_Oto checks (Auth_Center).</summary>
+    Private Shared Sub Grant(ByVal Right As String)
+        If String.IsNullOrEmpty(UserName) Then Login()
+        If Scalar("select count(*) from auth_center where userid = '" & UserID & "' and auth_name = '" & Right & "'") = 0 Then
+            Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values ('001', @u, 'SERVICE JAM', @a)", New SqlParameter("@u", UserID), New SqlParameter("@a", Right))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A purchased lot of Quantity pieces of a new item (this branch, CASIO, this month's purchase
+    ''' invoice) so that its stock, its lot remainder and its stock card agree. Returns the lot's urut.
+    ''' </summary>
+    Private Shared Function NewLot(ByVal Jenis As String, ByVal Item As String, ByVal Quantity As Integer, ByVal Cost As Decimal, ByVal Price As Decimal) As Integer
+        Dim Invoice As String = DateTime.Now.ToString("yyMMdd") & "PI" & Item
+        Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Invoice))
+        Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, harga_beli, harga_jual, stock, aktif) " &
+                "values ('001', 'PST', @j, 'CASIO', 'UMUM', @b, 'KM', 'SUP', @b, @c, @p, @q, 'Y')",
+                New SqlParameter("@j", Jenis), New SqlParameter("@b", Item), New SqlParameter("@c", Cost), New SqlParameter("@p", Price), New SqlParameter("@q", Quantity))
+        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli) " &
+                "values ('001', @f, 'PST', @j, 'CASIO', 'UMUM', @b, 'KM', 'SUP', @q, @c, @p, @q, getdate())",
+                New SqlParameter("@f", Invoice), New SqlParameter("@j", Jenis), New SqlParameter("@b", Item), New SqlParameter("@c", Cost), New SqlParameter("@p", Price), New SqlParameter("@q", Quantity))
+        Return CInt(Scalar("select urut from purchase_details where kode_barang = '" & Item & "'"))
+    End Function
+
+    ''' <summary>The order saved for the customer of that name.</summary>
+    Private Shared Function OrderOf(ByVal Name As String) As DataRow
+        Return Rows("select a.* from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where b.nama = '" & Name & "'").Rows(0)
+    End Function
+
+    ''' <summary>Double-clicks the first row of a pick list whose text is Text.</summary>
+    Private Shared Sub PickFromList(ByVal List As ListView, ByVal Text As String)
+        Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Text)
+        Item.Selected = True
+        Item.Focused = True
+        Raise(List, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' What the camera leaves behind when a frame is captured (there is no capture device here):
+    ''' the photo "invoice 1.jpg" in the program folder and the Add button enabled; then Add (on the
+    ''' photo tab) lists it.
+    ''' </summary>
+    Private Shared Sub TakePhoto(ByVal Faktur As String, ByVal Add As Button)
+        Using Photo As New Bitmap(64, 48)
+            Photo.Save(IO.Path.Combine(Application.StartupPath, Faktur & " 1.jpg"), Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim Page As TabPage = TryCast(Add.Parent, TabPage)
+        If Page IsNot Nothing Then CType(Page.Parent, TabControl).SelectedTab = Page
+        Add.Enabled = True
+        Add.PerformClick()
+    End Sub
 End Class

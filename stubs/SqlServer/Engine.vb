@@ -537,6 +537,8 @@ Friend Class Session
                     x = CDbl(v)
                 Else
                     Dim s = AsText(v).Trim()
+                    ' text to money ignores commas wherever they stand: '100,200,300' is 100200300
+                    If b = "money" OrElse b = "smallmoney" Then s = s.Replace(",", "")
                     If s = "" AndAlso (b = "money" OrElse b = "smallmoney" OrElse b = "float" OrElse b = "real") Then
                         x = 0
                     ElseIf Not Double.TryParse(s, NumberStyles.Float, Inv, x) Then
