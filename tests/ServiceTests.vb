@@ -24,16 +24,8 @@ Public Class ServiceTests
         Masters()
         Dim Failures As New List(Of String)
         For Each Entry In Screens
-            Dim Messages As New List(Of String)
-            Dim Screen As Form = Nothing
-            Try
-                Screen = OpenFromMenu(Entry.Key, Messages)
-            Catch ex As Exception
-                Failures.Add(Entry.Key & ": " & ex.ToString())
-                Continue For
-            End Try
-            If Screen Is Nothing OrElse Screen.GetType().Name <> Entry.Value Then Failures.Add(Entry.Key & ": no screen")
-            If Messages.Count > 0 Then Failures.Add(Entry.Key & ": " & String.Join(" / ", Messages))
+            Dim Screen As Form = FromMenu(Of Form)("Service", Entry.Key)
+            If Screen.GetType().Name <> Entry.Value Then Failures.Add(Entry.Key & ": " & Screen.GetType().Name)
             Dim Devices As ListBox = Screen.Controls.Find("lstDevices", True).OfType(Of ListBox)().FirstOrDefault()
             If Devices IsNot Nothing AndAlso Not Devices.Items.Contains("No Capture Device") Then Failures.Add(Entry.Key & ": devices " & Devices.Items.Count)
             Screen.Close()
@@ -50,7 +42,7 @@ Public Class ServiceTests
     Public Sub QuickServiceIntakeSavesOrderLinesAndNewCustomer()
         Masters()
         Dim Name As String = "CEPAT " & Stamp()
-        Dim Screen As Service_Jam_Cepat = CType(OpenFromMenu("Service Cepat"), Service_Jam_Cepat)
+        Dim Screen As Service_Jam_Cepat = FromMenu(Of Service_Jam_Cepat)("Service", "Service Cepat")
         Screen.RBNew.Checked = True
         Screen.CmbKCust.SelectedItem = "UMUM"
         Screen.TxtNamaCust.Text = Name
@@ -86,7 +78,7 @@ Public Class ServiceTests
     Public Sub QuickServiceFinishTakesPaymentAndPrintsReceipts()
         Masters()
         Dim Faktur As String = NewOrder("1", 80000, 0)
-        Dim Screen As Service_Jam_Cepat_Selesai = CType(OpenFromMenu("Service Cepat Selesai"), Service_Jam_Cepat_Selesai)
+        Dim Screen As Service_Jam_Cepat_Selesai = FromMenu(Of Service_Jam_Cepat_Selesai)("Service", "Service Cepat Selesai")
         PickOrder(Screen.LvService, Faktur)
         Assert.Equal("80.000", Screen.TxtBayar.Text)
         Dim Before As String() = PdfFiles()
@@ -102,7 +94,9 @@ Public Class ServiceTests
         Assert.IsNotType(Of DBNull)(Scalar("select tgl_ambil from service_jam_details where no_faktur = '" & Faktur & "'"))
         Assert.Equal(80000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
         Assert.Equal("TUNAI", Scalar("select b.cara_bayar from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'"))
-        Assert.Equal(2, PrintedTexts(Before, CustomerName(Faktur), 2).Count)
+        Dim Customer As String = CustomerName(Faktur)
+        Assert.Contains("KWITANSI PELUNASAN SERVICE", PrintedText(Before, Customer & "[\s\S]*CONTACT US"))
+        Assert.Contains("TUNAI", PrintedText(Before, Customer & "[\s\S]*Merchant Copy"))
         Screen.Close()
     End Sub
 
@@ -120,7 +114,7 @@ Public Class ServiceTests
         Dim Lot As Integer = NewLot("BT", Battery, 3, 10000, 35000)
         Dim Name As String = "BTTJ " & Stamp()
         Dim Watch As String = "W" & Stamp()
-        Dim Screen As Service_Jam_BT_TJ = CType(OpenFromMenu("Service Baterai dan Tali"), Service_Jam_BT_TJ)
+        Dim Screen As Service_Jam_BT_TJ = FromMenu(Of Service_Jam_BT_TJ)("Service", "Service Baterai dan Tali")
         Screen.RBNew.Checked = True
         Screen.CmbKCust.SelectedItem = "UMUM"
         Screen.TxtNamaCust.Text = Name
@@ -165,6 +159,7 @@ Public Class ServiceTests
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
     Private Shared Sub Masters()
+        UseTestServer()
         For Each Statement As String In New String() {
             "insert into kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) values ('001', 'MEMBER', 'MEMBER', 'M')",
             "insert into kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) values ('001', 'UMUM', 'UMUM', 'U')",
@@ -175,40 +170,13 @@ Public Class ServiceTests
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum, flag_bt_tj) values ('001', 'GANTI BATERAI', 50000, 40000, 'Y')",
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)"}
             Try
-                Execute(Statement)
-            Catch ex As SqlException
+                ExecuteSql(Statement)
+            Catch ex As SqlException When ex.Number = 2627
                 ' already there from an earlier test
             End Try
         Next
     End Sub
 
-    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
-        UseTestServer()
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                Command.Parameters.AddRange(Parameters)
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Opens a screen as a user does: the Service menu of Dynamic_Menu, then its caption.
-    ''' </summary>
-    Private Shared Function OpenFromMenu(ByVal Caption As String, Optional ByVal Messages As List(Of String) = Nothing) As Form
-        If String.IsNullOrEmpty(UserName) Then Login()
-        Dim Menu As Dynamic_Menu = IxsaDex.My.MyProject.Forms.Dynamic_Menu
-        Dim Strip As MenuStrip = Menu.Controls.OfType(Of MenuStrip)().First()
-        Dim Top As ToolStripMenuItem = Strip.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Service")
-        Top.PerformClick()
-        Dim Item As ToolStripItem = Top.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = Caption)
-        Dim Before As Form() = Menu.MdiChildren
-        Dim Seen As List(Of String) = Dialogs(Sub() Item.PerformClick())
-        If Messages IsNot Nothing Then Messages.AddRange(Seen)
-        Top.HideDropDown()
-        Return Menu.MdiChildren.Except(Before).FirstOrDefault()
-    End Function
     ''' <summary>
     ''' Picks a service description as a user does: typed into the description box (looked up when
     ''' it is left, which fills its price), then Enter in the price box adds the line.
@@ -242,15 +210,15 @@ Public Class ServiceTests
     Private Shared Function NewOrder(ByVal Jenis As String, ByVal Total As Decimal, ByVal DP As Decimal) As String
         Dim Faktur As String = "SVT" & Stamp()
         Dim Customer As String = "C" & Stamp()
-        Execute("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @n, '', '', '0812', '110300', 'T')",
+        ExecuteSql("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @n, '', '', '0812', '110300', 'T')",
                 New SqlParameter("@c", Customer), New SqlParameter("@n", "NAMA " & Customer))
-        Execute("insert into service_jam (kode_perusahaan, no_faktur, tanggal, kode_kategori, kode_customer, kode_stock_owner, kode_teknisi, keterangan, grand_total, dp, userid, jenis_service, step_ke, cetak_spk) " &
+        ExecuteSql("insert into service_jam (kode_perusahaan, no_faktur, tanggal, kode_kategori, kode_customer, kode_stock_owner, kode_teknisi, keterangan, grand_total, dp, userid, jenis_service, step_ke, cetak_spk) " &
                 "values ('001', @f, getdate(), 'UMUM', @c, 'PST', 'TEK1', 'GANTI BATERAI', @t, @d, 'ADMIN', @j, 1, 1)",
                 New SqlParameter("@f", Faktur), New SqlParameter("@c", Customer), New SqlParameter("@t", Total), New SqlParameter("@d", DP), New SqlParameter("@j", Jenis))
-        Execute("insert into service_jam_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, biaya_service) " &
+        ExecuteSql("insert into service_jam_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, biaya_service) " &
                 "values ('001', @f, 'PST', 'JAM', 'CASIO', 'MTP-1', 'HITAM', 'KULIT', 'COKLAT', 'MATI', 'GANTI BATERAI', @t)",
                 New SqlParameter("@f", Faktur), New SqlParameter("@t", Total))
-        Execute("insert into service_jam_details_ket (kode_perusahaan, no_faktur, urutan, keterangan, harga) select '001', @f, urutan, 'GANTI BATERAI', @t from service_jam_details where no_faktur = @f",
+        ExecuteSql("insert into service_jam_details_ket (kode_perusahaan, no_faktur, urutan, keterangan, harga) select '001', @f, urutan, 'GANTI BATERAI', @t from service_jam_details where no_faktur = @f",
                 New SqlParameter("@f", Faktur), New SqlParameter("@t", Total))
         Return Faktur
     End Function
@@ -279,43 +247,11 @@ Public Class ServiceTests
         Press(Amount, Chr(13))
     End Sub
 
-    ''' <summary>The folder the PDF queue writes to (IXSADEX_PDF_DIR, as stubs/printer/setup.sh has it).</summary>
-    Private Shared Function PdfFolder() As String
-        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
-        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
-    End Function
-
-    Private Shared Function PdfFiles() As String()
-        Return If(IO.Directory.Exists(PdfFolder()), IO.Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
-    End Function
-
-    ''' <summary>
-    ''' The texts (pdftotext) of the PDFs written after Before that show Marker, once Count of them
-    ''' have arrived (the queue writes them on its own time; at most a minute).
-    ''' </summary>
-    Private Shared Function PrintedTexts(ByVal Before As String(), ByVal Marker As String, ByVal Count As Integer) As List(Of String)
-        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
-        Dim Found As New List(Of String)
-        Do
-            Found.Clear()
-            For Each Pdf As String In PdfFiles().Except(Before)
-                Dim Start As New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                Using Tool As Diagnostics.Process = Diagnostics.Process.Start(Start)
-                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
-                    Tool.WaitForExit()
-                    If Text.Contains(Marker) Then Found.Add(Text)
-                End Using
-            Next
-            If Found.Count >= Count Then Return Found
-            Threading.Thread.Sleep(250)
-        Loop While DateTime.Now < Limit
-        Return Found
-    End Function
     ''' <summary>Gives the logged-in user one of the rights Grant_Oto checks (Auth_Center).</summary>
     Private Shared Sub Grant(ByVal Right As String)
         If String.IsNullOrEmpty(UserName) Then Login()
         If Scalar("select count(*) from auth_center where userid = '" & UserID & "' and auth_name = '" & Right & "'") = 0 Then
-            Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values ('001', @u, 'SERVICE JAM', @a)", New SqlParameter("@u", UserID), New SqlParameter("@a", Right))
+            ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values ('001', @u, 'SERVICE JAM', @a)", New SqlParameter("@u", UserID), New SqlParameter("@a", Right))
         End If
     End Sub
 
@@ -325,11 +261,11 @@ Public Class ServiceTests
     ''' </summary>
     Private Shared Function NewLot(ByVal Jenis As String, ByVal Item As String, ByVal Quantity As Integer, ByVal Cost As Decimal, ByVal Price As Decimal) As Integer
         Dim Invoice As String = DateTime.Now.ToString("yyMMdd") & "PI" & Item
-        Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Invoice))
-        Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, harga_beli, harga_jual, stock, aktif) " &
+        ExecuteSql("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid) values ('001', @f, dateadd(hh, -2, getdate()), 'SUP', 'ADMIN')", New SqlParameter("@f", Invoice))
+        ExecuteSql("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, harga_beli, harga_jual, stock, aktif) " &
                 "values ('001', 'PST', @j, 'CASIO', 'UMUM', @b, 'KM', 'SUP', @b, @c, @p, @q, 'Y')",
                 New SqlParameter("@j", Jenis), New SqlParameter("@b", Item), New SqlParameter("@c", Cost), New SqlParameter("@p", Price), New SqlParameter("@q", Quantity))
-        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli) " &
+        ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, tgl_beli) " &
                 "values ('001', @f, 'PST', @j, 'CASIO', 'UMUM', @b, 'KM', 'SUP', @q, @c, @p, @q, getdate())",
                 New SqlParameter("@f", Invoice), New SqlParameter("@j", Jenis), New SqlParameter("@b", Item), New SqlParameter("@c", Cost), New SqlParameter("@p", Price), New SqlParameter("@q", Quantity))
         Return CInt(Scalar("select urut from purchase_details where kode_barang = '" & Item & "'"))
