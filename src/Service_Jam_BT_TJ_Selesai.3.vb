@@ -259,7 +259,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
                 SQL = "Insert Into pelunasan_Penjualan_Bayar (kode_perusahaan,no_pelunasan,no_bayar,tanggal,"
                 SQL = SQL + "cara_bayar,total,persen_charge,charge,keterangan,kode_account,kode_stock_owner,no_trace)"
                 SQL = SQL + "Values('" & KodePerusahaan & "','" & Urut & "','2','"
-                SQL = SQL + Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "','"
+                SQL = SQL + Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',"
                 SQL = SQL + "@cara_bayar" & i & ",'" & ChangeDotToNothing(LCB.Items(i).SubItems(1).Text) & "','"
                 SQL = SQL + ChangeCommaToDot(LCB.Items(i).SubItems(4).Text) & "','"
                 SQL = SQL + ChangeCommaToDot(ChangeDotToNothing1(LCB.Items(i).SubItems(2).Text)) & "',"

@@ -155,6 +155,48 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Finishing a battery/strap service picked up by someone else: saving without a payment is
+    ''' refused; then the cash payment with pickup and "nota hilang" closes the order with the
+    ''' receiver, books the settlement, prints both receipts, hands the battery warranty card (one
+    ''' QR card per battery) and the statement for the lost receipt to the report viewers.
+    ''' </summary>
+    <Fact>
+    Public Sub BatteryStrapFinishPrintsReceiptsWarrantyCardAndStatement()
+        Masters()
+        Dim Faktur As String = NewOrder("2", 50000, 0)
+        ExecuteSql("insert into service_jam_barang (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut_pembelian, jumlah, harga, harga_beli, diskon_nominal, urutan, lama_garansi, tgl_garansi, tgl_potong_stock) " &
+                   "select '001', no_faktur, 'PST', 'BT', 'CASIO', 'UMUM', 'BT-SR626', 'KM', 'SUP', '1', 1, 35000, 10000, 0, urutan, 24, dateadd(mm, 24, getdate()), getdate() from service_jam_details where no_faktur = @f",
+                   New SqlParameter("@f", Faktur))
+        Dim Screen As Service_Jam_BT_TJ_Selesai = FromMenu(Of Service_Jam_BT_TJ_Selesai)("Service", "Service Baterai dan Tali Selesai")
+        PickOrder(Screen.LvService, Faktur)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Screen.TxtNoTrace, Screen.TxtCBJlh, "TUNAI")
+                                                      Screen.ChkAmbil.Checked = True
+                                                      Screen.CmbHilang.SelectedIndex = 1
+                                                      Screen.TxtPenerima.Text = "adik pemilik"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.OK, DialogResult.No, DialogResult.Yes})
+
+        Assert.Equal(New String() {"Cara bayar harus diisi!", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = Rows("select * from service_jam where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.Equal(2, CInt(Order("step_ke")))
+        Assert.Equal("1", Order("nota_hilang"))
+        Assert.Equal("ADIK PEMILIK", Order("penerima"))
+        Assert.Equal(50000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
+        Dim Customer As String = CustomerName(Faktur)
+        PrintedText(Before, Customer & "[\s\S]*CONTACT US")
+        PrintedText(Before, Customer & "[\s\S]*Merchant Copy")
+        Dim Card As Service_Jam_Kartu_Garansi_Baterai = Assert.IsType(Of Service_Jam_Kartu_Garansi_Baterai)(IxsaDex.My.MyProject.Forms.Print_Form2.CrystalReportViewer1.ReportSource)
+        Assert.Contains(Faktur, Card.RecordSelectionFormula)
+        Assert.Equal(1, CInt(Scalar("select count(*) from cetak_qr_baterai where no_faktur = '" & Faktur & "' and kode_barang = 'BT-SR626'")))
+        Dim Statement As Service_Jam_Surat_Pernyataan = Assert.IsType(Of Service_Jam_Surat_Pernyataan)(IxsaDex.My.MyProject.Forms.Print_Form1.CrystalReportViewer1.ReportSource)
+        Assert.Contains(Faktur, Statement.RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
