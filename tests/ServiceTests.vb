@@ -197,6 +197,53 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' General drop-off intake: a new customer, saving before the watch is entered is refused; then
+    ''' the watch, two service lines picked from their list and a deposit are saved as a type 3
+    ''' order and its work order (Nota Service, two copies) goes to the default printer.
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffIntakeSavesOrderAndPrintsWorkOrder()
+        Masters()
+        Dim Name As String = "TINGGAL " & Stamp()
+        Dim Watch As String = "D" & Stamp()
+        Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
+        Screen.RBNew.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtHP.Text = "0813" & Stamp()
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      Screen.CmbJenis.SelectedItem = "JAM"
+                                                      Screen.CmbMerk.SelectedItem = "CASIO"
+                                                      Screen.TxtKdBarang.Text = Watch
+                                                      Screen.TxtKondisi.Text = "mati total"
+                                                      Screen.TxtPermintaan.Text = "periksa mesin"
+                                                      Press(Screen.TxtPermintaan, Chr(13))
+                                                      For Each Line As String In New String() {"GANTI BATERAI", "POLES KACA"}
+                                                          Screen.TxtKet.Text = Line
+                                                          PickFromList(Screen.LvKet, Line)
+                                                          Press(Screen.TxtHarga, Chr(13))
+                                                      Next
+                                                      Screen.TxtDP.Text = "20000"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.OK, DialogResult.Yes, DialogResult.No})
+
+        Assert.Equal(New String() {"Jam tangan yang diservice harus diisi!", "Input data item lain . . ? ?", "Input data item lain . . ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = OrderOf(Name)
+        Dim Faktur As String = CStr(Order("no_faktur"))
+        Assert.Equal("3", Order("jenis_service"))
+        Assert.Equal(80000D, CDec(Order("grand_total")))
+        Assert.Equal(20000D, CDec(Order("dp")))
+        Assert.Equal(Watch, Scalar("select kode_barang from service_jam_details where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(2, Rows("select * from service_jam_details_ket where no_faktur = '" & Faktur & "'").Rows.Count)
+        Dim Slip As String = PrintedText(Before, "Service_Jam_Nota_Service[\s\S]*" & Faktur)
+        Assert.Contains("NOTA SERVICE", Slip)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
