@@ -244,6 +244,53 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Finishing a general service: the open orders are shown, a part is taken from its lot with a
+    ''' 3-month warranty, the rest is paid in cash with pickup; saving before the photo is refused,
+    ''' then the order is closed (step 3), the part (3-month warranty) leaves the lot and the stock, the
+    ''' labour is the rest of the total, the settlement is booked, both receipts and the parts slip
+    ''' print, and the pickup receipt (Service_Jam_TT) reaches the viewer.
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffFinishTakesPartsPaymentAndPrintsReceipts()
+        Masters()
+        Grant("TAMBAH DATA SERVICE JAM BARANG")
+        Dim Faktur As String = NewOrder("3", 80000, 0)
+        Dim Part As String = "S" & Stamp()
+        Dim Lot As Integer = NewLot("SPR", Part, 2, 20000, 50000)
+        Dim Screen As Service_Jam_Ditinggal_Selesai = FromMenu(Of Service_Jam_Ditinggal_Selesai)("Service", "Service Ditinggal Selesai")
+        Screen.BtnTampil.PerformClick()
+        PickOrder(Screen.LvService, Faktur)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.TxtKodeBarang.Text = Part
+                                                      PickFromList(Screen.LBarang, "PST")
+                                                      Screen.TxtJlhBarang.Text = "1"
+                                                      Screen.CmbGaransi.SelectedItem = "3"
+                                                      Press(Screen.CmbGaransi, Chr(13))
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Screen.TxtNoTrace, Screen.TxtCBJlh, "TUNAI")
+                                                      Screen.ChkSelesai.Checked = True
+                                                      Screen.ChkAmbil.Checked = True
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      TakePhoto(Faktur, Screen.BtnAdd)
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Input cara bayar lain ? ?", "Foto item perbaikan belum diambil!", "Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(3, CInt(Scalar("select step_ke from service_jam where no_faktur = '" & Faktur & "'")))
+        Dim Used As DataRow = Rows("select * from service_jam_barang where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.Equal(Part, Used("kode_barang"))
+        Assert.Equal(3, CInt(Used("lama_garansi")))
+        Assert.Equal(1, CInt(Scalar("select sisa from purchase_details where urut = " & Lot)))
+        Assert.Equal(30000D, CDec(Scalar("select harga from service_jam_jasa where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(80000D, CDec(Scalar("select b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'")))
+        Assert.Equal(1, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "'").Rows.Count)
+        Dim Customer As String = CustomerName(Faktur)
+        PrintedText(Before, Customer & "[\s\S]*Merchant Copy")
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_TT)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
