@@ -291,6 +291,75 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A level 3 clerk cancels a quick service: the Otorisasi dialog refuses the supervisor's wrong
+    ''' password and stays open, accepts the right one, then the order is flagged cancelled with
+    ''' the clerk, time and reason, and the cancellation slip prints.
+    ''' </summary>
+    <Fact>
+    Public Sub CancellingNeedsSupervisorApproval()
+        Masters()
+        Dim Faktur As String = NewOrder("1", 60000, 0)
+        Dim Supervisor As String = NewUser("2")
+        Dim Clerk As String = NewUser("3")
+        Try
+            Login(Clerk, "rahasia")
+            Dim Screen As Service_Jam_Cepat = FromMenu(Of Service_Jam_Cepat)("Service", "Service Cepat")
+            Screen.TxtNoFaktur.Text = Faktur
+            Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+            Dim Before As String() = PdfFiles()
+            Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnHapus.PerformClick(), Nothing,
+                                                      Sub(Dialog) Later(Dialog, Sub() Approve(Dialog, Supervisor, "salah", "rahasia", "customer batal")))
+
+            Assert.Equal(New String() {"User ID/password tidak ditemukan . . ! !", "Anda yakin akan hapus data ini?"}, Messages.ToArray())
+            Dim Order As DataRow = Rows("select * from service_jam where no_faktur = '" & Faktur & "'").Rows(0)
+            Assert.Equal("Y", Order("batal"))
+            Assert.Equal(Clerk, Order("userid_batal"))
+            Assert.Equal("customer batal", Order("alasan_batal"))
+            Assert.Contains("customer batal", PrintedText(Before, Faktur))
+            Screen.Close()
+        Finally
+            Login()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Otorisasi approves only a user of this company who is not level 3 with his right password:
+    ''' a wrong password, a level 3 user and an empty user ID are refused, and giving up (Batal)
+    ''' leaves no approval, so the cancellation stops and the order stays.
+    ''' </summary>
+    <Fact>
+    Public Sub OtorisasiRefusesWrongPasswordLevelThreeAndEmptyUser()
+        Masters()
+        Dim Faktur As String = NewOrder("1", 60000, 0)
+        Dim Other As String = NewUser("3")
+        Dim Clerk As String = NewUser("3")
+        Try
+            Login(Clerk, "rahasia")
+            Dim Screen As Service_Jam_Cepat = FromMenu(Of Service_Jam_Cepat)("Service", "Service Cepat")
+            Screen.TxtNoFaktur.Text = Faktur
+            Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+            Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnHapus.PerformClick(), Nothing,
+                                                      Sub(Dialog) Later(Dialog, Sub()
+                                                          Dim Oto As Otorisasi = CType(Dialog, Otorisasi)
+                                                          Oto.BtnOK.PerformClick()
+                                                          Oto.TxtUserID.Text = "ADMIN"
+                                                          Oto.TxtPass.Text = "salah"
+                                                          Oto.BtnOK.PerformClick()
+                                                          Oto.TxtUserID.Text = Other
+                                                          Oto.TxtPass.Text = "rahasia"
+                                                          Oto.BtnOK.PerformClick()
+                                                          Oto.BtnBatal.PerformClick()
+                                                      End Sub))
+
+            Assert.Equal(New String() {"User ID harus diisi terlebih dahulu . . ! !", "User ID/password tidak ditemukan . . ! !", "User ID/password tidak ditemukan . . ! !", "User ID tidak punya akses hapus data service!"}, Messages.ToArray())
+            Assert.IsType(Of DBNull)(Scalar("select batal from service_jam where no_faktur = '" & Faktur & "'"))
+            Screen.Close()
+        Finally
+            Login()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
@@ -433,5 +502,47 @@ Public Class ServiceTests
         If Page IsNot Nothing Then CType(Page.Parent, TabControl).SelectedTab = Page
         Add.Enabled = True
         Add.PerformClick()
+    End Sub
+    ''' <summary>
+    ''' A user of the given level (password "rahasia") who may open the Service screens and pay
+    ''' in cash, working at this branch. Returns the user ID.
+    ''' </summary>
+    Private Shared Function NewUser(ByVal Level As String) As String
+        UseTestServer()
+        Dim User As String = "U" & Level & Stamp()
+        ExecuteSql("insert into users (kode_perusahaan, userid, username, pass, userlevel, kode_account, computer_id, hak_otorisasi, pass_mobile) values ('001', @u, @u, hashbytes('MD5', 'rahasia'), @l, '110100', '', 'T', '')",
+                   New SqlParameter("@u", User), New SqlParameter("@l", Level))
+        ExecuteSql("insert into users_settings (kode_perusahaan, userid, kode_proyek, kode_stock_owner, printer_thermal, printer_garansi, printer_laporan) values ('001', @u, 'PUSAT', 'PST', 'PDF', 'PDF', 'PDF')", New SqlParameter("@u", User))
+        ExecuteSql("insert into users_cara_bayar (kode_perusahaan, userid, cara_bayar) values ('001', @u, 'TUNAI')", New SqlParameter("@u", User))
+        For Each Menu As String In New String() {"M05", "M05001", "M05002", "M05003", "M05004", "M05005", "M05006", "M05007", "M05008", "M05009", "M05010", "M05011", "M05012", "M05013"}
+            ExecuteSql("insert into usersmenu (kode_perusahaan, userid, child) values ('001', @u, @m)", New SqlParameter("@u", User), New SqlParameter("@m", Menu))
+        Next
+        Return User
+    End Function
+
+    ''' <summary>
+    ''' Runs Action once the dialog's own message loop has it, so the message boxes it opens are
+    ''' answered by Dialogs as they come.
+    ''' </summary>
+    Private Shared Sub Later(ByVal Dialog As Form, ByVal Action As Action)
+        Dialog.BeginInvoke(Action)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the modal forms of an approved step: in Otorisasi the supervisor first types Wrong,
+    ''' then Right (OK each time); the reason box (InputBox) gets Reason.
+    ''' </summary>
+    Private Shared Sub Approve(ByVal Dialog As Form, ByVal Supervisor As String, ByVal Wrong As String, ByVal Right As String, ByVal Reason As String)
+        Dim Oto As Otorisasi = TryCast(Dialog, Otorisasi)
+        If Oto IsNot Nothing Then
+            Oto.TxtUserID.Text = Supervisor
+            Oto.TxtPass.Text = Wrong
+            Oto.BtnOK.PerformClick()
+            Oto.TxtPass.Text = Right
+            Oto.BtnOK.PerformClick()
+        Else
+            Dialog.Controls.OfType(Of TextBox)().First().Text = Reason
+            Dialog.AcceptButton.PerformClick()
+        End If
     End Sub
 End Class
