@@ -360,6 +360,91 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Browsing orders (Daftar Service): the search by customer name lists the finished order and
+    ''' picking it shows its watch, part, labour and payments; then each reprint kind of its menu
+    ''' reaches the printer or its viewer (DP and settlement receipts for customer and merchant,
+    ''' work order, statement, warranty card, parts slip, pickup receipt), each counted on the order.
+    ''' </summary>
+    <Fact>
+    Public Sub BrowsingOrdersAndReprintingEachKind()
+        Masters()
+        For Each Right As String In New String() {"CETAK ULANG FAKTUR KWITANSI SERVICE JAM", "CETAK ULANG SPK SERVICE JAM", "CETAK ULANG SURAT PERNYATAAN", "CETAK ULANG GARANSI BATERAI", "CETAK ULANG PEMAKAIAN ALAT", "CETAK ULANG TANDA TERIMA SERVICE"}
+            Grant(Right)
+        Next
+        Dim Faktur As String = FinishedOrder()
+        Dim Customer As String = CustomerName(Faktur)
+        Dim Screen As Service_Jam_Display_New = FromMenu(Of Service_Jam_Display_New)("Service", "Daftar Service")
+        Screen.ChkParam.Checked = True
+        Screen.CmbParam.SelectedIndex = 1
+        Screen.TxtValue.Text = Customer
+        Screen.BtnCari.PerformClick()
+        Assert.Equal(New String() {Faktur}, Screen.LService.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        PickOrder(Screen.LService, Faktur)
+        Assert.Equal("MTP-1", Screen.LvJam.Items(0).SubItems(2).Text)
+        Assert.Equal(1, Screen.LJual.Items.Count)
+        Assert.Equal(2, Screen.LCB.Items.Count)
+
+        Dim Before As String() = PdfFiles()
+        Dim Reprints As ToolStripItem() = {Screen.CetakUlangFakturDPServiceToolStripMenuItem, Screen.ToolStripMenuItem2, Screen.ToolStripMenuItem1, Screen.ToolStripMenuItem3,
+                                           Screen.CetakUlangFakturPelunasanServiceToolStripMenuItem, Screen.CetakSuratPernyataanToolStripMenuItem, Screen.KartuGaransiBateraiToolStripMenuItem,
+                                           Screen.CetakUlangPemakaianAlatToolStripMenuItem, Screen.CetakUlangTandaTerimaBarangServiceToolStripMenuItem}
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      For Each Reprint As ToolStripItem In Reprints
+                                                          Reprint.PerformClick()
+                                                      Next
+                                                  End Sub)
+
+        Assert.Equal(Reprints.Length, Messages.Count)
+        Assert.All(Messages, Sub(M) Assert.StartsWith("Cetak ulang", M))
+        Assert.Equal(Reprints.Length, CInt(Scalar("select cetak_ulang from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(Reprints.Length, CInt(Scalar("select count(*) from service_jam_cu where no_faktur = '" & Faktur & "'")))
+        PrintedText(Before, "KWITANSI DP[\s\S]*" & Customer & "[\s\S]*Merchant Copy")
+        PrintedText(Before, "KWITANSI PELUNASAN[\s\S]*" & Customer & "[\s\S]*Merchant Copy")
+        PrintedText(Before, "Service_Jam_Nota_Service[\s\S]*" & Faktur)
+        PrintedText(Before, "PEMAKAIAN SPAREPART[\s\S]*BT-" & Faktur)
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_Surat_Pernyataan)(IxsaDex.My.MyProject.Forms.Print_Form1.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_Kartu_Garansi_Baterai)(IxsaDex.My.MyProject.Forms.Print_Form2.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_TT)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Reprints are limited to two for users other than level 1: a level 2 user reprints the DP
+    ''' receipt twice, the third time is refused and not counted; a user without the right is
+    ''' refused before anything is counted.
+    ''' </summary>
+    <Fact>
+    Public Sub ReprintsStopAfterTwoBelowLevelOne()
+        Masters()
+        Dim Faktur As String = FinishedOrder()
+        Dim Clerk As String = NewUser("2")
+        ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values ('001', @u, 'SERVICE JAM', 'CETAK ULANG FAKTUR KWITANSI SERVICE JAM')", New SqlParameter("@u", Clerk))
+        Try
+            Login(Clerk, "rahasia")
+            Dim Screen As Service_Jam_Display_New = FromMenu(Of Service_Jam_Display_New)("Service", "Daftar Service")
+            Screen.ChkParam.Checked = True
+            Screen.CmbParam.SelectedIndex = 0
+            Screen.TxtValue.Text = Faktur
+            Screen.BtnCari.PerformClick()
+            PickOrder(Screen.LService, Faktur)
+            Dim Messages As List(Of String) = Dialogs(Sub()
+                                                          For Each Attempt As Integer In Enumerable.Range(1, 3)
+                                                              Screen.CetakUlangFakturDPServiceToolStripMenuItem.PerformClick()
+                                                          Next
+                                                          Screen.KartuGaransiBateraiToolStripMenuItem.PerformClick()
+                                                      End Sub)
+
+            Assert.Equal(New String() {"Cetak ulang kwitansi DP (Customer Copy)?", "Cetak ulang kwitansi DP (Customer Copy)?", "Cetak ulang hanya bisa 2 kali!",
+                                       "Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK ULANG GARANSI BATERAI!"}, Messages.ToArray())
+            Assert.Equal(2, CInt(Scalar("select cetak_ulang from service_jam where no_faktur = '" & Faktur & "'")))
+            Assert.Equal(Clerk, Scalar("select userid_cu from service_jam where no_faktur = '" & Faktur & "'"))
+            Screen.Close()
+        Finally
+            Login()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, payment groups.
     ''' </summary>
@@ -409,7 +494,7 @@ Public Class ServiceTests
     End Function
     ''' <summary>
     ''' An open service order of the given type made with SQL for the finishing screens: a customer,
-    ''' the header (step 1, this branch, TEK1), one watch line and one service line of Total.
+    ''' the header (today, step 1, this branch, TEK1), one watch line and one service line of Total.
     ''' Returns its number.
     ''' </summary>
     Private Shared Function NewOrder(ByVal Jenis As String, ByVal Total As Decimal, ByVal DP As Decimal) As String
@@ -418,8 +503,8 @@ Public Class ServiceTests
         ExecuteSql("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @n, '', '', '0812', '110300', 'T')",
                 New SqlParameter("@c", Customer), New SqlParameter("@n", "NAMA " & Customer))
         ExecuteSql("insert into service_jam (kode_perusahaan, no_faktur, tanggal, kode_kategori, kode_customer, kode_stock_owner, kode_teknisi, keterangan, grand_total, dp, userid, jenis_service, step_ke, cetak_spk) " &
-                "values ('001', @f, getdate(), 'UMUM', @c, 'PST', 'TEK1', 'GANTI BATERAI', @t, @d, 'ADMIN', @j, 1, 1)",
-                New SqlParameter("@f", Faktur), New SqlParameter("@c", Customer), New SqlParameter("@t", Total), New SqlParameter("@d", DP), New SqlParameter("@j", Jenis))
+                "values ('001', @f, @h, 'UMUM', @c, 'PST', 'TEK1', 'GANTI BATERAI', @t, @d, 'ADMIN', @j, 1, 1)",
+                New SqlParameter("@f", Faktur), New SqlParameter("@h", DateTime.Today), New SqlParameter("@c", Customer), New SqlParameter("@t", Total), New SqlParameter("@d", DP), New SqlParameter("@j", Jenis))
         ExecuteSql("insert into service_jam_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, biaya_service) " &
                 "values ('001', @f, 'PST', 'JAM', 'CASIO', 'MTP-1', 'HITAM', 'KULIT', 'COKLAT', 'MATI', 'GANTI BATERAI', @t)",
                 New SqlParameter("@f", Faktur), New SqlParameter("@t", Total))
@@ -545,4 +630,28 @@ Public Class ServiceTests
             Dialog.AcceptButton.PerformClick()
         End If
     End Sub
+    ''' <summary>
+    ''' A general-service order that went the whole way, made with SQL: a DP of 20.000 paid
+    ''' (payment 1), finished and picked up by someone else ("nota hilang") with a battery part
+    ''' "BT-<invoice>" and the rest paid (payment 2). Returns its number.
+    ''' </summary>
+    Private Shared Function FinishedOrder() As String
+        Dim Faktur As String = NewOrder("3", 80000, 20000)
+        ExecuteSql("update service_jam set step_ke = 3, nota_hilang = '1', penerima = 'ADIK', pre_order = 'T' where no_faktur = @f", New SqlParameter("@f", Faktur))
+        ExecuteSql("update service_jam_details set tgl_selesai = getdate(), tgl_ambil = getdate(), userid_tgl_ambil = 'ADMIN' where no_faktur = @f", New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into service_jam_barang (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut_pembelian, jumlah, harga, harga_beli, diskon_nominal, urutan, lama_garansi, tgl_garansi, tgl_potong_stock) " &
+                   "select '001', no_faktur, 'PST', 'BT', 'CASIO', 'UMUM', 'BT-' + no_faktur, 'KM', 'SUP', '1', 1, 35000, 10000, 0, urutan, 24, dateadd(mm, 24, getdate()), getdate() from service_jam_details where no_faktur = @f",
+                   New SqlParameter("@f", Faktur))
+        For Each Payment As Object() In New Object() {New Object() {"1", 20000D, "DP"}, New Object() {"2", 60000D, "LN"}}
+            Dim Pelunasan As String = Payment(2) & Faktur
+            ExecuteSql("insert into pelunasan_penjualan (kode_perusahaan, no_pelunasan, tanggal, keterangan, user_validasi, tgl_input) values ('001', @p, getdate(), 'SERVICE', 'ADMIN', getdate())", New SqlParameter("@p", Pelunasan))
+            ExecuteSql("insert into pelunasan_penjualan_details (kode_perusahaan, no_pelunasan, no_faktur_jual, tgl_faktur_jual, kode_kategori, kode_customer, nama, total, pdiskon, ndiskon, disc_nominal, sisa, bayar, urutan, flag_ppn) " &
+                       "select '001', @p, no_faktur, tanggal, kode_kategori, kode_customer, 'X', 80000, 0, 0, 0, 0, @t, @n, 'T' from service_jam where no_faktur = @f",
+                       New SqlParameter("@p", Pelunasan), New SqlParameter("@t", Payment(1)), New SqlParameter("@n", Payment(0)), New SqlParameter("@f", Faktur))
+            ExecuteSql("insert into pelunasan_penjualan_bayar (kode_perusahaan, no_pelunasan, no_bayar, tanggal, cara_bayar, total, persen_charge, charge, keterangan, kode_account, kode_stock_owner, no_trace) " &
+                       "values ('001', @p, @n, getdate(), 'TUNAI', @t, 0, 0, 'BAYAR', '110100', 'PST', '-')",
+                       New SqlParameter("@p", Pelunasan), New SqlParameter("@n", Payment(0)), New SqlParameter("@t", Payment(1)))
+        Next
+        Return Faktur
+    End Function
 End Class
