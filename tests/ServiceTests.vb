@@ -445,8 +445,100 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A warranty claim: the picked-up order is found by its number, its watch and its battery
+    ''' (still under warranty) are chosen, a new battery is taken from a lot; saving without a
+    ''' technician is refused; then the claim, its watch and part are written, the order counts
+    ''' the claim, the part leaves the lot, the claim payment is booked, and the parts slips and
+    ''' claim coupons print.
+    ''' </summary>
+    <Fact>
+    Public Sub WarrantyClaimReplacesThePartUnderWarranty()
+        Masters()
+        Dim Faktur As String = FinishedOrder()
+        Dim Battery As String = "BK" & Stamp()
+        Dim Lot As Integer = NewLot("BT", Battery, 2, 10000, 35000)
+        Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
+        Screen.ChkLain.Checked = True
+        Screen.CmbParam.SelectedIndex = 0
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LvService, Faktur)
+        PickRow(Screen.LvDetails, "PST")
+        PickRow(Screen.LvDetailsBarang, "PST")
+        Dim Klaim As String = Screen.TxtNoKlaim.Text
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.TxtKodeBarang.Text = Battery
+                                                      PickFromList(Screen.LBarang, "PST")
+                                                      Screen.TxtJlhBarang.Text = "1"
+                                                      Press(Screen.TxtJlhBarang, Chr(13))
+                                                      Screen.TxtKondisiKlaim.Text = "baterai soak"
+                                                      Screen.TxtPermintaanKlaim.Text = "ganti baterai"
+                                                      Screen.CmbGCB.SelectedItem = "TUNAI"
+                                                      Screen.CmbCB.SelectedIndex = 0
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      Screen.CmbTeknisi.SelectedItem = "TEK1"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No})
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Teknisi harus diisi!", "Simpan data klaim service jam?"}, Messages.ToArray())
+        Dim Claim As DataRow = Rows("select * from service_jam_klaim_garansi where no_klaim_garansi = '" & Klaim & "'").Rows(0)
+        Assert.Equal(Faktur, Claim("no_faktur"))
+        Assert.Equal("BATERAI SOAK", Claim("kondisi"))
+        Assert.Equal("MTP-1", Scalar("select kode_barang from service_jam_klaim_details where no_klaim_garansi = '" & Klaim & "'"))
+        Assert.Equal(Battery, Scalar("select kode_barang from service_jam_klaim_barang where no_klaim_garansi = '" & Klaim & "'"))
+        Assert.Equal(1, CInt(Scalar("select kali_klaim_garansi from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(1, CInt(Scalar("select sisa from purchase_details where urut = " & Lot)))
+        Assert.Equal(15000D, CDec(Scalar("select total from pelunasan_penjualan_details where no_faktur_jual = '" & Klaim & "'")))
+        PrintedText(Before, "KLAIM SPAREPART[\s\S]*" & Battery)
+        PrintedText(Before, "C L A I M E D")
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Claim list (Daftar Klaim Garansi): the claim is found by its service number, and the
+    ''' coupon and the parts slip are reprinted, each counted on the claim's shared reprint counter.
+    ''' </summary>
+    <Fact>
+    Public Sub ClaimListReprintsCouponAndPartsSlip()
+        Masters()
+        Grant("CETAK ULANG KUPON KLAIM GARANSI")
+        Grant("CETAK ULANG PEMAKAIAN SPAREPART KLAIM GARANSI")
+        Dim Faktur As String = FinishedOrder()
+        Dim Klaim As String = "KG" & Stamp()
+        ExecuteSql("insert into service_jam_klaim_garansi (kode_perusahaan, no_klaim_garansi, tanggal, kode_stock_owner, no_faktur, kondisi, permintaan, userid, kode_teknisi, kode_kategori, kode_customer) " &
+                   "select '001', @k, @h, 'PST', no_faktur, 'SOAK', 'GANTI', 'ADMIN', 'TEK1', kode_kategori, kode_customer from service_jam where no_faktur = @f",
+                   New SqlParameter("@k", Klaim), New SqlParameter("@h", DateTime.Today), New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into service_jam_klaim_details (kode_perusahaan, no_klaim_garansi, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, no_urut) " &
+                   "select '001', @k, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, 'SOAK', 'GANTI', urutan from service_jam_details where no_faktur = @f",
+                   New SqlParameter("@k", Klaim), New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into service_jam_klaim_barang (kode_perusahaan, no_klaim_garansi, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut_pembelian, jumlah, harga, harga_beli, diskon_nominal, nf_pembelian, tgl_garansi) " &
+                   "values ('001', @k, 'PST', 'BT', 'CASIO', 'UMUM', @b, 'KM', 'SUP', '1', 1, 15000, 10000, 0, 'PI', dateadd(mm, 24, getdate()))",
+                   New SqlParameter("@k", Klaim), New SqlParameter("@b", "BK-" & Klaim))
+        Dim Screen As Service_Jam_Klaim_Garansi_Display = FromMenu(Of Service_Jam_Klaim_Garansi_Display)("Service", "Daftar Klaim Garansi")
+        Screen.ChkLain.Checked = True
+        Screen.CmbParam.SelectedIndex = 0
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LvService, Klaim)
+        Dim Before As String() = PdfFiles()
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.CetakKuponKlaimGaransiToolStripMenuItem.PerformClick()
+                                                      Screen.CetakBuktiPemakaianSparepartToolStripMenuItem.PerformClick()
+                                                  End Sub)
+
+        Assert.Equal(New String() {"Cetak ulang kupon klaim garansi?", "Cetak ulang bukti pemakaian alat?"}, Messages.ToArray())
+        Assert.Equal(2, CInt(Scalar("select cetak_ulang from service_jam_klaim_garansi where no_klaim_garansi = '" & Klaim & "'")))
+        Assert.Equal(2, CInt(Scalar("select count(*) from service_jam_cu where no_faktur = '" & Klaim & "'")))
+        PrintedText(Before, "C L A I M E D[\s\S]*Reprint\[1\]")
+        PrintedText(Before, "KLAIM SPAREPART[\s\S]*BK-" & Klaim)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
-    ''' preselect the second), a technician, item types with a brand, payment groups.
+    ''' preselect the second), a technician, item types with a brand, service descriptions, a
+    ''' payment method for claims.
     ''' </summary>
     Private Shared Sub Masters()
         UseTestServer()
@@ -458,7 +550,9 @@ Public Class ServiceTests
             "insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan, aktif) values ('001', 'BT', 'BATERAI', 'Y')",
             "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')",
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum, flag_bt_tj) values ('001', 'GANTI BATERAI', 50000, 40000, 'Y')",
-            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)"}
+            "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)",
+            "insert into cara_bayar (kode_perusahaan, cara_bayar, kode_account, charge, kode_group, flag_klaim) values ('001', 'KLAIM TUNAI', '110100', 0, 'TUNAI', 'Y')",
+            "insert into users_cara_bayar (kode_perusahaan, userid, cara_bayar) select '001', 'ADMIN', 'KLAIM TUNAI' where not exists (select * from users_cara_bayar where userid = 'ADMIN' and cara_bayar = 'KLAIM TUNAI')"}
             Try
                 ExecuteSql(Statement)
             Catch ex As SqlException When ex.Number = 2627
@@ -520,8 +614,8 @@ Public Class ServiceTests
     ''' <summary>Selects an order in a screen's order list and double-clicks it, as a user picks it.</summary>
     Private Shared Sub PickOrder(ByVal List As ListView, ByVal Faktur As String)
         Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Faktur)
-        Item.Selected = True
         Item.Focused = True
+        Item.Selected = True
         Raise(List, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
@@ -569,8 +663,8 @@ Public Class ServiceTests
     ''' <summary>Double-clicks the first row of a pick list whose text is Text.</summary>
     Private Shared Sub PickFromList(ByVal List As ListView, ByVal Text As String)
         Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Text)
-        Item.Selected = True
         Item.Focused = True
+        Item.Selected = True
         Raise(List, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
@@ -654,4 +748,11 @@ Public Class ServiceTests
         Next
         Return Faktur
     End Function
+    ''' <summary>Selects and clicks the row of a list whose text is Text (a single click shows its details).</summary>
+    Private Shared Sub PickRow(ByVal List As ListView, ByVal Text As String)
+        Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Text)
+        Item.Focused = True
+        Item.Selected = True
+        Raise(List, "OnClick", EventArgs.Empty)
+    End Sub
 End Class
