@@ -300,13 +300,13 @@ Partial Public Class Service_Jam
                 Dim YY_Urut As String() = Y_Urut.Split("|")
 
                 SQL = "Insert Into Service_Jam_Barang (kode_perusahaan,no_faktur,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,"
-                SQL = SQL & "kode_barang,kode_modal,kode_supplier,urut_pembelian,jumlah,harga,harga_beli,diskon_nominal)"
+                SQL = SQL & "kode_barang,kode_modal,kode_supplier,urut_pembelian,jumlah,harga,harga_beli,diskon_nominal,tgl_potong_stock)"
                 SQL = SQL & "Values('" & KodePerusahaan & "','" & SqlStr(TxtNoFaktur.Text) & "','" & xSplit(0).Trim & "','"
                 SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                 SQL = SQL & xSplit(4).Trim & "','" & YY_Urut(5).Trim & "','" & xSplit(6).Trim & "','"
                 SQL = SQL & LJual.Items(i).SubItems(6).Text & "','" & ChangeDotToNothing(LJual.Items(i).SubItems(3).Text) & "','"
                 SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & YY_Urut(8).Trim & "','"
-                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "')"
+                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "','" & Format(TglFaktur.Value, "yyyy-MM-dd") & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
 
@@ -584,13 +584,13 @@ Partial Public Class Service_Jam
                 Dim YY_Urut As String() = Y_Urut.Split("|")
 
                 SQL = "Insert Into Service_Jam_Barang (kode_perusahaan,no_faktur,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,"
-                SQL = SQL & "kode_barang,kode_modal,kode_supplier,urut_pembelian,jumlah,harga,harga_beli,diskon_nominal)"
+                SQL = SQL & "kode_barang,kode_modal,kode_supplier,urut_pembelian,jumlah,harga,harga_beli,diskon_nominal,tgl_potong_stock)"
                 SQL = SQL & "Values('" & KodePerusahaan & "','" & SqlStr(TxtNoFaktur.Text) & "','" & xSplit(0).Trim & "','"
                 SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                 SQL = SQL & xSplit(4).Trim & "','" & YY_Urut(5).Trim & "','" & xSplit(6).Trim & "','"
                 SQL = SQL & LJual.Items(i).SubItems(6).Text & "','" & ChangeDotToNothing(LJual.Items(i).SubItems(3).Text) & "','"
                 SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & YY_Urut(8).Trim & "','"
-                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "')"
+                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "','" & Format(TglFaktur.Value, "yyyy-MM-dd") & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
                 SQL = "Update Barang set stock = stock - " & ChangeDotToNothing(LJual.Items(i).SubItems(3).Text) & " "

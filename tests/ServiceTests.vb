@@ -536,6 +536,69 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' The older all-in-one order (Service Jam): a new customer, the watch, a part from a lot and a
+    ''' labour line, a down payment; saving before the payment is entered is refused; then the order
+    ''' with its part and labour, the part out of its lot and the DP payment are written, and the DP
+    ''' receipt (Service_Jam_Kwitansi) and the work order (Service_Jam_Nota_Service) reach their viewers.
+    ''' </summary>
+    <Fact>
+    Public Sub OlderOrderTakesPartsLabourAndDownPayment()
+        Masters()
+        Grant("TAMBAH DATA SERVICE JAM BARANG")
+        Grant("TAMBAH DATA SERVICE JAM JASA")
+        Dim Part As String = "SJ" & Stamp()
+        Dim Lot As Integer = NewLot("SPR", Part, 2, 20000, 50000)
+        Dim Jasa As String = "JS" & Stamp()
+        ExecuteSql("insert into jasa_service (kode_perusahaan, kode_jasa, keterangan, harga) values ('001', @j, 'BERSIH MESIN', 40000)", New SqlParameter("@j", Jasa))
+        Dim Name As String = "LAMA " & Stamp()
+        Dim Screen As Service_Jam = FromMenu(Of Service_Jam)("Service", "Service Jam")
+        Screen.ChkInput.Checked = True
+        Screen.ChkCustBaru.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtAlamat.Text = "JL. MERDEKA 1"
+        Screen.TxtKota.Text = "MEDAN"
+        Screen.TxtHP.Text = "0814" & Stamp()
+        Screen.CmbJenis.SelectedItem = "JAM"
+        Screen.CmbMerk.SelectedItem = "CASIO"
+        Screen.TxtKdBarang.Text = "W" & Stamp()
+        Screen.TxtWarnaDial.Text = "PUTIH"
+        Screen.CmbJenisTali.SelectedItem = "Kulit"
+        Screen.TxtWarnaTali.Text = "HITAM"
+        Screen.CmbGaransi.SelectedItem = "TIDAK"
+        Screen.TxtGaransi.Text = "0"
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Screen.TxtKondisi.Text = "lambat"
+        Screen.TxtPermintaan.Text = "servis mesin"
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.TxtKodeBarang.Text = Part
+                                                      PickFromList(Screen.LBarang, "PST")
+                                                      Screen.TxtJlhBarang.Text = "1"
+                                                      Press(Screen.TxtDiskonBarang, Chr(13))
+                                                      Screen.TxtKodeJasa.Text = Jasa
+                                                      Raise(Screen.TxtKodeJasa, "OnLeave", EventArgs.Empty)
+                                                      Screen.TxtJlhJasa.Text = "1"
+                                                      Press(Screen.TxtDiskonJasa, Chr(13))
+                                                      Screen.TxtTDP.Text = "20000"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Nothing, Screen.TxtCBJlh, "TUNAI")
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No, DialogResult.No, DialogResult.OK, DialogResult.No})
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Input data item lain . . ? ?", "Cara bayar harus diisi!", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = OrderOf(Name)
+        Dim Faktur As String = CStr(Order("no_faktur"))
+        Assert.Equal(20000D, CDec(Order("dp")))
+        Assert.Equal(Part, Scalar("select kode_barang from service_jam_barang where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(Jasa, Scalar("select kode_jasa from service_jam_jasa where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(1, CInt(Scalar("select sisa from purchase_details where urut = " & Lot)))
+        Assert.Equal(20000D, CDec(Scalar("select b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'")))
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_Kwitansi)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_Nota_Service)(IxsaDex.My.MyProject.Forms.Print_Form1.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, service descriptions, a
     ''' payment method for claims.
