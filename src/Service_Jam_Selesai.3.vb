@@ -160,7 +160,7 @@ Partial Public Class Service_Jam_Selesai
                     SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "','"
                     SQL = SQL & LCB.Items(n).Text & "','" & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "','"
                     SQL = SQL & ChangeCommaToDot(LCB.Items(n).SubItems(4).Text) & "','"
-                    SQL = SQL & ChangeCommaToDot(ChangeDotToNothing1(LCB.Items(n).SubItems(2).Text)) & "','"
+                    SQL = SQL & ChangeCommaToDot(ChangeDotToNothing1(LCB.Items(n).SubItems(2).Text)) & "',"
                     SQL = SQL & "@keterangan_bayar,'" & LCB.Items(n).SubItems(3).Text & "','" & xKodeSO & "')"
                     SetParam("@keterangan_bayar", "AMBIL SERVICE" & " : " & TxtNoFaktur.Text.ToUpper)
                     ExecuteTrans(SQL, False, -1, "")
@@ -182,7 +182,7 @@ Partial Public Class Service_Jam_Selesai
             For n = 0 To LCB.Items.Count - 1
                 If LCB.Items(n).SubItems(6).Text = "2" Then
                     SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
-                    SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "','" & LCB.Items(n).SubItems(3).Text & "','"
+                    SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "','" & LCB.Items(n).SubItems(3).Text & "',"
                     SQL = SQL & "@keterangan_detail,'"
                     SQL = SQL & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "',0,1,'Y')"
                     SetParam("@keterangan_detail", TeksB & " " & LCB.Items(n).Text & " : " & TxtNoFaktur.Text.Trim.ToUpper)

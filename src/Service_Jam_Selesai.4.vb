@@ -222,6 +222,7 @@ Partial Public Class Service_Jam_Selesai
         ' inside this transaction.
         Cmd.Transaction.Commit()
         CloseTrans()
+        OpenConn()
 
         PictureBox1.Image = Generate_QR_Grs(TxtNoFaktur.Text)
 

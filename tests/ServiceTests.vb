@@ -599,6 +599,49 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' Finishing an order of the older screen (Service Jam Selesai): the open order with its DP is
+    ''' found by customer name; saving with neither finish nor pickup is refused; then the rest is
+    ''' paid by transfer with finish and pickup: the order gets its dates, the settlement is
+    ''' booked, the journal posts the transfer against the receivable and the service invoice
+    ''' (Service_Jam_Kwitansi) reaches the viewer.
+    ''' </summary>
+    <Fact>
+    Public Sub OlderOrderFinishTakesTheRestAndPrintsTheInvoice()
+        Masters()
+        Dim Faktur As String = NewOrder("", 40000, 20000)
+        ExecuteSql("update service_jam set kode_jenis = 'JAM', kode_merk = 'CASIO', kode_barang = 'MTP-1', warna_dial = 'PUTIH', jenis_tali = 'KULIT', warna_tali = 'HITAM', status_garansi = 'TIDAK', lama_garansi = '0', kondisi = 'LAMBAT', permintaan = 'SERVIS', gtotal_jasa = 40000, gtotal_barang = 0, selesai = 'Y' where no_faktur = @f", New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into service_jam_jasa (kode_perusahaan, no_faktur, kode_jasa, kode_jenis, jumlah, harga, diskon_nominal) values ('001', @f, 'JASA SERVICE', 'JAM', 1, 40000, 0)", New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into pelunasan_penjualan (kode_perusahaan, no_pelunasan, tanggal, keterangan, user_validasi, tgl_input) values ('001', @p, getdate(), 'DP', 'ADMIN', getdate())", New SqlParameter("@p", "DP" & Faktur))
+        ExecuteSql("insert into pelunasan_penjualan_details (kode_perusahaan, no_pelunasan, no_faktur_jual, tgl_faktur_jual, kode_kategori, kode_customer, nama, total, pdiskon, ndiskon, disc_nominal, sisa, bayar, urutan, flag_ppn) select '001', @p, no_faktur, tanggal, kode_kategori, kode_customer, 'X', 40000, 0, 0, 0, 0, 20000, '1', 'T' from service_jam where no_faktur = @f",
+                   New SqlParameter("@p", "DP" & Faktur), New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into pelunasan_penjualan_bayar (kode_perusahaan, no_pelunasan, no_bayar, tanggal, cara_bayar, total, persen_charge, charge, keterangan, kode_account, kode_stock_owner, no_trace) values ('001', @p, '1', getdate(), 'TUNAI', 20000, 0, 0, 'DP', '110100', 'PST', '-')", New SqlParameter("@p", "DP" & Faktur))
+        Dim Screen As Service_Jam_Selesai = FromMenu(Of Service_Jam_Selesai)("Service", "Service Jam Selesai")
+        Screen.ChkParam.Checked = True
+        Screen.CmbParam.SelectedItem = "Nama"
+        Screen.TxtValue.Text = CustomerName(Faktur)
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LService, Faktur)
+        Assert.Equal("40.000", Screen.TxtTBJ.Text)
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Nothing, Screen.TxtCBJlh, "TRANSFER")
+                                                      Screen.ChkSelesai.Checked = True
+                                                      Screen.ChkAmbil.Checked = True
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.OK, DialogResult.No, DialogResult.Yes})
+
+        Assert.Equal(New String() {"Data service harus selesai atau diambil!", "Input cara bayar lain?", "Update data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = Rows("select * from service_jam where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.IsType(Of DateTime)(Order("tgl_selesai"))
+        Assert.IsType(Of DateTime)(Order("tgl_ambil"))
+        Assert.Equal(20000D, CDec(Scalar("select b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "' and b.cara_bayar = 'TRANSFER BANK'")))
+        Dim Journal As DataTable = Rows("select b.kode_account, b.debit, b.kredit from jurnal as a inner join detail_jurnal as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_voucher = b.kode_voucher where a.ref_no = '" & Faktur & "' order by b.debit desc")
+        Assert.Equal(New String() {"110200:20000:0", "110300:0:20000"}, Journal.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & ":" & CDec(r(1)).ToString("0") & ":" & CDec(r(2)).ToString("0")).ToArray())
+        Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_Kwitansi)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, service descriptions, a
     ''' payment method for claims.
