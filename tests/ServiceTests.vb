@@ -134,7 +134,7 @@ Public Class ServiceTests
                                                       Screen.CmbId.SelectedItem = Watch
                                                       Press(Screen.CmbId, Chr(13))
                                                       Screen.BtnSimpan.PerformClick()
-                                                      TakePhoto(Screen.TxtNoFaktur.Text, Screen.BtnAdd)
+                                                      TakePhoto(Screen.TxtNoFaktur.Text & " 1", Screen.BtnAdd)
                                                       Screen.BtnSimpan.PerformClick()
                                                   End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
 
@@ -271,7 +271,7 @@ Public Class ServiceTests
                                                       Screen.ChkSelesai.Checked = True
                                                       Screen.ChkAmbil.Checked = True
                                                       Screen.BtnSimpan.PerformClick()
-                                                      TakePhoto(Faktur, Screen.BtnAdd)
+                                                      TakePhoto(Faktur & " 1", Screen.BtnAdd)
                                                       Screen.BtnSimpan.PerformClick()
                                                   End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
 
@@ -642,6 +642,46 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' The photo dialog of a general-service order (Daftar Service, "Simpan Foto"): it lists the
+    ''' order's stored photo and shows it when picked; a newly taken photo is added and Update
+    ''' stores it with the order.
+    ''' </summary>
+    <Fact>
+    Public Sub PhotoDialogShowsAndStoresTheOrdersPhotos()
+        Masters()
+        Dim Faktur As String = FinishedOrder()
+        Using Stored As New Bitmap(32, 24), Jpeg As New IO.MemoryStream
+            Stored.Save(Jpeg, Imaging.ImageFormat.Jpeg)
+            ExecuteSql("insert into service_jam_foto (kode_perusahaan, no_faktur, no_urut_foto, foto) values ('001', @f, 1, @b)", New SqlParameter("@f", Faktur), New SqlParameter("@b", SqlDbType.Image) With {.Value = Jpeg.ToArray()})
+        End Using
+        Dim Screen As Service_Jam_Display_New = FromMenu(Of Service_Jam_Display_New)("Service", "Daftar Service")
+        Screen.ChkParam.Checked = True
+        Screen.CmbParam.SelectedIndex = 0
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        PickOrder(Screen.LService, Faktur)
+        Dim Listed As String() = Nothing
+        Dim Shown As Image = Nothing
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.ToolStripMenuItem9.PerformClick(), Nothing,
+                                                  Sub(Dialog) Later(Dialog, Sub()
+                                                                                Dim Photos As Service_Jam_Display_New_Foto_Dialog = CType(Dialog, Service_Jam_Display_New_Foto_Dialog)
+                                                                                Listed = Photos.LvFoto.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+                                                                                Photos.LvFoto.Items(0).Focused = True
+                                                                                Photos.LvFoto.Items(0).Selected = True
+                                                                                Shown = Photos.Preview.Image
+                                                                                TakePhoto(Faktur & " 2", Photos.BtnAdd)
+                                                                                Photos.BtnSimpan.PerformClick()
+                                                                            End Sub))
+
+        Assert.Empty(Messages)
+        Assert.Equal(New String() {Faktur & " 1"}, Listed)
+        Assert.NotNull(Shown)
+        Assert.Equal(New Object() {1, 2}, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "' order by no_urut_foto").Rows.Cast(Of DataRow)().Select(Function(r) CObj(CInt(r(0)))).ToArray())
+        Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, Faktur & " 2.jpg")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, service descriptions, a
     ''' payment method for claims.
@@ -692,6 +732,7 @@ Public Class ServiceTests
     Private Shared Function Stamp() As String
         Return DateTime.Now.ToString("HHmmssfff")
     End Function
+
     ''' <summary>
     ''' An open service order of the given type made with SQL for the finishing screens: a customer,
     ''' the header (today, step 1, this branch, TEK1), one watch line and one service line of Total.
@@ -776,18 +817,19 @@ Public Class ServiceTests
 
     ''' <summary>
     ''' What the camera leaves behind when a frame is captured (there is no capture device here):
-    ''' the photo "invoice 1.jpg" in the program folder and the Add button enabled; then Add (on the
+    ''' the photo ("invoice n.jpg") in the program folder and the Add button enabled; then Add (on the
     ''' photo tab) lists it.
     ''' </summary>
-    Private Shared Sub TakePhoto(ByVal Faktur As String, ByVal Add As Button)
+    Private Shared Sub TakePhoto(ByVal Name As String, ByVal Add As Button)
         Using Photo As New Bitmap(64, 48)
-            Photo.Save(IO.Path.Combine(Application.StartupPath, Faktur & " 1.jpg"), Imaging.ImageFormat.Jpeg)
+            Photo.Save(IO.Path.Combine(Application.StartupPath, Name & ".jpg"), Imaging.ImageFormat.Jpeg)
         End Using
         Dim Page As TabPage = TryCast(Add.Parent, TabPage)
         If Page IsNot Nothing Then CType(Page.Parent, TabControl).SelectedTab = Page
         Add.Enabled = True
         Add.PerformClick()
     End Sub
+
     ''' <summary>
     ''' A user of the given level (password "rahasia") who may open the Service screens and pay
     ''' in cash, working at this branch. Returns the user ID.
@@ -830,6 +872,7 @@ Public Class ServiceTests
             Dialog.AcceptButton.PerformClick()
         End If
     End Sub
+
     ''' <summary>
     ''' A general-service order that went the whole way, made with SQL: a DP of 20.000 paid
     ''' (payment 1), finished and picked up by someone else ("nota hilang") with a battery part
@@ -854,6 +897,7 @@ Public Class ServiceTests
         Next
         Return Faktur
     End Function
+
     ''' <summary>Selects and clicks the row of a list whose text is Text (a single click shows its details).</summary>
     Private Shared Sub PickRow(ByVal List As ListView, ByVal Text As String)
         Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Text)
