@@ -609,7 +609,7 @@ Public Class ServiceTests
     Public Sub OlderOrderFinishTakesTheRestAndPrintsTheInvoice()
         Masters()
         Dim Faktur As String = NewOrder("", 40000, 20000)
-        ExecuteSql("update service_jam set kode_jenis = 'JAM', kode_merk = 'CASIO', kode_barang = 'MTP-1', warna_dial = 'PUTIH', jenis_tali = 'KULIT', warna_tali = 'HITAM', status_garansi = 'TIDAK', lama_garansi = '0', kondisi = 'LAMBAT', permintaan = 'SERVIS', gtotal_jasa = 40000, gtotal_barang = 0, selesai = 'Y' where no_faktur = @f", New SqlParameter("@f", Faktur))
+        OlderShape(Faktur)
         ExecuteSql("insert into service_jam_jasa (kode_perusahaan, no_faktur, kode_jasa, kode_jenis, jumlah, harga, diskon_nominal) values ('001', @f, 'JASA SERVICE', 'JAM', 1, 40000, 0)", New SqlParameter("@f", Faktur))
         ExecuteSql("insert into pelunasan_penjualan (kode_perusahaan, no_pelunasan, tanggal, keterangan, user_validasi, tgl_input) values ('001', @p, getdate(), 'DP', 'ADMIN', getdate())", New SqlParameter("@p", "DP" & Faktur))
         ExecuteSql("insert into pelunasan_penjualan_details (kode_perusahaan, no_pelunasan, no_faktur_jual, tgl_faktur_jual, kode_kategori, kode_customer, nama, total, pdiskon, ndiskon, disc_nominal, sisa, bayar, urutan, flag_ppn) select '001', @p, no_faktur, tanggal, kode_kategori, kode_customer, 'X', 40000, 0, 0, 0, 0, 20000, '1', 'T' from service_jam where no_faktur = @f",
@@ -678,6 +678,37 @@ Public Class ServiceTests
         Assert.NotNull(Shown)
         Assert.Equal(New Object() {1, 2}, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "' order by no_urut_foto").Rows.Cast(Of DataRow)().Select(Function(r) CObj(CInt(r(0)))).ToArray())
         Assert.False(IO.File.Exists(IO.Path.Combine(Application.StartupPath, Faktur & " 2.jpg")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The older order list (Daftar Service Jam): the order is found by customer name, picking it
+    ''' shows its part and both payments, and the DP and settlement receipts are reprinted
+    ''' (Service_Jam_Kwitansi with the payment's settlement number and payment number).
+    ''' </summary>
+    <Fact>
+    Public Sub OlderOrderListShowsOrderAndReprintsReceipts()
+        Masters()
+        Grant("CETAK ULANG FAKTUR KWITANSI SERVICE JAM")
+        Dim Faktur As String = FinishedOrder()
+        OlderShape(Faktur)
+        Dim Screen As Service_Jam_Display = FromMenu(Of Service_Jam_Display)("Service", "Daftar Service Jam")
+        Screen.ChkParam.Checked = True
+        Screen.CmbParam.SelectedItem = "Nama"
+        Screen.TxtValue.Text = CustomerName(Faktur)
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LService, Faktur)
+        Assert.Equal("BT-" & Faktur, Screen.LJual.Items(0).SubItems(1).Text)
+        Assert.Equal(2, Screen.LCB.Items.Count)
+        Dim Receipts As New List(Of String)
+        For Each Reprint As ToolStripItem In New ToolStripItem() {Screen.CetakUlangFakturDPServiceToolStripMenuItem, Screen.CetakUlangFakturPelunasanServiceToolStripMenuItem}
+            PickRow(Screen.LService, Faktur)
+            Assert.Empty(Dialogs(Sub() Reprint.PerformClick()))
+            Dim Receipt As Service_Jam_Kwitansi = Assert.IsType(Of Service_Jam_Kwitansi)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource)
+            Assert.Contains(Faktur, Receipt.RecordSelectionFormula)
+            Receipts.Add(String.Join("/", Receipt.DataDefinition.ParameterFields.Cast(Of CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition)().Select(Function(p) CStr(p.CurrentValues(0).Value))))
+        Next
+        Assert.Equal(New String() {"DP" & Faktur & "/1", "LN" & Faktur & "/2"}, Receipts.ToArray())
         Screen.Close()
     End Sub
 
@@ -904,5 +935,9 @@ Public Class ServiceTests
         Item.Focused = True
         Item.Selected = True
         Raise(List, "OnClick", EventArgs.Empty)
+    End Sub
+    ''' <summary>The header columns the older Service Jam screen writes for its single watch.</summary>
+    Private Shared Sub OlderShape(ByVal Faktur As String)
+        ExecuteSql("update service_jam set kode_jenis = 'JAM', kode_merk = 'CASIO', kode_barang = 'MTP-1', warna_dial = 'PUTIH', jenis_tali = 'KULIT', warna_tali = 'HITAM', status_garansi = 'TIDAK', lama_garansi = '0', kondisi = 'LAMBAT', permintaan = 'SERVIS', gtotal_jasa = grand_total, gtotal_barang = 0, selesai = 'Y' where no_faktur = @f", New SqlParameter("@f", Faktur))
     End Sub
 End Class
