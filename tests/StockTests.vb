@@ -216,6 +216,8 @@ Public Class StockTests
         Dim Counted As String = NewItem("PST", 2, 100000, Jenis)
         Dim Missing As String = NewItem("PST", 1, 40000, Jenis)
         Dim Kode As String = "OPX" & Jenis
+        ' The print lists only the brands of merk_barang, which other jobs may have filled.
+        Execute("insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values (@p, @j, 'CASIO', 'CASIO')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
         Execute("insert into opname (kode_perusahaan, kode_opname, tanggal, keterangan, userid) values (@p, @k, @t, 'OPNAME', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
         For Each Piece As Integer In {1, 2}
             Execute("insert into opname_details (kode_perusahaan, kode_opname, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, no_urut, tgl_jam_scan, jumlah, harga_beli, harga_jual, userid) " &

@@ -18,6 +18,28 @@ Friend Module TestSupport
     Public Sub UseTestServer()
         Dim Server As String = Environment.GetEnvironmentVariable("IXSADEX_SQL")
         If Not String.IsNullOrEmpty(Server) Then CServer = Server
+        If Watchdog Is Nothing Then Watchdog = New Threading.Timer(AddressOf CloseForgottenMessageBoxes, Nothing, 5000, 5000)
+    End Sub
+
+    Private Watchdog As Threading.Timer
+    Private ReadOnly OpenSince As New Dictionary(Of Form, DateTime)
+
+    ''' <summary>
+    ''' A message box that a test did not expect (opened outside Dialogs) would wait for a user for
+    ''' ever; after 30 seconds it is closed and its text written to the test output.
+    ''' </summary>
+    Private Sub CloseForgottenMessageBoxes(ByVal State As Object)
+        SyncLock OpenSince
+            For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If Open.GetType().Name <> "MessageBoxForm" Then Continue For
+                If Not OpenSince.ContainsKey(Open) Then OpenSince(Open) = DateTime.Now
+                If DateTime.Now - OpenSince(Open) < TimeSpan.FromSeconds(30) Then Continue For
+                Console.Error.WriteLine("Closed a message box no test answered: " & CStr(Field(Open, "msgbox_text")))
+                OpenSince.Remove(Open)
+                Dim Box As Form = Open
+                Box.BeginInvoke(New MethodInvoker(Sub() Box.DialogResult = DialogResult.Cancel))
+            Next
+        End SyncLock
     End Sub
 
     ''' <summary>
