@@ -474,7 +474,7 @@ Public Class ServiceTests
                                                       Press(Screen.TxtJlhBarang, Chr(13))
                                                       Screen.TxtKondisiKlaim.Text = "baterai soak"
                                                       Screen.TxtPermintaanKlaim.Text = "ganti baterai"
-                                                      Screen.CmbGCB.SelectedItem = "TUNAI"
+                                                      Screen.CmbGCB.SelectedItem = "KLAIM"
                                                       Screen.CmbCB.SelectedIndex = 0
                                                       Screen.BtnSimpan.PerformClick()
                                                       Screen.CmbTeknisi.SelectedItem = "TEK1"
@@ -715,7 +715,7 @@ Public Class ServiceTests
     ''' <summary>
     ''' The master rows the service screens list: two customer categories (the intake screens
     ''' preselect the second), a technician, item types with a brand, service descriptions, a
-    ''' payment method for claims.
+    ''' payment method for claims (in a group of its own).
     ''' </summary>
     Private Shared Sub Masters()
         UseTestServer()
@@ -728,7 +728,8 @@ Public Class ServiceTests
             "insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values ('001', 'JAM', 'CASIO', 'CASIO')",
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum, flag_bt_tj) values ('001', 'GANTI BATERAI', 50000, 40000, 'Y')",
             "insert into keterangan_service (kode_perusahaan, keterangan, harga, harga_minimum) values ('001', 'POLES KACA', 30000, 20000)",
-            "insert into cara_bayar (kode_perusahaan, cara_bayar, kode_account, charge, kode_group, flag_klaim) values ('001', 'KLAIM TUNAI', '110100', 0, 'TUNAI', 'Y')",
+            "insert into cara_bayar_group (kode_perusahaan, kode_group) values ('001', 'KLAIM')",
+            "insert into cara_bayar (kode_perusahaan, cara_bayar, kode_account, charge, kode_group, flag_klaim) values ('001', 'KLAIM TUNAI', '110100', 0, 'KLAIM', 'Y')",
             "insert into users_cara_bayar (kode_perusahaan, userid, cara_bayar) select '001', 'ADMIN', 'KLAIM TUNAI' where not exists (select * from users_cara_bayar where userid = 'ADMIN' and cara_bayar = 'KLAIM TUNAI')"}
             Try
                 ExecuteSql(Statement)
