@@ -305,7 +305,7 @@ Partial Public Class Service_Jam
                 SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                 SQL = SQL & xSplit(4).Trim & "','" & YY_Urut(5).Trim & "','" & xSplit(6).Trim & "','"
                 SQL = SQL & LJual.Items(i).SubItems(6).Text & "','" & ChangeDotToNothing(LJual.Items(i).SubItems(3).Text) & "','"
-                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & YY_Urut(8).Trim & "','"
+                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & ChangeCommaToDot(YY_Urut(8).Trim) & "','"
                 SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "','" & Format(TglFaktur.Value, "yyyy-MM-dd") & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
@@ -589,7 +589,7 @@ Partial Public Class Service_Jam
                 SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','"
                 SQL = SQL & xSplit(4).Trim & "','" & YY_Urut(5).Trim & "','" & xSplit(6).Trim & "','"
                 SQL = SQL & LJual.Items(i).SubItems(6).Text & "','" & ChangeDotToNothing(LJual.Items(i).SubItems(3).Text) & "','"
-                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & YY_Urut(8).Trim & "','"
+                SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(2).Text) & "','" & ChangeCommaToDot(YY_Urut(8).Trim) & "','"
                 SQL = SQL & ChangeDotToNothing(LJual.Items(i).SubItems(4).Text) & "','" & Format(TglFaktur.Value, "yyyy-MM-dd") & "')"
                 ExecuteTrans(SQL, False, -1, "")
 

@@ -291,7 +291,7 @@ Partial Public Class Service_Jam_BT_TJ
                     & xSplit(6).Trim & "','" _
                     & LJual.Items.Item(i).SubItems(6).Text & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(3).Text) & "','" _
-                    & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & xSplitSS(8).Trim & "','" _
+                    & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & ChangeCommaToDot(xSplitSS(8).Trim) & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(4).Text) & "','" _
                     & xUrut & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(8).Text) & "','" _
@@ -533,7 +533,7 @@ Partial Public Class Service_Jam_BT_TJ
                     & xSplit(6).Trim & "','" _
                     & LJual.Items.Item(i).SubItems(6).Text & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(3).Text) & "','" _
-                    & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & xSplitSS(8).Trim & "','" _
+                    & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & ChangeCommaToDot(xSplitSS(8).Trim) & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(4).Text) & "','" _
                     & xUrut & "','" _
                     & ChangeDotToNothing(LJual.Items.Item(i).SubItems(8).Text) & "','" _

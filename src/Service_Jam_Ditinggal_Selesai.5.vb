@@ -180,7 +180,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
             SQL = SQL & xSplit(1).Trim & "','" & xSplit(2).Trim & "','" & xSplit(3).Trim & "','" & xSplit(4).Trim & "','"
             SQL = SQL & Pisah(5).Trim & "','" & xSplit(6).Trim & "','" & LJual.Items.Item(i).SubItems(6).Text & "','"
             SQL = SQL & ChangeDotToNothing(LJual.Items.Item(i).SubItems(3).Text) & "','" 'jumlah
-            SQL = SQL & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & Pisah(8).Trim & "','" 'harga, harga_beli
+            SQL = SQL & ChangeDotToNothing(LJual.Items.Item(i).SubItems(2).Text) & "','" & ChangeCommaToDot(Pisah(8).Trim) & "','" 'harga, harga_beli
             SQL = SQL & ChangeDotToNothing(LJual.Items.Item(i).SubItems(4).Text) & "','" & xUrutan & "','" 'disc_nominal
             SQL = SQL & ChangeDotToNothing(LJual.Items.Item(i).SubItems(8).Text) & "','" & LJual.Items.Item(i).SubItems(9).Text & "','" '06 Feb 2012
             SQL = SQL & Format$(TglSelesai.Value, "yyyy-MM-dd") & "')" 'tgl potong stock selesai

@@ -191,7 +191,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
                 SQL = SQL & xSplit(1).Trim.Replace("'", "''") & "','" & xSplit(2).Trim.Replace("'", "''") & "','" & xSplit(3).Trim.Replace("'", "''") & "','" & xSplit(4).Trim.Replace("'", "''") & "','"
                 SQL = SQL & A(5).Trim.Replace("'", "''") & "','" & xSplit(6).Trim.Replace("'", "''") & "','" & LvBarang.Items(vI).SubItems(3).Text.Replace("'", "''") & "','"
                 SQL = SQL & ChangeDotToNothing(LvBarang.Items(vI).SubItems(2).Text) & "','"
-                SQL = SQL & FormatHitung(LvBarang.Items(vI).SubItems(4).Text) & "','" & A(8).Trim.Replace("'", "''") & "','"
+                SQL = SQL & FormatHitung(LvBarang.Items(vI).SubItems(4).Text) & "','" & ChangeCommaToDot(A(8).Trim.Replace("'", "''")) & "','"
                 ' diskon_nominal is always written as 0 for claim parts.
                 SQL = SQL & ChangeDotToNothing(0) & "','"
                 SQL = SQL & xSplit(9).Trim.Replace("'", "''") & "','" & Format(TglGaransi.Value, "yyyy-MM-dd") & "')"
