@@ -19,6 +19,7 @@ Public Class Setting_Account
     End Sub
 
     Private Sub Settings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        OpenConn()
         ' ListView1 to ListView4 get their columns only here. SubItems(1), which the insert and
         ' delete handlers read, is the Inisial column added here. Adding the columns a second time
         ' would duplicate them.
@@ -127,6 +128,7 @@ Public Class Setting_Account
         Kosong()
         TabControl1.SelectedIndex = 0
         ComboBox1.Focus()
+        CloseConn()
     End Sub
 
     ''' <summary>
@@ -210,9 +212,11 @@ Public Class Setting_Account
     ''' loaded.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        OpenConn()
         Kosong()
         TabControl1.SelectedIndex = 0
         ComboBox1.Focus()
+        CloseConn()
     End Sub
 
     Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
@@ -259,6 +263,7 @@ Public Class Setting_Account
     ''' Bank_Masuk and Bank_Keluar.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        OpenConn()
         Dim strx() As String
         Dim i As Integer
         Dim StrCekX() As String
@@ -326,9 +331,11 @@ Public Class Setting_Account
         End Using
         TextBox2.Text = GetLastInitial(JenisJurnal.Kas_Masuk, KodePerusahaan)
         ComboBox1.Focus()
+        CloseConn()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        OpenConn()
         Dim strx() As String
         Dim i As Integer
         Dim StrCekX() As String
@@ -384,9 +391,11 @@ Public Class Setting_Account
 
         TextBox3.Text = GetLastInitial(JenisJurnal.Kas_Keluar, KodePerusahaan)
         ComboBox2.Focus()
+        CloseConn()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        OpenConn()
         Dim strx() As String
         Dim i As Integer
         Dim StrCekX() As String
@@ -441,9 +450,11 @@ Public Class Setting_Account
         End Using
         TextBox4.Text = GetLastInitial(JenisJurnal.Bank_Masuk, KodePerusahaan)
         ComboBox3.Focus()
+        CloseConn()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        OpenConn()
         Dim strx() As String
         Dim i As Integer
         Dim StrCekX() As String
@@ -498,6 +509,7 @@ Public Class Setting_Account
         End Using
         TextBox5.Text = GetLastInitial(JenisJurnal.Bank_Keluar, KodePerusahaan)
         ComboBox4.Focus()
+        CloseConn()
     End Sub
 
 
@@ -506,6 +518,7 @@ Public Class Setting_Account
     ''' initial. The ListView2 to ListView4 handlers do the same for their own tables and combos.
     ''' </summary>
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
+        OpenConn()
         Dim strx As String
 
         ' FocusedItem is read below, so the sub leaves first when the list is empty.
@@ -566,9 +579,11 @@ Public Class Setting_Account
         TextBox2.Text = GetLastInitial(JenisJurnal.Kas_Masuk, KodePerusahaan)
         ComboBox1.Focus()
 
+        CloseConn()
     End Sub
 
     Private Sub ListView2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
+        OpenConn()
         Dim strx As String
 
         If ListView2.Items.Count = 0 Then Exit Sub
@@ -616,9 +631,11 @@ Public Class Setting_Account
         TextBox3.Text = GetLastInitial(JenisJurnal.Kas_Keluar, KodePerusahaan)
         ComboBox2.Focus()
 
+        CloseConn()
     End Sub
 
     Private Sub ListView3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView3.DoubleClick
+        OpenConn()
         Dim strx As String
 
         If ListView3.Items.Count = 0 Then Exit Sub
@@ -666,9 +683,11 @@ Public Class Setting_Account
         TextBox4.Text = GetLastInitial(JenisJurnal.Bank_Masuk, KodePerusahaan)
         ComboBox3.Focus()
 
+        CloseConn()
     End Sub
 
     Private Sub ListView4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView4.DoubleClick
+        OpenConn()
         Dim strx As String
 
         If ListView4.Items.Count = 0 Then Exit Sub
@@ -715,6 +734,7 @@ Public Class Setting_Account
         TextBox5.Text = GetLastInitial(JenisJurnal.Bank_Keluar, KodePerusahaan)
         ComboBox4.Focus()
 
+        CloseConn()
     End Sub
 
     ''' <summary>
@@ -722,6 +742,7 @@ Public Class Setting_Account
     ''' current company, then reloads ListView5.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        OpenConn()
         Dim strx() As String
         Dim i As Integer
         Dim StrCekX() As String
@@ -758,6 +779,7 @@ Public Class Setting_Account
             Loop
         End Using
         ComboBox5.Focus()
+        CloseConn()
     End Sub
 
     Private Sub ComboBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox5.KeyPress
@@ -765,6 +787,7 @@ Public Class Setting_Account
     End Sub
 
     Private Sub ListView5_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView5.DoubleClick
+        OpenConn()
         Dim strx As String
         Dim drx As SqlDataReader
 
@@ -789,5 +812,6 @@ Public Class Setting_Account
             Loop
         End Using
         ComboBox5.Focus()
+        CloseConn()
     End Sub
 End Class
