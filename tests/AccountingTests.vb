@@ -11,7 +11,7 @@ Public Class AccountingTests
     <Fact>
     Public Sub ChartOfAccountsAddsChangesSearchesAndDeletesAnAccount()
         Dim Code As String = NewAccountCode()
-        Dim Screen As Master_Accounts = OpenFromMenu(Of Master_Accounts)("Master Account")
+        Dim Screen As Master_Accounts = FromMenu(Of Master_Accounts)("Akuntansi", "Master Account")
 
         Screen.TxtKode.Text = Code
         Raise(Screen.TxtKode, "OnLeave", EventArgs.Empty)
@@ -45,7 +45,7 @@ Public Class AccountingTests
     <Fact>
     Public Sub ChartOfAccountsRefusesAnAccountWithoutDescriptionAndTheDeleteOfAnAccountInJournalRows()
         Dim Code As String = NewAccountCode()
-        Dim Screen As Master_Accounts = OpenFromMenu(Of Master_Accounts)("Master Account")
+        Dim Screen As Master_Accounts = FromMenu(Of Master_Accounts)("Akuntansi", "Master Account")
 
         Screen.TxtKode.Text = Code
         Raise(Screen.TxtKode, "OnLeave", EventArgs.Empty)
@@ -64,24 +64,116 @@ Public Class AccountingTests
         Screen.Close()
     End Sub
 
-    ' ---- helpers: opening from the menu, raising a control's events, prerequisite rows ----
+    <Fact>
+    Public Sub BudgetScreenOffersTheCompanysAccountsAndRefreshReadsNewOnes()
+        Dim Screen As Master_Accounts_Budget = FromMenu(Of Master_Accounts_Budget)("Akuntansi", "Budget Account")
+        Assert.Equal(12, Screen.CmbBulan.Items.Count)
+        Assert.Equal(Now.Year.ToString(), Screen.TxtTahun.Text)
+        Assert.Contains("110100 | KAS", Screen.CmbAccount.Items.Cast(Of String)())
 
-    ''' <summary>
-    ''' Opens a screen as a user does: the menu Akuntansi of Dynamic_Menu, then the item Caption.
-    ''' </summary>
-    Private Function OpenFromMenu(Of T As Form)(ByVal Caption As String) As T
-        If String.IsNullOrEmpty(UserName) Then Login()
-        Dim Menu As Dynamic_Menu = IxsaDex.My.MyProject.Forms.Dynamic_Menu
-        Dim Before As New HashSet(Of Form)(Menu.MdiChildren)
-        Dim Top As ToolStripMenuItem = Menu.Controls.OfType(Of MenuStrip)().First().Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Akuntansi")
-        Dim Messages As List(Of String) = Dialogs(Sub()
-                                                      Top.PerformClick()
-                                                      Top.DropDown.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = Caption).PerformClick()
-                                                      Top.DropDown.Close()
-                                                  End Sub)
-        Assert.Empty(Messages)
-        Return Menu.MdiChildren.OfType(Of T)().Single(Function(f) Not Before.Contains(f))
-    End Function
+        Dim Code As String = NewAccountCode()
+        AddAccount(Code, "BIAYA IKLAN " & Code, "D")
+        Screen.BtnRefresh.PerformClick()
+        Assert.Contains(Code & " | BIAYA IKLAN " & Code, Screen.CmbAccount.Items.Cast(Of String)())
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OpeningBalanceIsSavedSearchedChangedAndDeletedPerAccountAndPeriod()
+        Dim Code As String = NewAccountCode()
+        AddAccount(Code, "BANK BARU " & Code, "D")
+        Dim Screen As Manajemen_Saldo_Account = FromMenu(Of Manajemen_Saldo_Account)("Akuntansi", "Saldo Awal Account")
+
+        Screen.CmbKA.SelectedIndex = IndexOf(Screen.CmbKA, Code)
+        Screen.TxtTahun.Text = "202401"
+        Raise(Screen.TxtTahun, "OnLeave", EventArgs.Empty)
+        Assert.Equal("Jumlah saldo harus diisi . . ! !", Dialogs(Sub() Screen.BtnSimpan.PerformClick()).Single())
+        Screen.TxtSaldo.Text = "1250000.75"
+        Assert.Empty(Dialogs(Sub() Screen.BtnSimpan.PerformClick()))
+        Assert.Equal(1250000.75D, CDec(Scalar("select saldo from saldo where kode_perusahaan = '001' and kode_account = '" & Code & "' and tahun = '202401'")))
+
+        Screen.CmbKolom.Text = "Kode_Account"
+        Screen.TxtValue.Text = Code
+        Screen.BtnCari.PerformClick()
+        Assert.Equal(Code & "|BANK BARU " & Code & "|202401", String.Join("|", Screen.Lv1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(s) s.Text)))
+
+        Screen.Lv1.Items(0).Focused = True
+        Raise(Screen.Lv1, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("&Update", Screen.BtnSimpan.Text)
+        Assert.Equal(1250000.75, Val(Screen.TxtSaldo.Text))
+        Screen.TxtSaldo.Text = "-300000"
+        Screen.BtnSimpan.PerformClick()
+        Assert.Equal(-300000D, CDec(Scalar("select saldo from saldo where kode_perusahaan = '001' and kode_account = '" & Code & "' and tahun = '202401'")))
+
+        Screen.CmbKA.SelectedIndex = IndexOf(Screen.CmbKA, Code)
+        Screen.TxtTahun.Text = "202401"
+        Raise(Screen.TxtTahun, "OnLeave", EventArgs.Empty)
+        Assert.True(Screen.BtnHapus.Enabled)
+        Dialogs(Sub() Screen.BtnHapus.PerformClick())
+        Assert.Equal(0, CInt(Scalar("select count(*) from saldo where kode_perusahaan = '001' and kode_account = '" & Code & "'")))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CashAndBankListsTakeAnAccountWithTheNextInitialAndGiveItBack()
+        Dim Cash As String = NewAccountCode()
+        AddAccount(Cash, "KAS TOKO " & Cash, "D")
+        Dim Bank As String = NewAccountCode()
+        AddAccount(Bank, "BANK TOKO " & Bank, "D")
+        Dim Screen As Setting_Account = FromMenu(Of Setting_Account)("Akuntansi", "Setting Account Kas dan Bank")
+
+        Assert.Equal("Kode account kas masuk harus diisi terlebih dahulu . . ! !", Dialogs(Sub() Screen.Button5.PerformClick()).Single())
+        Dim CashInitial As String = Screen.TextBox2.Text
+        Assert.Matches("^KM\d\d$", CashInitial)
+        Screen.ComboBox1.SelectedIndex = IndexOf(Screen.ComboBox1, Cash)
+        Assert.Empty(Dialogs(Sub() Screen.Button5.PerformClick()))
+        Assert.Equal(CashInitial, Scalar("select inisial from Kas_Masuk where kode_perusahaan = '001' and kode_account = '" & Cash & "'"))
+        Dim Shown As ListViewItem = Screen.ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = CashInitial)
+        Assert.Equal(Cash.Substring(0, 3) & "." & Cash.Substring(3) & " | KAS TOKO " & Cash, Shown.Text)
+        Assert.Equal(-1, IndexOf(Screen.ComboBox1, Cash))
+        Assert.Equal("KM" & (CInt(CashInitial.Substring(2)) + 1).ToString("00"), Screen.TextBox2.Text)
+
+        Screen.TabControl1.SelectedIndex = 3
+        Dim BankInitial As String = Screen.TextBox5.Text
+        Screen.ComboBox4.SelectedIndex = IndexOf(Screen.ComboBox4, Bank)
+        Assert.Empty(Dialogs(Sub() Screen.Button8.PerformClick()))
+        Assert.Equal(BankInitial, Scalar("select inisial from Bank_Keluar where kode_perusahaan = '001' and kode_account = '" & Bank & "'"))
+        Assert.Matches("^BK\d\d$", BankInitial)
+
+        Screen.TabControl1.SelectedIndex = 4
+        Screen.ComboBox5.SelectedIndex = IndexOf(Screen.ComboBox5, Cash)
+        Screen.Button1.PerformClick()
+        Assert.Equal(1, CInt(Scalar("select count(*) from KA_Piutang where kode_perusahaan = '001' and kode_account = '" & Cash & "'")))
+
+        Screen.TabControl1.SelectedIndex = 0
+        Shown.Focused = True
+        Assert.Equal(New String() {"Anda yakin akan menghapus kode account " & Shown.Text & " | " & CashInitial & " . . ? ?"}, Dialogs(Sub() Raise(Screen.ListView1, "OnDoubleClick", EventArgs.Empty)).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from Kas_Masuk where kode_perusahaan = '001' and kode_account = '" & Cash & "'")))
+        Assert.NotEqual(-1, IndexOf(Screen.ComboBox1, Cash))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PostingAccountMappingIsSavedAndReachesTheGlobals()
+        Dim Code As String = NewAccountCode()
+        AddAccount(Code, "PERSEDIAAN CABANG " & Code, "D")
+        Dim Screen As Interfacing_Stock_Accounting = FromMenu(Of Interfacing_Stock_Accounting)("Akuntansi", "Interfacing Account")
+        Assert.Equal("110400 | PERSEDIAAN BARANG", Screen.CmbPersediaan.Text)
+        Assert.Equal("410100 | PENJUALAN", Screen.CmbPenjualan.Text)
+        Try
+            Screen.CmbPersediaan.SelectedIndex = IndexOf(Screen.CmbPersediaan, Code)
+            Assert.Equal(New String() {"Data interfacing sudah diupdate . . ! !"}, Dialogs(Sub() Screen.BtnUpdate.PerformClick()).ToArray())
+            Assert.Equal(Code & "|410100|510100", String.Join("|", Rows("select persediaan, penjualan, hpp from interfacing where kode_perusahaan = '001'").Rows(0).ItemArray))
+            Assert.Equal(Code, KPersediaan)
+            Assert.Equal("410100", KPenjualan)
+        Finally
+            Exec("UPDATE interfacing SET persediaan = '110400' WHERE kode_perusahaan = '001'")
+            KPersediaan = "110400"
+            Screen.Close()
+        End Try
+    End Sub
+
+    ' ---- helpers: raising a control's events, prerequisite rows ----
 
     ''' <summary>Raises a control's event as the user's key, focus or mouse would (OnKeyPress, OnLeave, OnDoubleClick...).</summary>
     Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
@@ -93,15 +185,7 @@ Public Class AccountingTests
     End Sub
 
     Private Shared Sub Exec(ByVal Statement As String, ByVal ParamArray Values As Object())
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                For i As Integer = 0 To Values.Length - 1
-                    Command.Parameters.AddWithValue("@p" & i, Values(i))
-                Next
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
+        ExecuteSql(Statement, Values.Select(Function(Value, i) New SqlParameter("@p" & i, Value)).ToArray())
     End Sub
 
     ''' <summary>A six-digit account code no account of company 001 has yet, not ending in 000.</summary>
@@ -113,6 +197,14 @@ Public Class AccountingTests
             Dim Code As String = "9" & Counter.ToString("00000")
             If Not Code.EndsWith("000") AndAlso CInt(Scalar("select count(*) from accounts where kode_perusahaan = '001' and kode_account = '" & Code & "'")) = 0 Then Return Code
         Loop
+    End Function
+
+    ''' <summary>Index of the first "code | ..." item of Box for Code, or -1.</summary>
+    Private Shared Function IndexOf(ByVal Box As ComboBox, ByVal Code As String) As Integer
+        For i As Integer = 0 To Box.Items.Count - 1
+            If CStr(Box.Items(i)).StartsWith(Code & " ") Then Return i
+        Next
+        Return -1
     End Function
 
     Private Shared Sub AddAccount(ByVal Code As String, ByVal Name As String, ByVal Posisi As String)
