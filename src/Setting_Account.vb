@@ -541,6 +541,7 @@ Public Class Setting_Account
                 ' reader when Exit Sub leaves the block.
                 If drw.Read = True Then
                     MessageBox.Show("Penghapusan tidak dapat dilakukan karena kode account masih digunakan di jurnal", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    drw.Close()
                     Kosong()
                     ComboBox1.Focus()
                     Exit Sub
@@ -597,6 +598,7 @@ Public Class Setting_Account
             Using drw
                 If drw.Read = True Then
                     MessageBox.Show("Penghapusan tidak dapat dilakukan karena kode account masih digunakan di jurnal", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    drw.Close()
                     Kosong()
                     ComboBox1.Focus()
                     Exit Sub
@@ -649,6 +651,7 @@ Public Class Setting_Account
             Using drw
                 If drw.Read = True Then
                     MessageBox.Show("Penghapusan tidak dapat dilakukan karena kode account masih digunakan di jurnal", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    drw.Close()
                     Kosong()
                     ComboBox1.Focus()
                     Exit Sub
@@ -701,6 +704,7 @@ Public Class Setting_Account
             Using drw
                 If drw.Read = True Then
                     MessageBox.Show("Penghapusan tidak dapat dilakukan karena kode account masih digunakan di jurnal", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    drw.Close()
                     Kosong()
                     ComboBox1.Focus()
                     Exit Sub
