@@ -216,7 +216,15 @@ Public Class AccountingTests
         Dim Voucher As String = Screen.TxtKodeVoucher.Text
         Screen.TxtKet.Text = "biaya bulanan"
         AddLine(Screen, "610100", "charge edc", 0, "75000")
-        AddLine(Screen, "510100", "ongkos", 0, "25000", False)
+        Screen.TxtKodeAcc.Text = "5101"
+        Assert.True(Screen.LAccount.Visible)
+        Screen.LAccount.Items(0).Focused = True
+        Raise(Screen.LAccount, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("510100|HARGA POKOK PENJUALAN", Screen.TxtKodeAcc.Text & "|" & Screen.TxtNamaAcc.Text)
+        Assert.False(Screen.LAccount.Visible)
+        Screen.TxtKet1.Text = "ongkos"
+        Screen.TxtJlh.Text = "25000"
+        Dialogs(Sub() PressEnter(Screen.TxtJlh), {DialogResult.No})
 
         Dialogs(Sub() Screen.BtnSimpan.PerformClick())
         Assert.Equal(New String() {"610100|CHARGE EDC|75000,0000|0,0000", "510100|ONGKOS|25000,0000|0,0000", Cash.Account & "|BIAYA BULANAN|0,0000|100000,0000"}, JournalLines(Voucher))
