@@ -478,6 +478,7 @@ Public Class AccountingTests
         If Table.Rows.Count = 0 Then Return Nothing
         Return Table.Rows(0)(0) & "|" & Table.Rows(0)(1)
     End Function
+
     ''' <summary>A cash or bank account of its own with the next free initial in Table (Kas_Masuk, Kas_Keluar...).</summary>
     Private Shared Function NewCashBook(ByVal Table As String, ByVal Prefix As String) As CashBook
         Dim Book As New CashBook With {.Account = NewAccountCode()}
@@ -518,6 +519,7 @@ Public Class AccountingTests
     Private Shared Sub Grant(ByVal Name As String)
         Exec("INSERT INTO auth_center (kode_perusahaan, userid, group_name, auth_name) SELECT '001', 'ADMIN', 'AKUNTANSI', @p0 WHERE NOT EXISTS (SELECT 1 FROM auth_center WHERE kode_perusahaan = '001' AND userid = 'ADMIN' AND auth_name = @p0)", Name)
     End Sub
+
     ''' <summary>A two-line journal: Amount on the debit of DebitAccount and the credit of CreditAccount.</summary>
     Private Shared Sub PostJournal(ByVal Voucher As String, ByVal Day As Date, ByVal DebitAccount As String, ByVal Amount As Decimal, ByVal CreditAccount As String)
         Exec("INSERT INTO jurnal (kode_perusahaan, kode_voucher, tanggal, keterangan, userid, ref_no, kode_proyek) VALUES ('001', @p0, @p1, 'UJI', 'ADMIN', '', 'PUSAT')", Voucher, Day)
