@@ -389,22 +389,29 @@ Public Class AccountingTests
         Exec("INSERT INTO LR_Penjualan (kode_perusahaan, kode_account) VALUES ('001', @p0)", Sales)
         Exec("INSERT INTO LR_Biaya (kode_perusahaan, kode_account) VALUES ('001', @p0)", Cost)
         Dim Retained As Object = Scalar("select kode_account from lr_ditahan where kode_perusahaan = '001'")
-        If Retained Is Nothing Then
+        Dim OwnRetained As Boolean = Retained Is Nothing
+        If OwnRetained Then
             Retained = NewAccountCode()
             AddAccount(Retained, "LABA DITAHAN", "K")
             Exec("INSERT INTO LR_Ditahan (kode_perusahaan, kode_account) VALUES ('001', @p0)", Retained)
         End If
-        Dim Year As Integer = 1901 + CInt(Sales.Substring(1)) Mod 98
-        PostJournal("JE01" & Year & "06" & Sales.Substring(2), New Date(Year, 6, 15), "110100", 1000000, Sales)
-        PostJournal("JE01" & Year & "12" & Cost.Substring(2), New Date(Year, 12, 5), Cost, 300000, "110100")
-        Dim Screen As Tutup_Buku = FromMenu(Of Tutup_Buku)("Akuntansi", "Tutup Buku")
-        Screen.Tgl1.Value = New Date(Year, 12, 1)
-        Screen.Tgl2.Value = New Date(Year, 12, 31)
+        Try
+            Dim Year As Integer = 1901 + CInt(Sales.Substring(1)) Mod 98
+            PostJournal("JE01" & Year & "06" & Sales.Substring(2), New Date(Year, 6, 15), "110100", 1000000, Sales)
+            PostJournal("JE01" & Year & "12" & Cost.Substring(2), New Date(Year, 12, 5), Cost, 300000, "110100")
+            Dim Screen As Tutup_Buku = FromMenu(Of Tutup_Buku)("Akuntansi", "Tutup Buku")
+            Screen.Tgl1.Value = New Date(Year, 12, 1)
+            Screen.Tgl2.Value = New Date(Year, 12, 31)
 
-        Assert.Equal("Proses tutup buku selesai . . ! !", Dialogs(Sub() Screen.BtnProses.PerformClick()).Last())
-        Assert.Equal(700000D, CDec(Scalar("select saldo from saldo where kode_account = '" & CStr(Retained) & "' and tahun = '" & Year & "12'")))
-        Assert.Equal(300000D, CDec(Scalar("select saldo from saldo where kode_account = '" & Cost & "' and tahun = '" & Year & "12'")))
-        Screen.Close()
+            Assert.Equal("Proses tutup buku selesai . . ! !", Dialogs(Sub() Screen.BtnProses.PerformClick()).Last())
+            Assert.Equal(700000D, CDec(Scalar("select saldo from saldo where kode_account = '" & CStr(Retained) & "' and tahun = '" & Year & "12'")))
+            Assert.Equal(300000D, CDec(Scalar("select saldo from saldo where kode_account = '" & Cost & "' and tahun = '" & Year & "12'")))
+            Screen.Close()
+        Finally
+            Exec("DELETE FROM LR_Penjualan WHERE kode_perusahaan = '001' AND kode_account = @p0", Sales)
+            Exec("DELETE FROM LR_Biaya WHERE kode_perusahaan = '001' AND kode_account = @p0", Cost)
+            If OwnRetained Then Exec("DELETE FROM LR_Ditahan WHERE kode_perusahaan = '001' AND kode_account = @p0", Retained)
+        End Try
     End Sub
 
     <Fact>
