@@ -443,11 +443,6 @@ Public Class AccountingTests
 
     ' ---- helpers: raising a control's events, prerequisite rows ----
 
-    ''' <summary>Raises a control's event as the user's key, focus or mouse would (OnKeyPress, OnLeave, OnDoubleClick...).</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        GetType(Control).GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
-    End Sub
-
     Private Shared Sub PressEnter(ByVal Target As Control)
         Raise(Target, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub

@@ -81,7 +81,6 @@ Public Class PurchasingTests
         Approval.Close()
     End Sub
 
-
     ''' <summary>
     ''' Stock In: goods received from a supplier without an order. Two items with their prices and
     ''' quantities are saved; the receipt, a purchase with its lots (remaining = quantity) and the
@@ -547,20 +546,11 @@ Public Class PurchasingTests
         Row.Focused = True
     End Sub
 
-    ''' <summary>A key typed into Target (its KeyPress, as the keyboard raises it).</summary>
-    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
-        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
-    End Sub
-
     ''' <summary>A double click on Row of List.</summary>
     Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Row As ListViewItem)
         Row.Selected = True
         Row.Focused = True
         Raise(List, "OnDoubleClick", EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        GetType(Control).GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
     End Sub
 
     ''' <summary>The report the viewer (Print_Form) was handed last.</summary>

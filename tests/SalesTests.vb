@@ -512,15 +512,5 @@ Public Class SalesTests
         Assert.Equal(Total, CDec(Sums.Rows(0)("k")))
     End Sub
 
-    ''' <summary>A key typed into a control, through its KeyPress handlers.</summary>
-    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
-        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
-    End Sub
-
-    ''' <summary>Raises a control's event as the user's action does (OnLeave, OnDoubleClick...).</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
-    End Sub
-
 #End Region
 End Class

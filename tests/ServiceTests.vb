@@ -750,16 +750,6 @@ Public Class ServiceTests
         Press(Price, Chr(13))
     End Sub
 
-    ''' <summary>A key typed into a control (its KeyPress handlers run).</summary>
-    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Char)
-        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
-    End Sub
-
-    ''' <summary>Raises one of a control's events as the user's action would (OnLeave, OnDoubleClick ...).</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Target.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
-    End Sub
-
     ''' <summary>A short unique suffix for the codes and names a test makes.</summary>
     Private Shared Function Stamp() As String
         Return DateTime.Now.ToString("HHmmssfff")

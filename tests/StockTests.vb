@@ -111,7 +111,7 @@ Public Class StockTests
     Public Sub TransferDisplayListsItsLinesAndReprintsWithPermission()
         Dim Item As String = NewItem("CBG", 2, 100000)
         Dim Faktur As String = SendTransfer("CBG", "PST", Item, 2)
-        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = 'CETAK ULANG FAKTUR TRANSFER STOCK'")
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = 'CETAK ULANG FAKTUR TRANSFER STOCK'")
         Dim Screen As Transfer_Stock_Display = FromMenu(Of Transfer_Stock_Display)("Stock", "Daftar Transfer Stock")
 
         Screen.BtnCari.PerformClick()
@@ -119,18 +119,18 @@ Public Class StockTests
         Assert.Equal("CBG TRANSIT PST Y", String.Join(" ", Enumerable.Range(2, 3).Select(Function(C) Row.SubItems(C).Text)) & " " & Row.SubItems(7).Text)
         Row.Selected = True
         Row.Focused = True
-        Invoke(Screen.LTs, "OnClick", EventArgs.Empty)
+        Raise(Screen.LTs, "OnClick", EventArgs.Empty)
         Assert.Equal(Item, Screen.LDetail.Items(0).SubItems(1).Text)
         Assert.Equal("2", Screen.LDetail.Items(0).SubItems(2).Text)
 
         Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK ULANG FAKTUR TRANSFER STOCK!"},
                      Dialogs(Sub() Screen.CetakUlangFakturTransferStockToolStripMenuItem.PerformClick()).ToArray())
-        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', 'CETAK ULANG FAKTUR TRANSFER STOCK')", New SqlParameter("@p", KodePerusahaan))
+        ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', 'CETAK ULANG FAKTUR TRANSFER STOCK')", New SqlParameter("@p", KodePerusahaan))
         Viewer().CrystalReportViewer1.ReportSource = Nothing
         Assert.Empty(Dialogs(Sub() Screen.CetakUlangFakturTransferStockToolStripMenuItem.PerformClick()))
         Assert.Contains("{Transfer_Stock.No_faktur} = '" & Faktur & "'", CStr(Viewer().CrystalReportViewer1.ReportSource.RecordSelectionFormula))
 
-        Invoke(Screen.LTs, "OnDoubleClick", EventArgs.Empty)
+        Raise(Screen.LTs, "OnDoubleClick", EventArgs.Empty)
         Dim Edit As Transfer_Stock1 = IxsaDex.My.MyProject.Forms.Transfer_Stock1
         Assert.True(Edit.Visible)
         Assert.Equal(Faktur, Edit.TxtNoFaktur.Text)
@@ -212,15 +212,15 @@ Public Class StockTests
     Public Sub StockTakePrintsDetailSummaryAndComparisons()
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Jenis As String = "OP" & DateTime.Now.ToString("HHmmssfff")
-        Execute("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan) values (@p, @j, @j)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
+        ExecuteSql("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan) values (@p, @j, @j)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
         Dim Counted As String = NewItem("PST", 2, 100000, Jenis)
         Dim Missing As String = NewItem("PST", 1, 40000, Jenis)
         Dim Kode As String = "OPX" & Jenis
         ' The print lists only the brands of merk_barang, which other jobs may have filled.
-        Execute("insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values (@p, @j, 'CASIO', 'CASIO')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
-        Execute("insert into opname (kode_perusahaan, kode_opname, tanggal, keterangan, userid) values (@p, @k, @t, 'OPNAME', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
+        ExecuteSql("insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values (@p, @j, 'CASIO', 'CASIO')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
+        ExecuteSql("insert into opname (kode_perusahaan, kode_opname, tanggal, keterangan, userid) values (@p, @k, @t, 'OPNAME', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
         For Each Piece As Integer In {1, 2}
-            Execute("insert into opname_details (kode_perusahaan, kode_opname, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, no_urut, tgl_jam_scan, jumlah, harga_beli, harga_jual, userid) " &
+            ExecuteSql("insert into opname_details (kode_perusahaan, kode_opname, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, no_urut, tgl_jam_scan, jumlah, harga_beli, harga_jual, userid) " &
                     "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut, getdate(), 1, harga, harga_jual, 'ADMIN' from purchase_details where kode_barang = @b",
                     New SqlParameter("@k", Kode), New SqlParameter("@b", Counted))
         Next
@@ -290,7 +290,7 @@ Public Class StockTests
     <Fact>
     Public Sub StockDifferenceCheckListsAnItemWhoseStockDisagrees()
         Dim Item As String = NewItem("PST", 3, 100000)
-        Execute("update barang set stock = 4 where kode_barang = @b", New SqlParameter("@b", Item))
+        ExecuteSql("update barang set stock = 4 where kode_barang = @b", New SqlParameter("@b", Item))
         Dim Log As String = IO.Path.GetFullPath("Update LOG.txt")
         Dim Before As Long = If(IO.File.Exists(Log), New IO.FileInfo(Log).Length, 0)
         Dim Screen As Cek_Selisih_Stock = FromMenu(Of Cek_Selisih_Stock)("Stock", "Cek Selisih Stock")
@@ -337,7 +337,7 @@ Public Class StockTests
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Item As String = NewItem("CBG", 0, 100000)
         Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "TS" & Item
-        Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, jlh_ts, tgl_beli, counter) " &
+        ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, jlh_ts, tgl_beli, counter) " &
                 "select kode_perusahaan, @f, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, 2, harga_beli, harga_jual, 2, 2, getdate(), 0 from barang where kode_barang = @b",
                 New SqlParameter("@f", Faktur), New SqlParameter("@b", Item))
         Dim Lot As String = CStr(Scalar("select urut from purchase_details where no_faktur = '" & Faktur & "'"))
@@ -407,10 +407,10 @@ Public Class StockTests
         If String.IsNullOrEmpty(UserName) Then Login()
         Dim Item As String = NewItem("PST", 0, 100000)
         Dim Kode As String = "ADX" & Item
-        Execute("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, @t, 'HITUNG ULANG', 'ADMIN')",
+        ExecuteSql("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, @t, 'HITUNG ULANG', 'ADMIN')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
         For Each Line As Object() In {New Object() {"I", 3}, New Object() {"O", 1}}
-            Execute("insert into adjustment_details (kode_perusahaan, kode_adjustment, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga_beli, harga_jual, total, pembeda, nf_pembelian) " &
+            ExecuteSql("insert into adjustment_details (kode_perusahaan, kode_adjustment, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga_beli, harga_jual, total, pembeda, nf_pembelian) " &
                     "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, @n, harga_beli, harga_jual, harga_beli * @n, @d, @k from barang where kode_barang = @b",
                     New SqlParameter("@k", Kode), New SqlParameter("@n", Line(1)), New SqlParameter("@d", Line(0)), New SqlParameter("@b", Item))
         Next
@@ -423,7 +423,7 @@ Public Class StockTests
         Assert.Equal("HITUNG ULANG", Row.SubItems(2).Text)
         Row.Selected = True
         Row.Focused = True
-        Invoke(Screen.LAdjust, "OnClick", EventArgs.Empty)
+        Raise(Screen.LAdjust, "OnClick", EventArgs.Empty)
         Dim Lines As ListView.ListViewItemCollection = Screen.LMasuk.Items
         Assert.Equal(Item & " 3 300.000", Lines(0).SubItems(1).Text & " " & Lines(0).SubItems(2).Text & " " & Lines(0).SubItems(5).Text)
         Assert.Equal("Grand Total : 300.000", Lines(1).SubItems(4).Text & " " & Lines(1).SubItems(5).Text)
@@ -440,7 +440,7 @@ Public Class StockTests
     <Fact>
     Public Sub SavedAdjustmentReprintsAndDeletesOnlyWithPermission()
         Dim Item As String = NewItem("PST", 5, 100000)
-        Execute("delete from auth_center where userid = 'ADMIN' and auth_name in ('CETAK ULANG FAKTUR ADJUSTMENT STOCK', 'HAPUS DATA ADJUSTMENT STOCK')")
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name in ('CETAK ULANG FAKTUR ADJUSTMENT STOCK', 'HAPUS DATA ADJUSTMENT STOCK')")
         Dim Screen As Adjustment_Stock = FromMenu(Of Adjustment_Stock)("Stock", "Adjustment Stock")
         Screen.TxtKdBarang1.Text = Item
         Pick(Screen.LBarang1, 0)
@@ -536,36 +536,6 @@ Public Class StockTests
         Return String.Join("|", Rows("select kode_barang, jumlah, stock from opname_pembanding where userid = 'ADMIN' order by kode_barang").Rows.Cast(Of DataRow)().Select(Function(R) String.Join(" ", R.ItemArray)))
     End Function
 
-    ''' <summary>The folder the PDF queue writes to (IXSADEX_PDF_DIR, as setup.sh has it).</summary>
-    Private Shared Function PdfFolder() As String
-        Dim Folder As String = Environment.GetEnvironmentVariable("IXSADEX_PDF_DIR")
-        Return If(String.IsNullOrEmpty(Folder), "/tmp/ixsadex-pdf", Folder)
-    End Function
-
-    Private Shared Function PdfFiles() As String()
-        Return If(IO.Directory.Exists(PdfFolder()), IO.Directory.GetFiles(PdfFolder(), "*.pdf"), New String() {})
-    End Function
-
-    ''' <summary>
-    ''' The text (pdftotext -layout) of the PDF, written after the files in Before, that shows Marker;
-    ''' the queue turns a job into a PDF on its own time, so this waits for it (at most a minute).
-    ''' </summary>
-    Private Shared Function PrintedText(ByVal Before As String(), ByVal Marker As String) As String
-        Dim Limit As DateTime = DateTime.Now.AddSeconds(60)
-        Do
-            For Each Pdf As String In PdfFiles().Except(Before)
-                Dim Start As New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                Using Tool As Process = Process.Start(Start)
-                    Dim Text As String = Tool.StandardOutput.ReadToEnd()
-                    Tool.WaitForExit()
-                    If Text.Contains(Marker) Then Return Text
-                End Using
-            Next
-            Threading.Thread.Sleep(250)
-        Loop While DateTime.Now < Limit
-        Throw New TimeoutException("No PDF showing " & Marker & " arrived in " & PdfFolder())
-    End Function
-
     ''' <summary>How many times Word stands on its own (between spaces or line ends) in Text.</summary>
     Private Shared Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
         Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
@@ -573,8 +543,8 @@ Public Class StockTests
 
     ''' <summary>Gives the user ADMIN the permission Name (auth_center), as Otorisasi Fitur does.</summary>
     Private Shared Sub Grant(ByVal Name As String)
-        Execute("delete from auth_center where userid = 'ADMIN' and auth_name = @a", New SqlParameter("@a", Name))
-        Execute("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', @a)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@a", Name))
+        ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = @a", New SqlParameter("@a", Name))
+        ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', @a)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@a", Name))
     End Sub
 
     ''' <summary>The report viewer the program shows its prints in.</summary>
@@ -582,26 +552,16 @@ Public Class StockTests
         Return IxsaDex.My.MyProject.Forms.Print_Form
     End Function
 
-    ''' <summary>A key typed into Control (Enter is ChrW(13)).</summary>
-    Private Shared Sub Press(ByVal Control As Control, ByVal Key As Char)
-        Invoke(Control, "OnKeyPress", New KeyPressEventArgs(Key))
-    End Sub
-
     ''' <summary>A double-click on row Index of List.</summary>
     Private Shared Sub Pick(ByVal List As ListView, ByVal Index As Integer)
         List.Items(Index).Selected = True
         List.Items(Index).Focused = True
-        Invoke(List, "OnDoubleClick", EventArgs.Empty)
+        Raise(List, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>Focus leaving Control.</summary>
     Private Shared Sub Leave(ByVal Control As Control)
-        Invoke(Control, "OnLeave", EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub Invoke(ByVal Control As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Dim Handler As MethodInfo = Control.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing)
-        Handler.Invoke(Control, New Object() {Args})
+        Raise(Control, "OnLeave", EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -613,15 +573,15 @@ Public Class StockTests
         If String.IsNullOrEmpty(UserName) Then Login()
         Threading.Thread.Sleep(2)
         Dim Code As String = "ST" & DateTime.Now.ToString("MMddHHmmssfff")
-        Execute("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, satuan, harga_beli, harga_jual, stock, aktif, garansi, otorisasi) " &
+        ExecuteSql("insert into barang (kode_perusahaan, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, nama, satuan, harga_beli, harga_jual, stock, aktif, garansi, otorisasi) " &
                 "values (@p, @so, @jenis, 'CASIO', 'PRIA', @code, @modal, 'SUP', @code, 'PCS', @price, @jual, @stock, 'Y', '', 'T')",
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
                 New SqlParameter("@price", Price), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@stock", Stock), New SqlParameter("@jenis", Jenis))
         If Stock > 0 Then
             Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PI" & Code
-            Execute("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid, gtotal, lunas) values (@p, @f, getdate(), 'SUP', 'ADMIN', @total, 'Y')",
+            ExecuteSql("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid, gtotal, lunas) values (@p, @f, getdate(), 'SUP', 'ADMIN', @total, 'Y')",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@total", Price * Stock))
-            Execute("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, total, harga_jual, sisa, tgl_beli, counter) " &
+            ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, total, harga_jual, sisa, tgl_beli, counter) " &
                     "values (@p, @f, @so, @jenis, 'CASIO', 'PRIA', @code, @modal, 'SUP', @stock, @price, @total, @jual, @stock, getdate(), 0)",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
                     New SqlParameter("@stock", Stock), New SqlParameter("@price", Price), New SqlParameter("@total", Price * Stock), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@jenis", Jenis))
@@ -629,13 +589,4 @@ Public Class StockTests
         Return Code
     End Function
 
-    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Parameters As SqlParameter())
-        Using Connection As New SqlConnection("Data Source=" & CServer & ";Initial Catalog=" & CDatabase & ";User Id=" & CUserId & ";Password=" & CPassword)
-            Connection.Open()
-            Using Command As New SqlCommand(Statement, Connection)
-                Command.Parameters.AddRange(Parameters)
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
 End Class

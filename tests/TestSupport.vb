@@ -128,6 +128,20 @@ Friend Module TestSupport
         Return Seen
     End Function
 
+    ''' <summary>
+    ''' Raises one of a control's events as the user's action does (OnLeave, OnDoubleClick ...).
+    ''' </summary>
+    Public Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>
+    ''' A key typed into a control (its KeyPress handlers run); Enter is ChrW(13).
+    ''' </summary>
+    Public Sub Press(ByVal Target As Control, ByVal Key As Char)
+        Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
+    End Sub
+
     Private Function Field(ByVal Target As Object, ByVal Name As String) As Object
         Return Target.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target)
     End Function
