@@ -47,8 +47,10 @@ INSERT INTO interfacing (kode_perusahaan, persediaan, ppn_masukan, retur_pembeli
     ('001', '110400', '110500', '510200', '510300', '610100', '430100', '410100', '410200', '410300', '410400', '110300', '510100', '420100', '420200')
 GO
 
--- Customer categories: UMUM is the walk-in category the sales screens give a new customer.
+-- Customer categories: UMUM is the walk-in category the sales screens give a new customer; the
+-- service intake screens open on the second category in code order, so there are two.
 INSERT INTO kategori_customer (kode_perusahaan, kode_kategori, keterangan, inisial) VALUES
+    ('001', 'MEMBER', 'MEMBER', 'M'),
     ('001', 'UMUM', 'UMUM', 'U')
 GO
 
