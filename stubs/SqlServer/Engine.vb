@@ -94,9 +94,10 @@ Friend Class Session
             If Directory.Exists(scripts) Then
                 For Each f In Directory.GetFiles(scripts, "*.sql").OrderBy(Function(x) x, StringComparer.Ordinal)
                     Dim text = File.ReadAllText(f)
+                    Dim withLastGo = text & vbLf & "GO" & vbLf
                     Dim start = 0
-                    For Each m As Match In Regex.Matches(text & vbLf & "GO" & vbLf, "^[ \t]*GO[ \t]*\r?$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
-                        Dim batch = (text & vbLf & "GO" & vbLf).Substring(start, m.Index - start)
+                    For Each m As Match In Regex.Matches(withLastGo, "^[ \t]*GO[ \t]*\r?$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+                        Dim batch = withLastGo.Substring(start, m.Index - start)
                         Dim line = text.Substring(0, Math.Min(start, text.Length)).Count(Function(c) c = vbLf) + 1
                         start = m.Index + m.Length
                         If batch.Trim() = "" Then Continue For
@@ -113,12 +114,8 @@ Friend Class Session
             s.NonQuery("COMMIT")
         End Using
         File.Move(tmp, path, True)
-        Using c As New SqliteConnection("Data Source=" & path & ";Pooling=False")
-            c.Open()
-            Using cmd = c.CreateCommand()
-                cmd.CommandText = "PRAGMA journal_mode = WAL"
-                cmd.ExecuteNonQuery()
-            End Using
+        Using s As New Session(path)
+            s.NonQuery("PRAGMA journal_mode = WAL")
         End Using
     End Sub
 #End Region
@@ -373,7 +370,7 @@ Friend Class Session
         If texts > 0 AndAlso dates = texts AndAlso ints + reals = 0 Then Return "datetime"
         ' numbers outrank text (ISNULL(number, '')): blank text is then the number 0
         If texts > 0 AndAlso blanks = texts AndAlso ints + reals > 0 Then texts = 0
-        If texts > 0 Then Return If(maxLen <= 4000, "nvarchar(" & Math.Max(maxLen, 1) & ")", "nvarchar(max)")
+        If texts > 0 Then Return If(maxLen <= 4000, "nvarchar(" & maxLen & ")", "nvarchar(max)")
         If reals > 0 Then Return "float"
         Return If(big, "bigint", "int")
     End Function
@@ -424,7 +421,7 @@ Friend Class Session
         Return v Is Nothing OrElse TypeOf v Is DBNull
     End Function
 
-    Private Shared Function AsText(v As Object) As String
+    Public Shared Function AsText(v As Object) As String
         If TypeOf v Is Double Then Return CDbl(v).ToString("R", Inv)
         If TypeOf v Is Byte() Then Return Encoding.Latin1.GetString(DirectCast(v, Byte()))
         Return Convert.ToString(v, Inv)

@@ -99,7 +99,6 @@ End Class
 Friend Class TdsConnection
     Private Shared ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}
     Private Shared TranCounter As Long
-    Private ReadOnly Sock As Socket
     Private ReadOnly Net As NetworkStream
     Private ReadOnly DbPath As String
     Private PacketSize As Integer = 4096
@@ -107,7 +106,6 @@ Friend Class TdsConnection
     Private TranId As Long
 
     Public Sub New(sock As Socket, dbPath As String)
-        Me.Sock = sock
         Net = New NetworkStream(sock, True)
         Me.DbPath = dbPath
     End Sub
@@ -425,8 +423,7 @@ Friend Class TdsConnection
         Dim t = r.U8()
         Select Case t
             Case &H1F : Return DBNull.Value
-            Case &H30 : Return CLng(r.U8())
-            Case &H32 : Return CLng(r.U8())
+            Case &H30, &H32 : Return CLng(r.U8())
             Case &H34 : Return CLng(BitConverter.ToInt16(r.Bytes(2), 0))
             Case &H38 : Return CLng(r.I32())
             Case &H7F : Return r.I64()
@@ -666,15 +663,7 @@ Friend Class TdsConnection
                 If b = "varbinary" Then
                     data = If(TypeOf v Is Byte(), DirectCast(v, Byte()), Encoding.Latin1.GetBytes(Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))
                 Else
-                    Dim s As String
-                    If TypeOf v Is Double Then
-                        s = CDbl(v).ToString("R", Globalization.CultureInfo.InvariantCulture)
-                    ElseIf TypeOf v Is Byte() Then
-                        s = Encoding.Latin1.GetString(DirectCast(v, Byte()))
-                    Else
-                        s = Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)
-                    End If
-                    data = Encoding.Unicode.GetBytes(s)
+                    data = Encoding.Unicode.GetBytes(Session.AsText(v))
                 End If
                 If isMax Then
                     w.I64(data.Length)

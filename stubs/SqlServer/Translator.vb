@@ -403,7 +403,7 @@ Friend Module Translator
             s.Sqls.Add(Emit(Rewrite(TranslateDelete(t))))
         ElseIf f.IsWord("truncate") AndAlso t.Count >= 3 Then
             Dim name = t(2).Text
-            s.Sqls.Add("DELETE FROM """ & name & """")
+            s.Sqls.Add("DELETE FROM " & QuoteName(name))
             s.Sqls.Add("UPDATE tsql_identity SET last = seed - incr WHERE tbl = '" & name.Replace("'", "''") & "' COLLATE NOCASE")
         ElseIf f.IsWord("exec", "execute") Then
             ParseExec(t, 1, s)
@@ -417,7 +417,7 @@ Friend Module Translator
                 s.Kind = "dropproc"
                 s.ProcName = t(i).Text
             ElseIf what = "table" OrElse what = "view" OrElse what = "index" Then
-                s.Sqls.Add("DROP " & what.ToUpperInvariant() & " IF EXISTS """ & t(i).Text & """")
+                s.Sqls.Add("DROP " & what.ToUpperInvariant() & " IF EXISTS " & QuoteName(t(i).Text))
             Else
                 Throw New TsqlError(102, "Incorrect syntax near '" & t(1).Text & "'.")
             End If
@@ -679,6 +679,17 @@ Friend Module Translator
         Return r
     End Function
 
+    ''' <summary>The WHERE of a one-table UPDATE or DELETE: the condition as written, or with TOP the rowids it picks.</summary>
+    Private Sub AddWhere(r As List(Of Tok), target As Tok, where As List(Of Tok), top As List(Of Tok))
+        If top IsNot Nothing Then
+            r.Add(W("WHERE"))
+            r.AddRange(RowidIn(target.Text, New List(Of Tok) From {target}, where, top))
+        ElseIf where IsNot Nothing Then
+            r.Add(W("WHERE"))
+            r.AddRange(where)
+        End If
+    End Sub
+
     Private Function QuoteName(name As String) As String
         Return """" & name.Replace("""", """""") & """"
     End Function
@@ -712,13 +723,7 @@ Friend Module Translator
             r.Add(t(setIdx - 1))
             r.Add(W("SET"))
             r.AddRange(sets)
-            If top IsNot Nothing Then
-                r.Add(W("WHERE"))
-                r.AddRange(RowidIn(target, New List(Of Tok) From {t(setIdx - 1)}, where, top))
-            ElseIf where IsNot Nothing Then
-                r.Add(W("WHERE"))
-                r.AddRange(where)
-            End If
+            AddWhere(r, t(setIdx - 1), where, top)
             Return r
         End If
         Dim fromToks = Slice(t, fromIdx + 1, If(whereIdx >= 0, whereIdx, t.Count))
@@ -778,13 +783,7 @@ Friend Module Translator
         Dim r As New List(Of Tok) From {W("DELETE"), W("FROM")}
         If fromIdx < 0 Then
             r.Add(targetTok)
-            If top IsNot Nothing Then
-                r.Add(W("WHERE"))
-                r.AddRange(RowidIn(targetTok.Text, New List(Of Tok) From {targetTok}, where, top))
-            ElseIf where IsNot Nothing Then
-                r.Add(W("WHERE"))
-                r.AddRange(where)
-            End If
+            AddWhere(r, targetTok, where, top)
             Return r
         End If
         Dim fromToks = Slice(t, fromIdx + 1, If(whereIdx >= 0, whereIdx, t.Count))
