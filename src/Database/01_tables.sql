@@ -928,26 +928,6 @@ CREATE TABLE Pelunasan_Penjualan_Inden (
 )
 GO
 
-CREATE TABLE pelunasan_penjualan_inden_bayar (
-    kode_perusahaan varchar(50) NULL,
-    cara_bayar varchar(50) NULL,
-    charge money NULL,
-    kode_account varchar(50) NULL,
-    no_pelunasan varchar(50) NULL,
-    persen_charge decimal(9,2) NULL,
-    total money NULL
-)
-GO
-
-CREATE TABLE Pelunasan_Penjualan_Inden_Details (
-    kode_perusahaan varchar(50) NULL,
-    bayar money NULL,
-    no_faktur_jual varchar(50) NULL,
-    no_pelunasan varchar(50) NULL,
-    urutan int NULL
-)
-GO
-
 CREATE TABLE Pendapatan_Lain (
     Kode_perusahaan varchar(50) NULL,
     no_faktur varchar(50) NULL

@@ -10,29 +10,26 @@ CREATE PROCEDURE sp_Generate_Voucher
     @kode_program varchar(50)
 AS
 BEGIN
-    SELECT
-        CASE
-            WHEN NOT EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 'gagal'
-            WHEN EXISTS (SELECT 1 FROM voucher_details AS x WHERE x.kode_perusahaan = @kode_perusahaan AND x.kode_program = @kode_program) THEN 'gagal'
-            WHEN EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program
-                         AND (ISNULL(v.Prefix, '') = '' OR ISNULL(v.Jumlah_Voucher, 0) < 1 OR v.Jumlah_Voucher > 99999)) THEN 'gagal'
-            WHEN EXISTS (SELECT 1 FROM voucher AS v
-                         INNER JOIN voucher AS p ON p.kode_perusahaan = v.kode_perusahaan AND p.Prefix = v.Prefix AND p.kode_program <> v.kode_program
-                         INNER JOIN voucher_details AS x ON x.kode_perusahaan = p.kode_perusahaan AND x.kode_program = p.kode_program
-                         WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 'gagal'
-            ELSE 'success'
-        END AS status,
-        CASE
-            WHEN NOT EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 'Program voucher tidak ditemukan'
-            WHEN EXISTS (SELECT 1 FROM voucher_details AS x WHERE x.kode_perusahaan = @kode_perusahaan AND x.kode_program = @kode_program) THEN 'Kode voucher program ini sudah pernah digenerate'
-            WHEN EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program
-                         AND (ISNULL(v.Prefix, '') = '' OR ISNULL(v.Jumlah_Voucher, 0) < 1 OR v.Jumlah_Voucher > 99999)) THEN 'Prefix harus diisi dan jumlah voucher harus 1 sampai 99999'
-            WHEN EXISTS (SELECT 1 FROM voucher AS v
-                         INNER JOIN voucher AS p ON p.kode_perusahaan = v.kode_perusahaan AND p.Prefix = v.Prefix AND p.kode_program <> v.kode_program
-                         INNER JOIN voucher_details AS x ON x.kode_perusahaan = p.kode_perusahaan AND x.kode_program = p.kode_program
-                         WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 'Prefix sudah dipakai program voucher lain'
+    SELECT CASE r.k WHEN 0 THEN 'success' ELSE 'gagal' END AS status,
+        CASE r.k
+            WHEN 1 THEN 'Program voucher tidak ditemukan'
+            WHEN 2 THEN 'Kode voucher program ini sudah pernah digenerate'
+            WHEN 3 THEN 'Prefix harus diisi dan jumlah voucher harus 1 sampai 99999'
+            WHEN 4 THEN 'Prefix sudah dipakai program voucher lain'
             ELSE 'Kode voucher berhasil digenerate'
         END AS message
+    FROM (SELECT
+        CASE
+            WHEN NOT EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 1
+            WHEN EXISTS (SELECT 1 FROM voucher_details AS x WHERE x.kode_perusahaan = @kode_perusahaan AND x.kode_program = @kode_program) THEN 2
+            WHEN EXISTS (SELECT 1 FROM voucher AS v WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program
+                         AND (ISNULL(v.Prefix, '') = '' OR ISNULL(v.Jumlah_Voucher, 0) < 1 OR v.Jumlah_Voucher > 99999)) THEN 3
+            WHEN EXISTS (SELECT 1 FROM voucher AS v
+                         INNER JOIN voucher AS p ON p.kode_perusahaan = v.kode_perusahaan AND p.Prefix = v.Prefix AND p.kode_program <> v.kode_program
+                         INNER JOIN voucher_details AS x ON x.kode_perusahaan = p.kode_perusahaan AND x.kode_program = p.kode_program
+                         WHERE v.kode_perusahaan = @kode_perusahaan AND v.kode_program = @kode_program) THEN 4
+            ELSE 0
+        END AS k) AS r
 
     INSERT INTO voucher_details (kode_perusahaan, kode_program, kode_voucher, status)
     SELECT v.kode_perusahaan, v.kode_program, CONCAT(v.Prefix, e.d, d4.d, c.d, b.d, a.d), 'B'
