@@ -341,23 +341,7 @@ Partial Public Class Penjualan
         ' This is a prefix match on HP, limited to 40 customers whose blacklist is 'T', ordered by
         ' name.
         SQL = "select top 40 * from customers where kode_perusahaan = '" & KodePerusahaan & "' and hp like '" & Replace(TxtHP.Text, "'", "''") & "%' and blacklist = 'T' order by nama"
-        Using Rd = General_Module.Open(SQL, 0)
-            Do While Rd.Read
-                Lv = LCustomer.Items.Add(Rd.Item("kode_kategori"))
-                Lv.SubItems.Add(Rd.Item("kode_customer"))
-                Lv.SubItems.Add(Rd.Item("nama"))
-                Lv.SubItems.Add(Rd.Item("Alamat"))
-                Lv.SubItems.Add(Rd.Item("HP"))
-                Lv.SubItems.Add(Rd.Item("kode_account_piutang"))
-                Lv.SubItems.Add(Rd.Item("kota"))
-                ' A null birth date is shown as an empty string rather than being formatted.
-                If IsDBNull(Rd.Item("tgl_lahir")) Then
-                    Lv.SubItems.Add("")
-                Else
-                    Lv.SubItems.Add(Format(Rd.Item("tgl_lahir"), "yyyy-MM-dd"))
-                End If
-            Loop
-        End Using
+        IsiCustomer(SQL)
         CloseConn()
     End Sub
 

@@ -242,8 +242,8 @@ Partial Public Class Penjualan
     End Sub
 
     ''' <summary>
-    ''' Lists customers in the columns TxtHP_TextChanged uses: category, code, name, address, HP,
-    ''' account, city, birth date.
+    ''' Lists the customers of the code, name and HP searches in the columns: category, code, name,
+    ''' address, HP, account, city, birth date.
     ''' </summary>
     Private Sub IsiCustomer(ByVal Query As String)
         Using Rd As SqlDataReader = Open(Query, False)

@@ -12,7 +12,6 @@ Partial Public Class Retur_Penjualan
         BtnHapus.Enabled = False
         BtnCetak.Enabled = False
 
-        ' The item code goes first: emptying it while the invoice number is empty asks for one.
         TxtKdBarang.Text = ""
         TglFaktur.Value = Now.Date
         TxtNoFaktur.Text = Format(TglFaktur.Value, "yyMMdd") & "RJ" & General_Class.Get_Last_Number("retur_penjualan", "no_retur_jual", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_retur_jual,8)", Format(TglFaktur.Value, "yyMMdd") & "RJ")
