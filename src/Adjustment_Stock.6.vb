@@ -175,11 +175,10 @@ Partial Public Class Adjustment_Stock
             SQL = "Delete From Adjustment where kode_perusahaan = '" & KodePerusahaan & "' and kode_adjustment = '" & SqlText(TxtKdAdjust.Text) & "'"
             ExecuteTrans(SQL, False, -1, "")
             ' The adjustment's journal goes with it, as saving it again rewrites it.
-            Cmd.Parameters.AddWithValue("@Perusahaan", KodePerusahaan)
-            Cmd.Parameters.AddWithValue("@RefNo", TxtKdAdjust.Text)
-            ExecuteTrans("Delete From Detail_Jurnal where kode_perusahaan = @Perusahaan and kode_voucher in (select kode_voucher from jurnal where kode_perusahaan = @Perusahaan and ref_no = @RefNo)", False, -1, "")
-            ExecuteTrans("Delete From Jurnal where kode_perusahaan = @Perusahaan and ref_no = @RefNo", False, -1, "")
-            Cmd.Parameters.Clear()
+            SQL = "Delete From Detail_Jurnal where kode_perusahaan = '" & KodePerusahaan & "' and kode_voucher in (select kode_voucher from jurnal where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & SqlText(TxtKdAdjust.Text) & "')"
+            ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete From Jurnal where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & SqlText(TxtKdAdjust.Text) & "'"
+            ExecuteTrans(SQL, False, -1, "")
 
             For J As Integer = 0 To LMasuk.Items.Count - 1
                 Dim StockStr As Integer = 0

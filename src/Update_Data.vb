@@ -82,7 +82,7 @@ Public Class Update_Data
                                                 SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                                                 SQL += "Values ('" & KodePerusahaan & "','" & SqlText(xVoucher) & "','" & SqlText(rsdetil2.Tables("MyTable").Rows(i)("kode_account")) & "','"
                                                 SQL += SqlText(rsdetil2.Tables("MyTable").Rows(i)("cara_bayar")) & " : " & SqlText(.Rows(iCek)("no_faktur"))
-                                                SQL += "','" & SqlText(ChangeDotToNothing(rsdetil2.Tables("MyTable").Rows(i)("total"))) & "',0,1)"
+                                                SQL += "','" & ChangeCommaToDot(rsdetil2.Tables("MyTable").Rows(i)("total")) & "',0,1)"
                                                 ExecuteTrans(SQL)
                                             Next
                                         End If
@@ -92,7 +92,7 @@ Public Class Update_Data
                                     SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                                     SQL += "Values ('" & KodePerusahaan & "','" & SqlText(xVoucher) & "','" & SqlText(KPenjualan) & "','"
                                     SQL += "PENJUALAN : " & SqlText(.Rows(iCek)("no_faktur"))
-                                    SQL += "',0,'" & SqlText(ChangeDotToNothing(.Rows(iCek)("gtotal"))) & "',1)"
+                                    SQL += "',0,'" & ChangeCommaToDot(.Rows(iCek)("gtotal")) & "',1)"
                                     ExecuteTrans(SQL)
                                 End If
                             End Using
