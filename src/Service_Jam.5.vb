@@ -83,7 +83,7 @@ Partial Public Class Service_Jam
         End If
     End Sub
 
-    Private Sub TxtJenisTali_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CmbJenisTali.KeyPress
+    Private Sub TxtJenisTali_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If e.KeyChar = Chr(13) Then
             TxtWarnaTali.Focus()
         End If
