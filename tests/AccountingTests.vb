@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Reflection
-
 ''' <summary>
 ''' The accounting screens (menu Akuntansi), opened from the menu and driven as a user does on the
 ''' SQL Server stand-in: chart of accounts, budgets, opening balances, cash/bank account lists,
@@ -224,7 +221,7 @@ Public Class AccountingTests
         Assert.False(Screen.LAccount.Visible)
         Screen.TxtKet1.Text = "ongkos"
         Screen.TxtJlh.Text = "25000"
-        Dialogs(Sub() PressEnter(Screen.TxtJlh), {DialogResult.No})
+        Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.No})
 
         Dialogs(Sub() Screen.BtnSimpan.PerformClick())
         Assert.Equal(New String() {"610100|CHARGE EDC|75000,0000|0,0000", "510100|ONGKOS|25000,0000|0,0000", Cash.Account & "|BIAYA BULANAN|0,0000|100000,0000"}, JournalLines(Voucher))
@@ -267,7 +264,7 @@ Public Class AccountingTests
         Raise(Screen.LJurnal, "OnDoubleClick", EventArgs.Empty)
         Assert.Equal("150000", Screen.TxtJlh.Text)
         Screen.TxtJlh.Text = "175000"
-        Dialogs(Sub() PressEnter(Screen.TxtJlh), {DialogResult.No})
+        Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.No})
         Dialogs(Sub() Screen.BtnSimpan.PerformClick())
         Assert.Equal(New String() {"610100|LISTRIK|175000,0000|0,0000", Cash.Account & "|BAYAR LISTRIK|0,0000|175000,0000"}, JournalLines(Voucher))
 
@@ -441,15 +438,7 @@ Public Class AccountingTests
         Screen.Close()
     End Sub
 
-    ' ---- helpers: raising a control's events, prerequisite rows ----
-
-    Private Shared Sub PressEnter(ByVal Target As Control)
-        Raise(Target, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-    End Sub
-
-    Private Shared Sub Exec(ByVal Statement As String, ByVal ParamArray Values As Object())
-        ExecuteSql(Statement, Values.Select(Function(Value, i) New SqlParameter("@p" & i, Value)).ToArray())
-    End Sub
+    ' ---- helpers: prerequisite rows, the journal screen ----
 
     ''' <summary>A six-digit account code no account of company 001 has yet, not ending in 000.</summary>
     Private Shared Function NewAccountCode() As String
@@ -503,7 +492,7 @@ Public Class AccountingTests
         Screen.TxtKet1.Text = Text
         Screen.CmbPosisi.SelectedIndex = Posisi
         Screen.TxtJlh.Text = Amount
-        Return Dialogs(Sub() PressEnter(Screen.TxtJlh), {If(More, DialogResult.Yes, DialogResult.No)})
+        Return Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {If(More, DialogResult.Yes, DialogResult.No)})
     End Function
 
     ''' <summary>Types a voucher code into the journal screen and leaves the box, which opens the voucher.</summary>

@@ -1,6 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Diagnostics
-Imports System.IO
 
 ''' <summary>
 ''' Printing on the PDF queue that ./run sets up (stubs/printer/setup.sh): a job prints through the
@@ -39,10 +37,4 @@ Public Class PrintingTests
         Assert.Equal(0, Screen.Lv2.Items.Count)
         Screen.Close()
     End Sub
-
-    ''' <summary>How many times Word stands on its own (between spaces or line ends) in Text.</summary>
-    Private Shared Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
-        Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
-    End Function
-
 End Class

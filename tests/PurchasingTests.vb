@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 
 ''' <summary>
 ''' Purchasing and payables (menu "Pembelian"): orders, receipts, returns to suppliers, payment
@@ -192,9 +191,7 @@ Public Class PurchasingTests
         Dim Plan As Rencana_Pelunasan_Pembelian = FromMenu(Of Rencana_Pelunasan_Pembelian)("Pembelian", "Rencana Pelunasan Pembelian")
         Dim Supplier As String = NewSupplier()
         Dim Invoice As String = NewPurchase(Supplier, NewItem(Supplier, 0, 100000, 150000), 10, 100000)
-        Dim Return_ As String = DateTime.Now.ToString("yyMMdd") & "RB" & Unique()
-        ExecuteSql("insert into retur_pembelian (kode_perusahaan, no_retur_beli, tanggal, kode_supplier, keterangan, userid, flag_pakai, flag_ppn, ppn, gtotal, jenis_retur, kembali) " &
-                   "values ('001', @number, getdate(), @supplier, 'RUSAK', 'ADMIN', 'T', 'T', 0, 250000, '1', '')", New SqlParameter("@number", Return_), New SqlParameter("@supplier", Supplier))
+        Dim Return_ As String = NewReturn(Supplier, 250000)
 
         Plan.TxtKdSupplier.Text = Supplier
         Raise(Plan.TxtKdSupplier, "OnLeave", EventArgs.Empty)
@@ -447,9 +444,7 @@ Public Class PurchasingTests
         Dim Payment As Pelunasan_Pembelian = FromMenu(Of Pelunasan_Pembelian)("Pembelian", "Pelunasan Pembelian")
         Dim Supplier As String = NewSupplier()
         Dim Invoice As String = NewPurchase(Supplier, NewItem(Supplier, 0, 100000, 150000), 2, 100000)
-        Dim Return_ As String = DateTime.Now.ToString("yyMMdd") & "RB" & Unique()
-        ExecuteSql("insert into retur_pembelian (kode_perusahaan, no_retur_beli, tanggal, kode_supplier, keterangan, userid, flag_pakai, flag_ppn, ppn, gtotal, jenis_retur, kembali) " &
-                   "values ('001', @number, getdate(), @supplier, 'RUSAK', 'ADMIN', 'T', 'T', 0, 50000, '1', '')", New SqlParameter("@number", Return_), New SqlParameter("@supplier", Supplier))
+        Dim Return_ As String = NewReturn(Supplier, 50000)
 
         Payment.TxtNoFaktur.Text = Invoice
         Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
@@ -513,6 +508,14 @@ Public Class PurchasingTests
         Return Invoice
     End Function
 
+    ''' <summary>An unused return to Supplier of this day (number with RB) for Total, not yet offset against a payment.</summary>
+    Private Shared Function NewReturn(ByVal Supplier As String, ByVal Total As Double) As String
+        Dim Number As String = DateTime.Now.ToString("yyMMdd") & "RB" & Unique()
+        ExecuteSql("insert into retur_pembelian (kode_perusahaan, no_retur_beli, tanggal, kode_supplier, keterangan, userid, flag_pakai, flag_ppn, ppn, gtotal, jenis_retur, kembali) " &
+                   "values ('001', @number, getdate(), @supplier, 'RUSAK', 'ADMIN', 'T', 'T', 0, @total, '1', '')", New SqlParameter("@number", Number), New SqlParameter("@supplier", Supplier), New SqlParameter("@total", Total))
+        Return Number
+    End Function
+
     ''' <summary>Types Code into the supplier box and presses Enter.</summary>
     Private Shared Sub PickSupplier(ByVal Box As TextBox, ByVal Code As String)
         Box.Text = Code
@@ -546,13 +549,6 @@ Public Class PurchasingTests
         Row.Focused = True
     End Sub
 
-    ''' <summary>A double click on Row of List.</summary>
-    Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Row As ListViewItem)
-        Row.Selected = True
-        Row.Focused = True
-        Raise(List, "OnDoubleClick", EventArgs.Empty)
-    End Sub
-
     ''' <summary>The report the viewer (Print_Form) was handed last.</summary>
     Private Shared Function Shown() As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Return IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource
@@ -561,10 +557,5 @@ Public Class PurchasingTests
     ''' <summary>The first column of each row of Query.</summary>
     Private Shared Function Column(Of T)(ByVal Query As String) As T()
         Return Rows(Query).Rows.Cast(Of DataRow)().Select(Function(R) CType(R(0), T)).ToArray()
-    End Function
-
-    Private Shared Function Unique() As String
-        Threading.Thread.Sleep(2)
-        Return DateTime.Now.ToString("HHmmssfff")
     End Function
 End Class

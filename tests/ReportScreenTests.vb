@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Reflection
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
@@ -131,7 +129,7 @@ Public Class ReportScreenTests
         Section("N_Aktiva_Tetap", "120100") : Section("N_Aktiva_Lain", "130100")
         Section("N_Hutang_Lancar", "210100") : Section("N_Hutang_Jangka_Panjang", "220100")
         Section("N_Modal", "310100")
-        Execute("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 500000), (@p0, '310100', @p1, 500000)", KodePerusahaan, (Y - 1) & "12")
+        Exec("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 500000), (@p0, '310100', @p1, 500000)", KodePerusahaan, (Y - 1) & "12")
         Jurnal(Y & "PB", New Date(Y, 2, 10), "110400", 800000, 0, "210100", 0, 800000)
         Jurnal(Y & "PJ", New Date(Y, 3, 10), "110100", 1000000, 0, "410100", 0, 1000000)
         Jurnal(Y & "HP", New Date(Y, 3, 10), "510100", 600000, 0, "110400", 0, 600000)
@@ -185,7 +183,7 @@ Public Class ReportScreenTests
     <Fact>
     Public Sub LedgerCarriesTheOpeningBalanceAndARunningBalanceInBothLayouts()
         Dim Y As Integer = NewYear()
-        Execute("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 100000)", KodePerusahaan, Y & "02")
+        Exec("insert into saldo (kode_perusahaan, kode_account, tahun, saldo) values (@p0, '110100', @p1, 100000)", KodePerusahaan, Y & "02")
         Jurnal(Y & "A", New Date(Y, 3, 5), "110100", 40000, 0, "410100", 0, 40000)
         Jurnal(Y & "B", New Date(Y, 3, 20), "110100", 250000, 0, "410100", 0, 250000)
         Jurnal(Y & "C", New Date(Y, 3, 25), "610100", 30000, 0, "110100", 0, 30000)
@@ -276,7 +274,7 @@ Public Class ReportScreenTests
         Dim Y As Integer = NewYear()
         SalesSetup(Y)
         Dim Screen As L_Penjualan = SalesScreen(Y, 3)
-        Execute("delete from auth_center where userid = @p0 and auth_name = 'CETAK LAPORAN PENJUALAN PER SALES'", UserID)
+        Exec("delete from auth_center where userid = @p0 and auth_name = 'CETAK LAPORAN PENJUALAN PER SALES'", UserID)
         Assert.Null(Print(Screen.BtnCetak))
         Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "CETAK LAPORAN PENJUALAN PER SALES!"}, Messages.ToArray())
 
@@ -426,7 +424,7 @@ Public Class ReportScreenTests
         Dim Branch As String = xKodeSO
         xKodeSO = "R" & Y
         Try
-            Execute("insert into service_cepat_header (id, no_faktur, kode_so, flag_pakai, tanggal) values (@p0, @p1, @p2, 'T', @p3)", "M" & Y, "SC" & Y, xKodeSO, New Date(Y, 3, 1))
+            Exec("insert into service_cepat_header (id, no_faktur, kode_so, flag_pakai, tanggal) values (@p0, @p1, @p2, 'T', @p3)", "M" & Y, "SC" & Y, xKodeSO, New Date(Y, 3, 1))
             Dim Screen As L_Pelunasan_Penjualan = FromMenu(Of L_Pelunasan_Penjualan)("Laporan", "Laporan Pelunasan Penjualan")
             Screen.CmbJenis.SelectedIndex = 0
             Assert.Null(Print(Screen.BtnCetak))
@@ -594,7 +592,7 @@ Public Class ReportScreenTests
         Dim Screen As L_Stock = StockScreen(Y, Kind)
         Screen.CmbSO.SelectedItem = "PST"
         Screen.TxtKdBarang.Text = "B" & Y
-        Dialogs(Sub() Press(Screen.TxtKdBarang, Keys.Enter))
+        Dialogs(Sub() Press(Screen.TxtKdBarang, ChrW(13)))
         Assert.Equal("SP" & Y & "|KM", Screen.TxtKS.Text & "|" & Screen.TxtKM.Text)
         Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
 
@@ -646,7 +644,7 @@ Public Class ReportScreenTests
         Dim Screen As L_Stock = StockScreen(Y, 0)
         Screen.CmbSO.SelectedItem = "CBG"
         Screen.TxtKdBarang.Text = "TIDAKADA" & Y
-        Assert.Equal(New String() {"Kode barang tidak ditemukan . . ! !"}, Dialogs(Sub() Press(Screen.TxtKdBarang, Keys.Enter)).ToArray())
+        Assert.Equal(New String() {"Kode barang tidak ditemukan . . ! !"}, Dialogs(Sub() Press(Screen.TxtKdBarang, ChrW(13))).ToArray())
         Assert.Equal("", Screen.TxtKdBarang.Text)
         Assert.Equal("CBG|B" & Y & "|0|1|0|1", String.Join("|", Print(Screen.BtnCetak).DataSource.Tables(0).Rows.Cast(Of DataRow)().Single().ItemArray.Where(Function(V, I) New Integer() {0, 4, 11, 12, 13, 14}.Contains(I))))
 
@@ -924,11 +922,6 @@ Public Class ReportScreenTests
         Return Screen
     End Function
 
-    ''' <summary>Presses Key on Target as the user does (its KeyPress handlers run).</summary>
-    Private Shared Sub Press(ByVal Target As Control, ByVal Key As Keys)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {New KeyPressEventArgs(ChrW(Key))})
-    End Sub
-
     ''' <summary>L_Penjualan opened for March of year Y with report kind Kind chosen.</summary>
     Private Shared Function SalesScreen(ByVal Y As Integer, ByVal Kind As Integer) As L_Penjualan
         Dim Screen As L_Penjualan = FromMenu(Of L_Penjualan)("Laporan", "Laporan Penjualan")
@@ -959,28 +952,28 @@ Public Class ReportScreenTests
             Columns.Add(CStr(ColumnsAndValues(i)))
             Values.Add(ColumnsAndValues(i + 1))
         Next
-        Execute("insert into " & Table & " (" & String.Join(", ", Columns) & ") values (" & String.Join(", ", Enumerable.Range(0, Values.Count).Select(Function(i) "@p" & i)) & ")", Values.ToArray())
+        Exec("insert into " & Table & " (" & String.Join(", ", Columns) & ") values (" & String.Join(", ", Enumerable.Range(0, Values.Count).Select(Function(i) "@p" & i)) & ")", Values.ToArray())
     End Sub
 
     ''' <summary>A journal as the posting screens write it: header, then lines of account, debit, kredit.</summary>
     Private Shared Sub Jurnal(ByVal Voucher As String, ByVal Tanggal As Date, ByVal ParamArray Lines() As Object)
-        Execute("insert into jurnal (kode_perusahaan, kode_voucher, tanggal, keterangan, userid, kode_proyek) values (@p0, @p1, @p2, 'UJI', 'ADMIN', 'PUSAT')", KodePerusahaan, Voucher, Tanggal)
+        Exec("insert into jurnal (kode_perusahaan, kode_voucher, tanggal, keterangan, userid, kode_proyek) values (@p0, @p1, @p2, 'UJI', 'ADMIN', 'PUSAT')", KodePerusahaan, Voucher, Tanggal)
         For i As Integer = 0 To Lines.Length - 1 Step 3
-            Execute("insert into detail_jurnal (kode_perusahaan, kode_voucher, kode_account, keterangan, debit, kredit) values (@p0, @p1, @p2, @p1, @p3, @p4)", KodePerusahaan, Voucher, Lines(i), Lines(i + 1), Lines(i + 2))
+            Exec("insert into detail_jurnal (kode_perusahaan, kode_voucher, kode_account, keterangan, debit, kredit) values (@p0, @p1, @p2, @p1, @p3, @p4)", KodePerusahaan, Voucher, Lines(i), Lines(i + 1), Lines(i + 2))
         Next
     End Sub
 
     ''' <summary>An account of the chart (Master_Accounts), when it is not there yet.</summary>
     Private Shared Sub Account(ByVal Code As String, ByVal Name As String, ByVal Posisi As String)
         If Scalar("select count(*) from accounts where kode_account = '" & Code & "'") = 0 Then
-            Execute("insert into accounts (kode_perusahaan, kode_account, keterangan, posisi, saldo) values (@p0, @p1, @p2, @p3, 0)", KodePerusahaan, Code, Name, Posisi)
+            Exec("insert into accounts (kode_perusahaan, kode_account, keterangan, posisi, saldo) values (@p0, @p1, @p2, @p3, 0)", KodePerusahaan, Code, Name, Posisi)
         End If
     End Sub
 
     ''' <summary>An account placed in a profit-and-loss or balance-sheet section, when it is not there yet.</summary>
     Private Shared Sub Section(ByVal Table As String, ByVal Code As String)
         If Scalar("select count(*) from " & Table & " where kode_account = '" & Code & "'") = 0 Then
-            Execute("insert into " & Table & " (kode_perusahaan, kode_account) values (@p0, @p1)", KodePerusahaan, Code)
+            Exec("insert into " & Table & " (kode_perusahaan, kode_account) values (@p0, @p1)", KodePerusahaan, Code)
         End If
     End Sub
 
@@ -1005,8 +998,7 @@ Public Class ReportScreenTests
     ''' <summary>Focuses the row of List showing Text and double-clicks it, answering the question with Answer.</summary>
     Private Shared Sub DoubleClick(ByVal List As ListView, ByVal Text As String, Optional ByVal Answer As DialogResult = DialogResult.Yes)
         List.FocusedItem = List.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text = Text)
-        Dim Raise As MethodInfo = GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dialogs(Sub() Raise.Invoke(List, New Object() {EventArgs.Empty}), New DialogResult() {Answer})
+        Dialogs(Sub() Raise(List, "OnDoubleClick", EventArgs.Empty), New DialogResult() {Answer})
     End Sub
 
     ''' <summary>
@@ -1034,9 +1026,4 @@ Public Class ReportScreenTests
     Private Shared Function ViewerForms() As List(Of Form)
         Return Application.OpenForms.Cast(Of Form)().Where(Function(F) TypeOf F Is Print_Form OrElse TypeOf F Is Print_Form1 OrElse TypeOf F Is Print_Form2 OrElse TypeOf F Is ReportViewer).ToList()
     End Function
-
-    ''' <summary>Runs Statement on the test database with Values as @p0, @p1 ...</summary>
-    Private Shared Sub Execute(ByVal Statement As String, ByVal ParamArray Values() As Object)
-        ExecuteSql(Statement, Values.Select(Function(V, I) New SqlParameter("@p" & I, V)).ToArray())
-    End Sub
 End Class

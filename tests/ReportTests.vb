@@ -1,6 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Diagnostics
-Imports System.IO
 
 ''' <summary>
 ''' Reports: a report screen hands its report the rows it found, the record selection formula and

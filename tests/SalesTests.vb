@@ -1,8 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Reflection
-Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Sales and receivables, driven from the menu as a user does: counter sales, pre-orders, customer
@@ -17,7 +13,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub SaleOfTwoItemsFromLotsPostsStockReceiptJournalAndSlip()
-        Dim Kode As String = Unik("J")
+        Dim Kode As String = "J" & Unique()
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
         Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
@@ -51,7 +47,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub SaleIsListedOpensFromTheListAndIsReprinted()
-        Dim Kode As String = Unik("D")
+        Dim Kode As String = "D" & Unique()
         Dim Faktur As String = Terjual(Kode, True)
         Izin("CETAK ULANG FAKTUR PENJUALAN")
         Dim List As Penjualan_Display = FromMenu(Of Penjualan_Display)("Penjualan", "Daftar Penjualan")
@@ -83,7 +79,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub DeletingAnUnpaidSaleGivesStockBackAndRemovesItsJournal()
-        Dim Kode As String = Unik("H")
+        Dim Kode As String = "H" & Unique()
         Dim Faktur As String = Terjual(Kode, False)
         Assert.Equal(3, CInt(Scalar("select stock from barang where kode_barang = '" & Kode & "A'")))
         Izin("HAPUS DATA PENJUALAN")
@@ -111,7 +107,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub PreOrderWithDownPaymentPostsPaymentAndPrintsItsNote()
-        Dim Kode As String = Unik("I")
+        Dim Kode As String = "I" & Unique()
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
         Dim Screen As Penjualan_Inden = FromMenu(Of Penjualan_Inden)("Penjualan", "Penjualan Inden")
@@ -145,7 +141,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub CustomerReturnAgainstAnInvoiceGivesStockBackPostsJournalAndPrints()
-        Dim Kode As String = Unik("R")
+        Dim Kode As String = "R" & Unique()
         Dim Faktur As String = Terjual(Kode, True, 1)
         Dim Customer As String = CStr(Scalar("select kode_customer from penjualan where no_faktur = '" & Faktur & "'"))
         Dim Screen As Retur_Penjualan = FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan")
@@ -183,7 +179,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub CollectingACreditInvoiceMarksItPaidAndPostsCashAgainstReceivable()
-        Dim Kode As String = Unik("P")
+        Dim Kode As String = "P" & Unique()
         Dim Faktur As String = Terjual(Kode, False)
         Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
 
@@ -216,7 +212,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub CardReceiptIsMovedToTheBankLessItsCharge()
-        Dim Kode As String = Unik("E")
+        Dim Kode As String = "E" & Unique()
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Lot2 As Integer = Lot(Kode & "B", 3, 40000, 60000)
         ExecuteSql("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
@@ -277,7 +273,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub SalesAndPreOrdersRefuseIncompleteEntries()
-        Dim Kode As String = Unik("K")
+        Dim Kode As String = "K" & Unique()
         Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
         Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
         Screen.TxtNamaCust.Text = "KURANG " & Kode
@@ -310,7 +306,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub PaidSaleIsNotDeletedAndDeletingNeedsThePermission()
-        Dim Kode As String = Unik("L")
+        Dim Kode As String = "L" & Unique()
         Dim Faktur As String = Terjual(Kode, True)
         Izin("HAPUS DATA PENJUALAN")
         Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
@@ -334,7 +330,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub ReturnNeedsAKnownCustomerAnItemOfTheirInvoiceAndOneReturnPerInvoice()
-        Dim Kode As String = Unik("M")
+        Dim Kode As String = "M" & Unique()
         Dim Faktur As String = Terjual(Kode, True, 1)
         Dim Customer As String = CStr(Scalar("select kode_customer from penjualan where no_faktur = '" & Faktur & "'"))
         Dim Screen As Retur_Penjualan = FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan")
@@ -368,7 +364,7 @@ Public Class SalesTests
     ''' </summary>
     <Fact>
     Public Sub CollectingRefusesOverpaymentAndPaymentsUnequalToTheInvoices()
-        Dim Kode As String = Unik("N")
+        Dim Kode As String = "N" & Unique()
         Dim Faktur As String = Terjual(Kode, False)
         Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
 
@@ -440,11 +436,6 @@ Public Class SalesTests
     Private Shared Sub Izin(ByVal Nama As String)
         ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) select '001', 'ADMIN', 'PENJUALAN', @n where not exists (select 1 from auth_center where kode_perusahaan = '001' and userid = 'ADMIN' and auth_name = @n)", New SqlParameter("@n", Nama))
     End Sub
-
-    ''' <summary>A code no other test run has used (letters first, as item codes are).</summary>
-    Private Shared Function Unik(ByVal Awal As String) As String
-        Return Awal & DateTime.Now.ToString("HHmmssfff")
-    End Function
 
     ''' <summary>
     ''' An item of branch PST (type JAM, brand CASIO) bought this month in one lot of Jumlah pieces

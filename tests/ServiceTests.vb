@@ -41,12 +41,12 @@ Public Class ServiceTests
     <Fact>
     Public Sub QuickServiceIntakeSavesOrderLinesAndNewCustomer()
         Masters()
-        Dim Name As String = "CEPAT " & Stamp()
+        Dim Name As String = "CEPAT " & Unique()
         Dim Screen As Service_Jam_Cepat = FromMenu(Of Service_Jam_Cepat)("Service", "Service Cepat")
         Screen.RBNew.Checked = True
         Screen.CmbKCust.SelectedItem = "UMUM"
         Screen.TxtNamaCust.Text = Name
-        Screen.TxtHP.Text = "0811" & Stamp()
+        Screen.TxtHP.Text = "0811" & Unique()
         Screen.CmbTeknisi.SelectedItem = "TEK1"
         Dim Messages As List(Of String) = Dialogs(Sub()
                                                       AddServiceLine(Screen.TxtKet, Screen.TxtHarga, "GANTI BATERAI")
@@ -57,7 +57,7 @@ Public Class ServiceTests
                                                   End Sub)
 
         Assert.Equal(New String() {"Input data item lain . . ? ?", "Input data item lain . . ? ?", "Permintaan service harus diisi!", "Simpan data service jam?"}, Messages.ToArray())
-        Dim Order As DataRow = Rows("select a.* from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where b.nama = '" & Name & "'").Rows(0)
+        Dim Order As DataRow = OrderOf(Name)
         Assert.Equal("1", Order("jenis_service"))
         Assert.Equal("TEK1", Order("kode_teknisi"))
         Assert.Equal(80000D, CDec(Order("grand_total")))
@@ -79,7 +79,7 @@ Public Class ServiceTests
         Masters()
         Dim Faktur As String = NewOrder("1", 80000, 0)
         Dim Screen As Service_Jam_Cepat_Selesai = FromMenu(Of Service_Jam_Cepat_Selesai)("Service", "Service Cepat Selesai")
-        PickOrder(Screen.LvService, Faktur)
+        PickFromList(Screen.LvService, Faktur)
         Assert.Equal("80.000", Screen.TxtBayar.Text)
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
@@ -110,15 +110,15 @@ Public Class ServiceTests
     Public Sub BatteryStrapIntakeTakesPartFromLotAndSavesPhoto()
         Masters()
         Grant("TAMBAH DATA SERVICE JAM BARANG")
-        Dim Battery As String = "BT" & Stamp()
+        Dim Battery As String = "BT" & Unique()
         Dim Lot As Integer = NewLot("BT", Battery, 3, 10000, 35000)
-        Dim Name As String = "BTTJ " & Stamp()
-        Dim Watch As String = "W" & Stamp()
+        Dim Name As String = "BTTJ " & Unique()
+        Dim Watch As String = "W" & Unique()
         Dim Screen As Service_Jam_BT_TJ = FromMenu(Of Service_Jam_BT_TJ)("Service", "Service Baterai dan Tali")
         Screen.RBNew.Checked = True
         Screen.CmbKCust.SelectedItem = "UMUM"
         Screen.TxtNamaCust.Text = Name
-        Screen.TxtHP.Text = "0812" & Stamp()
+        Screen.TxtHP.Text = "0812" & Unique()
         Screen.CmbTeknisi.SelectedItem = "TEK1"
         Screen.TxtKet.Text = "GANTI BATERAI"
         PickFromList(Screen.LvKet, "GANTI BATERAI")
@@ -168,7 +168,7 @@ Public Class ServiceTests
                    "select '001', no_faktur, 'PST', 'BT', 'CASIO', 'UMUM', 'BT-SR626', 'KM', 'SUP', '1', 1, 35000, 10000, 0, urutan, 24, dateadd(mm, 24, getdate()), getdate() from service_jam_details where no_faktur = @f",
                    New SqlParameter("@f", Faktur))
         Dim Screen As Service_Jam_BT_TJ_Selesai = FromMenu(Of Service_Jam_BT_TJ_Selesai)("Service", "Service Baterai dan Tali Selesai")
-        PickOrder(Screen.LvService, Faktur)
+        PickFromList(Screen.LvService, Faktur)
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
                                                       Screen.BtnSimpan.PerformClick()
@@ -204,13 +204,13 @@ Public Class ServiceTests
     <Fact>
     Public Sub DropOffIntakeSavesOrderAndPrintsWorkOrder()
         Masters()
-        Dim Name As String = "TINGGAL " & Stamp()
-        Dim Watch As String = "D" & Stamp()
+        Dim Name As String = "TINGGAL " & Unique()
+        Dim Watch As String = "D" & Unique()
         Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
         Screen.RBNew.Checked = True
         Screen.CmbKCust.SelectedItem = "UMUM"
         Screen.TxtNamaCust.Text = Name
-        Screen.TxtHP.Text = "0813" & Stamp()
+        Screen.TxtHP.Text = "0813" & Unique()
         Screen.CmbTeknisi.SelectedItem = "TEK1"
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
@@ -255,11 +255,11 @@ Public Class ServiceTests
         Masters()
         Grant("TAMBAH DATA SERVICE JAM BARANG")
         Dim Faktur As String = NewOrder("3", 80000, 0)
-        Dim Part As String = "S" & Stamp()
+        Dim Part As String = "S" & Unique()
         Dim Lot As Integer = NewLot("SPR", Part, 2, 20000, 50000)
         Dim Screen As Service_Jam_Ditinggal_Selesai = FromMenu(Of Service_Jam_Ditinggal_Selesai)("Service", "Service Ditinggal Selesai")
         Screen.BtnTampil.PerformClick()
-        PickOrder(Screen.LvService, Faktur)
+        PickFromList(Screen.LvService, Faktur)
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
                                                       Screen.TxtKodeBarang.Text = Part
@@ -379,7 +379,7 @@ Public Class ServiceTests
         Screen.TxtValue.Text = Customer
         Screen.BtnCari.PerformClick()
         Assert.Equal(New String() {Faktur}, Screen.LService.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
-        PickOrder(Screen.LService, Faktur)
+        PickFromList(Screen.LService, Faktur)
         Assert.Equal("MTP-1", Screen.LvJam.Items(0).SubItems(2).Text)
         Assert.Equal(1, Screen.LJual.Items.Count)
         Assert.Equal(2, Screen.LCB.Items.Count)
@@ -426,7 +426,7 @@ Public Class ServiceTests
             Screen.CmbParam.SelectedIndex = 0
             Screen.TxtValue.Text = Faktur
             Screen.BtnCari.PerformClick()
-            PickOrder(Screen.LService, Faktur)
+            PickFromList(Screen.LService, Faktur)
             Dim Messages As List(Of String) = Dialogs(Sub()
                                                           For Each Attempt As Integer In Enumerable.Range(1, 3)
                                                               Screen.CetakUlangFakturDPServiceToolStripMenuItem.PerformClick()
@@ -455,7 +455,7 @@ Public Class ServiceTests
     Public Sub WarrantyClaimReplacesThePartUnderWarranty()
         Masters()
         Dim Faktur As String = FinishedOrder()
-        Dim Battery As String = "BK" & Stamp()
+        Dim Battery As String = "BK" & Unique()
         Dim Lot As Integer = NewLot("BT", Battery, 2, 10000, 35000)
         Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
         Screen.ChkLain.Checked = True
@@ -505,7 +505,7 @@ Public Class ServiceTests
         Grant("CETAK ULANG KUPON KLAIM GARANSI")
         Grant("CETAK ULANG PEMAKAIAN SPAREPART KLAIM GARANSI")
         Dim Faktur As String = FinishedOrder()
-        Dim Klaim As String = "KG" & Stamp()
+        Dim Klaim As String = "KG" & Unique()
         ExecuteSql("insert into service_jam_klaim_garansi (kode_perusahaan, no_klaim_garansi, tanggal, kode_stock_owner, no_faktur, kondisi, permintaan, userid, kode_teknisi, kode_kategori, kode_customer) " &
                    "select '001', @k, @h, 'PST', no_faktur, 'SOAK', 'GANTI', 'ADMIN', 'TEK1', kode_kategori, kode_customer from service_jam where no_faktur = @f",
                    New SqlParameter("@k", Klaim), New SqlParameter("@h", DateTime.Today), New SqlParameter("@f", Faktur))
@@ -546,11 +546,11 @@ Public Class ServiceTests
         Masters()
         Grant("TAMBAH DATA SERVICE JAM BARANG")
         Grant("TAMBAH DATA SERVICE JAM JASA")
-        Dim Part As String = "SJ" & Stamp()
+        Dim Part As String = "SJ" & Unique()
         Dim Lot As Integer = NewLot("SPR", Part, 2, 20000, 50000)
-        Dim Jasa As String = "JS" & Stamp()
+        Dim Jasa As String = "JS" & Unique()
         ExecuteSql("insert into jasa_service (kode_perusahaan, kode_jasa, keterangan, harga) values ('001', @j, 'BERSIH MESIN', 40000)", New SqlParameter("@j", Jasa))
-        Dim Name As String = "LAMA " & Stamp()
+        Dim Name As String = "LAMA " & Unique()
         Dim Screen As Service_Jam = FromMenu(Of Service_Jam)("Service", "Service Jam")
         Screen.ChkInput.Checked = True
         Screen.ChkCustBaru.Checked = True
@@ -558,10 +558,10 @@ Public Class ServiceTests
         Screen.TxtNamaCust.Text = Name
         Screen.TxtAlamat.Text = "JL. MERDEKA 1"
         Screen.TxtKota.Text = "MEDAN"
-        Screen.TxtHP.Text = "0814" & Stamp()
+        Screen.TxtHP.Text = "0814" & Unique()
         Screen.CmbJenis.SelectedItem = "JAM"
         Screen.CmbMerk.SelectedItem = "CASIO"
-        Screen.TxtKdBarang.Text = "W" & Stamp()
+        Screen.TxtKdBarang.Text = "W" & Unique()
         Screen.TxtWarnaDial.Text = "PUTIH"
         Screen.CmbJenisTali.SelectedItem = "Kulit"
         Screen.TxtWarnaTali.Text = "HITAM"
@@ -659,7 +659,7 @@ Public Class ServiceTests
         Screen.CmbParam.SelectedIndex = 0
         Screen.TxtValue.Text = Faktur
         Screen.BtnCari.PerformClick()
-        PickOrder(Screen.LService, Faktur)
+        PickFromList(Screen.LService, Faktur)
         Dim Listed As String() = Nothing
         Dim Shown As Image = Nothing
         Dim Messages As List(Of String) = Dialogs(Sub() Screen.ToolStripMenuItem9.PerformClick(), Nothing,
@@ -743,17 +743,11 @@ Public Class ServiceTests
     ''' Picks a service description as a user does: typed into the description box (looked up when
     ''' it is left, which fills its price), then Enter in the price box adds the line.
     ''' </summary>
-    Private Shared Sub AddServiceLine(ByVal Description As TextBox, ByVal Price As TextBox, ByVal Text As String, Optional ByVal Amount As String = Nothing)
+    Private Shared Sub AddServiceLine(ByVal Description As TextBox, ByVal Price As TextBox, ByVal Text As String)
         Description.Text = Text
         Raise(Description, "OnLeave", EventArgs.Empty)
-        If Amount IsNot Nothing Then Price.Text = Amount
         Press(Price, Chr(13))
     End Sub
-
-    ''' <summary>A short unique suffix for the codes and names a test makes.</summary>
-    Private Shared Function Stamp() As String
-        Return DateTime.Now.ToString("HHmmssfff")
-    End Function
 
     ''' <summary>
     ''' An open service order of the given type made with SQL for the finishing screens: a customer,
@@ -761,8 +755,8 @@ Public Class ServiceTests
     ''' Returns its number.
     ''' </summary>
     Private Shared Function NewOrder(ByVal Jenis As String, ByVal Total As Decimal, ByVal DP As Decimal) As String
-        Dim Faktur As String = "SVT" & Stamp()
-        Dim Customer As String = "C" & Stamp()
+        Dim Faktur As String = "SVT" & Unique()
+        Dim Customer As String = "C" & Unique()
         ExecuteSql("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @n, '', '', '0812', '110300', 'T')",
                 New SqlParameter("@c", Customer), New SqlParameter("@n", "NAMA " & Customer))
         ExecuteSql("insert into service_jam (kode_perusahaan, no_faktur, tanggal, kode_kategori, kode_customer, kode_stock_owner, kode_teknisi, keterangan, grand_total, dp, userid, jenis_service, step_ke, cetak_spk) " &
@@ -780,23 +774,14 @@ Public Class ServiceTests
         Return CStr(Scalar("select b.nama from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where a.no_faktur = '" & Faktur & "'"))
     End Function
 
-    ''' <summary>Selects an order in a screen's order list and double-clicks it, as a user picks it.</summary>
-    Private Shared Sub PickOrder(ByVal List As ListView, ByVal Faktur As String)
-        Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Faktur)
-        Item.Focused = True
-        Item.Selected = True
-        Raise(List, "OnDoubleClick", EventArgs.Empty)
-    End Sub
-
     ''' <summary>
     ''' One payment line: the payment group, its first method, a trace number, then Enter in the
-    ''' amount box (the amount the screen proposes, or Amount) adds it to the payment list.
+    ''' amount box (the amount the screen proposes) adds it to the payment list.
     ''' </summary>
-    Private Shared Sub AddPayment(ByVal Group As ComboBox, ByVal Method As ComboBox, ByVal Trace As TextBox, ByVal Amount As TextBox, ByVal GroupName As String, Optional ByVal Value As String = Nothing)
+    Private Shared Sub AddPayment(ByVal Group As ComboBox, ByVal Method As ComboBox, ByVal Trace As TextBox, ByVal Amount As TextBox, ByVal GroupName As String)
         Group.SelectedItem = GroupName
         Method.SelectedIndex = 0
         If Trace IsNot Nothing Then Trace.Text = "-"
-        If Value IsNot Nothing Then Amount.Text = Value
         Press(Amount, Chr(13))
     End Sub
 
@@ -829,7 +814,10 @@ Public Class ServiceTests
         Return Rows("select a.* from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer where b.nama = '" & Name & "'").Rows(0)
     End Function
 
-    ''' <summary>Double-clicks the first row of a pick list whose text is Text.</summary>
+    ''' <summary>
+    ''' Double-clicks the first row of a list whose text is Text (an order of a screen's order list,
+    ''' an entry of a pick list) as a user picks it: focused first, then selected.
+    ''' </summary>
     Private Shared Sub PickFromList(ByVal List As ListView, ByVal Text As String)
         Dim Item As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Text)
         Item.Focused = True
@@ -858,7 +846,7 @@ Public Class ServiceTests
     ''' </summary>
     Private Shared Function NewUser(ByVal Level As String) As String
         UseTestServer()
-        Dim User As String = "U" & Level & Stamp()
+        Dim User As String = "U" & Level & Unique()
         ExecuteSql("insert into users (kode_perusahaan, userid, username, pass, userlevel, kode_account, computer_id, hak_otorisasi, pass_mobile) values ('001', @u, @u, hashbytes('MD5', 'rahasia'), @l, '110100', '', 'T', '')",
                    New SqlParameter("@u", User), New SqlParameter("@l", Level))
         ExecuteSql("insert into users_settings (kode_perusahaan, userid, kode_proyek, kode_stock_owner, printer_thermal, printer_garansi, printer_laporan) values ('001', @u, 'PUSAT', 'PST', 'PDF', 'PDF', 'PDF')", New SqlParameter("@u", User))

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 
 ''' <summary>
 ''' The stock and label screens, each opened from the Stock menu of the running program and driven as
@@ -334,7 +333,6 @@ Public Class StockTests
     ''' </summary>
     <Fact>
     Public Sub QrLabelsOfATransfersLotsPrintOnePerPieceSent()
-        If String.IsNullOrEmpty(UserName) Then Login()
         Dim Item As String = NewItem("CBG", 0, 100000)
         Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "TS" & Item
         ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, harga_jual, sisa, jlh_ts, tgl_beli, counter) " &
@@ -404,7 +402,6 @@ Public Class StockTests
     ''' </summary>
     <Fact>
     Public Sub AdjustmentDisplayListsThePeriodsAdjustmentsAndTheirLines()
-        If String.IsNullOrEmpty(UserName) Then Login()
         Dim Item As String = NewItem("PST", 0, 100000)
         Dim Kode As String = "ADX" & Item
         ExecuteSql("insert into adjustment (kode_perusahaan, kode_adjustment, tanggal, keterangan, userid) values (@p, @k, @t, 'HITUNG ULANG', 'ADMIN')",
@@ -536,11 +533,6 @@ Public Class StockTests
         Return String.Join("|", Rows("select kode_barang, jumlah, stock from opname_pembanding where userid = 'ADMIN' order by kode_barang").Rows.Cast(Of DataRow)().Select(Function(R) String.Join(" ", R.ItemArray)))
     End Function
 
-    ''' <summary>How many times Word stands on its own (between spaces or line ends) in Text.</summary>
-    Private Shared Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
-        Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
-    End Function
-
     ''' <summary>Gives the user ADMIN the permission Name (auth_center), as Otorisasi Fitur does.</summary>
     Private Shared Sub Grant(ByVal Name As String)
         ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = @a", New SqlParameter("@a", Name))
@@ -554,9 +546,7 @@ Public Class StockTests
 
     ''' <summary>A double-click on row Index of List.</summary>
     Private Shared Sub Pick(ByVal List As ListView, ByVal Index As Integer)
-        List.Items(Index).Selected = True
-        List.Items(Index).Focused = True
-        Raise(List, "OnDoubleClick", EventArgs.Empty)
+        DoubleClick(List, List.Items(Index))
     End Sub
 
     ''' <summary>Focus leaving Control.</summary>

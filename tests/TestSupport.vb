@@ -142,6 +142,16 @@ Friend Module TestSupport
         Raise(Target, "OnKeyPress", New KeyPressEventArgs(Key))
     End Sub
 
+    ''' <summary>
+    ''' A double click on Row of List as the user's: the row selected and focused, then the list's
+    ''' OnDoubleClick.
+    ''' </summary>
+    Public Sub DoubleClick(ByVal List As ListView, ByVal Row As ListViewItem)
+        Row.Selected = True
+        Row.Focused = True
+        Raise(List, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
     Private Function Field(ByVal Target As Object, ByVal Name As String) As Object
         Return Target.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target)
     End Function
@@ -180,6 +190,24 @@ Friend Module TestSupport
     End Sub
 
     ''' <summary>
+    ''' Runs a statement on the test database with Values as its parameters @p0, @p1 ..., to make
+    ''' the rows a job needs before a test drives its screen.
+    ''' </summary>
+    Public Sub Exec(ByVal Statement As String, ByVal ParamArray Values As Object())
+        UseTestServer()
+        ExecuteSql(Statement, Values.Select(Function(Value, Index) New SqlParameter("@p" & Index, Value)).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A code no earlier call gave (letters go in front of it): the time of day to the millisecond,
+    ''' taken after a short wait so that two calls never give the same.
+    ''' </summary>
+    Public Function Unique() As String
+        Threading.Thread.Sleep(2)
+        Return DateTime.Now.ToString("HHmmssfff")
+    End Function
+
+    ''' <summary>
     ''' The PDFs the printer queue has written so far (IXSADEX_PDF_DIR, as stubs/printer/setup.sh has it).
     ''' </summary>
     Public Function PdfFiles() As String()
@@ -206,5 +234,10 @@ Friend Module TestSupport
             Threading.Thread.Sleep(250)
         Loop While DateTime.Now < Limit
         Throw New TimeoutException("No PDF showing " & Pattern & " arrived")
+    End Function
+
+    ''' <summary>How many times Word stands on its own (between spaces or line ends) in Text.</summary>
+    Public Function Occurrences(ByVal Text As String, ByVal Word As String) As Integer
+        Return Text.Split(New Char() {" "c, ChrW(10), ChrW(13), ChrW(12)}, StringSplitOptions.RemoveEmptyEntries).Count(Function(W) W = Word)
     End Function
 End Module
