@@ -214,7 +214,9 @@ Partial Public Class Service_Jam
         End If
 
         If BtnSimpan.Text = "&Simpan" Then
-            TxtKdCust.Text = GetKodeCustomer(Microsoft.VisualBasic.Left(CmbKCust.Text, 1))
+            If ChkCustBaru.Checked = True Then
+                TxtKdCust.Text = GetKodeCustomer(Microsoft.VisualBasic.Left(CmbKCust.Text, 1))
+            End If
         End If
 
         OpenConnTrans()

@@ -599,6 +599,33 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' An order of the older screen (Service Jam) for an existing customer, picked by code, sent to
+    ''' the supplier without a DP: it is saved under that customer.
+    ''' </summary>
+    <Fact>
+    Public Sub OlderOrderKeepsTheExistingCustomer()
+        Masters()
+        Dim Customer As String = "C" & Unique()
+        ExecuteSql("insert into customers (kode_perusahaan, kode_kategori, kode_customer, nama, alamat, kota, hp, kode_account_piutang, blacklist) values ('001', 'UMUM', @c, @c, '', '', '0812', '110300', 'T')", New SqlParameter("@c", Customer))
+        Dim Screen As Service_Jam = FromMenu(Of Service_Jam)("Service", "Service Jam")
+        Screen.ChkInput.Checked = True
+        Screen.TxtKdCust.Text = Customer
+        Press(Screen.TxtKdCust, Chr(13))
+        Screen.CmbJenis.SelectedItem = "JAM"
+        Screen.CmbMerk.SelectedItem = "CASIO"
+        Screen.TxtKdBarang.Text = "W" & Unique()
+        Screen.TxtWarnaDial.Text = "PUTIH"
+        Screen.CmbJenisTali.SelectedItem = "Kulit"
+        Screen.TxtWarnaTali.Text = "HITAM"
+        Screen.CmbGaransi.SelectedItem = "TIDAK"
+        Screen.TxtGaransi.Text = "0"
+        Screen.ChkKirim.Checked = True
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(Customer, OrderOf(Customer)("kode_customer"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Finishing an order of the older screen (Service Jam Selesai): the open order with its DP is
     ''' found by customer name; saving with neither finish nor pickup is refused; then the rest is
     ''' paid by transfer with finish and pickup: the order gets its dates, the settlement is
