@@ -196,7 +196,7 @@ Partial Public Class Service_Jam_AAAA
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(2).Text) & "','"
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(3).Text) & "','" & SqlText(LvJam.Items(I).SubItems(4).Text) & "','"
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(5).Text) & "','"
-                SQL = SQL & SqlText(LvJam.Items(I).SubItems(6).Text) & "','" & SqlText(LvJam.Items(I).SubItems(6).Text) & "')"
+                SQL = SQL & SqlText(LvJam.Items(I).SubItems(6).Text) & "','" & SqlText(LvJam.Items(I).SubItems(7).Text) & "')"
                 ExecuteTrans(SQL, False, -1, "")
             Next
             ' ==== Simpan Pelunasan ====
@@ -301,7 +301,7 @@ Partial Public Class Service_Jam_AAAA
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(2).Text) & "','"
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(3).Text) & "','" & SqlText(LvJam.Items(I).SubItems(4).Text) & "','"
                 SQL = SQL & SqlText(LvJam.Items(I).SubItems(5).Text) & "','"
-                SQL = SQL & SqlText(LvJam.Items(I).SubItems(6).Text) & "','" & SqlText(LvJam.Items(I).SubItems(6).Text) & "')"
+                SQL = SQL & SqlText(LvJam.Items(I).SubItems(6).Text) & "','" & SqlText(LvJam.Items(I).SubItems(7).Text) & "')"
                 ExecuteTrans(SQL, False, -1, "")
             Next
             ' ===== Update Pelunasan =====

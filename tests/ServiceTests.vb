@@ -626,6 +626,52 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' The older multi-watch order (Service Jam Lama), left for service: a new customer, a watch
+    ''' with its condition and request, its photo and a cash DP; the watch is saved with both as
+    ''' typed, and keeps them when the order is opened by its number and updated.
+    ''' </summary>
+    <Fact>
+    Public Sub OlderMultiWatchOrderSavesConditionAndRequest()
+        Masters()
+        Dim Name As String = "AAAA " & Unique()
+        Dim Screen As Service_Jam_AAAA = FromMenu(Of Service_Jam_AAAA)("Service", "Service Jam Lama")
+        Screen.CmbJT.SelectedIndex = 2
+        Screen.RBNew.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtHP.Text = "0815" & Unique()
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Screen.TxtKet.Text = "SERVIS"
+        Screen.CmbJenis.SelectedItem = "JAM"
+        Screen.CmbMerk.SelectedItem = "CASIO"
+        Screen.TxtKdBarang.Text = "W" & Unique()
+        Screen.TxtWarnaDial.Text = "PUTIH"
+        Screen.CmbJenisTali.SelectedItem = "KULIT"
+        Screen.TxtWarnaTali.Text = "HITAM"
+        Screen.TxtKondisi.Text = "mati"
+        Screen.TxtPermintaan.Text = "ganti mesin"
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Press(Screen.TxtPermintaan, Chr(13))
+                                                      Screen.TxtTBJ.Text = "50000"
+                                                      Screen.TxtTDP.Text = "20000"
+                                                      AddPayment(Screen.CmbGCB, Screen.CmbCB, Nothing, Screen.TxtCBJlh, "TUNAI")
+                                                      TakePhoto(Screen.TxtNoFaktur.Text & " 1", Screen.BtnAdd)
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
+
+        Assert.Equal(New String() {"Input data jam lain?", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Faktur As String = CStr(OrderOf(Name)("no_faktur"))
+        Dim Watch As Func(Of String) = Function() String.Join("/", Rows("select kondisi, permintaan from service_jam_details where no_faktur = '" & Faktur & "'").Rows(0).ItemArray)
+        Assert.Equal("MATI/GANTI MESIN", Watch())
+        Grant("UPDATE DATA SERVICE JAM")
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("MATI/GANTI MESIN", Watch())
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Finishing an order of the older screen (Service Jam Selesai): the open order with its DP is
     ''' found by customer name; saving with neither finish nor pickup is refused; then the rest is
     ''' paid by transfer with finish and pickup: the order gets its dates, the settlement is
