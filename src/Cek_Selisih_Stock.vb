@@ -61,6 +61,8 @@ Public Class Cek_Selisih_Stock
                     ' With 250 rows the label runs 1/250 to 250/250.
                     Bar.Maximum = .Rows.Count
                     Bar.Value = 0
+                    ' GetServerDate also readies Cmd, through which General_Module.CekStock reads.
+                    Dim TglServer As DateTime = GetServerDate()
                     For I = 0 To .Rows.Count - 1
                         ' This keeps the progress bar and label repainting during the long loop,
                         ' since every row runs all of CekStock's queries.
@@ -69,12 +71,12 @@ Public Class Cek_Selisih_Stock
                         LblProgress.Text = Bar.Value & "/" & Bar.Maximum
                         ' Each CekStock call reruns every query. A row that fails both checks
                         ' triggers four full recomputations.
-                        If General_Class.CekZERO(.Rows(I).Item("stock")) <> CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")) Then
+                        If General_Class.CekZERO(.Rows(I).Item("stock")) <> General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer) Then
                             ' One item can be listed twice, once for a stock mismatch and once for
                             ' a sisa mismatch. The first column joins the seven key parts with
                             ' "|".
                             Lvt = Lv1.Items.Add(.Rows(I).Item("kode_stock_owner") & "|" & .Rows(I).Item("kode_jenis") & "|" & .Rows(I).Item("kode_merk") & "|" & .Rows(I).Item("kode_kategori") & "|" & .Rows(I).Item("kode_barang") & "|" & .Rows(I).Item("kode_modal") & "|" & .Rows(I).Item("kode_supplier"))
-                            Lvt.SubItems.Add(Format(CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")), "N0"))
+                            Lvt.SubItems.Add(Format(General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer), "N0"))
                             Lvt.SubItems.Add(Format(.Rows(I).Item("stock"), "N0"))
                             Lvt.SubItems.Add(Format(.Rows(I).Item("sisa"), "N0"))
                             ' Selisih is recorded stock minus remaining purchase quantity. It is
@@ -96,7 +98,7 @@ Public Class Cek_Selisih_Stock
 
                             ' The recomputed total is written as a quoted literal, so SQL Server
                             ' converts it to the column's type when the statement is run.
-                            WriteLog("update barang set stock = '" & CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")) & "' " & _
+                            WriteLog("update barang set stock = '" & General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer) & "' " & _
                                      "where kode_perusahaan = '" & SqlText(KodePerusahaan) & "' and " & _
                                      "kode_stock_owner = '" & SqlText(.Rows(I).Item("kode_stock_owner")) & "' and " & _
                                      "kode_jenis = '" & SqlText(.Rows(I).Item("kode_jenis")) & "' and " & _
@@ -109,9 +111,9 @@ Public Class Cek_Selisih_Stock
                         End If
 
                         ' SISA 
-                        If General_Class.CekZERO(.Rows(I).Item("sisa")) <> CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")) Then
+                        If General_Class.CekZERO(.Rows(I).Item("sisa")) <> General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer) Then
                             Lvt = Lv1.Items.Add(.Rows(I).Item("kode_stock_owner") & "|" & .Rows(I).Item("kode_jenis") & "|" & .Rows(I).Item("kode_merk") & "|" & .Rows(I).Item("kode_kategori") & "|" & .Rows(I).Item("kode_barang") & "|" & .Rows(I).Item("kode_modal") & "|" & .Rows(I).Item("kode_supplier"))
-                            Lvt.SubItems.Add(Format(CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")), "N0"))
+                            Lvt.SubItems.Add(Format(General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer), "N0"))
                             Lvt.SubItems.Add(Format(.Rows(I).Item("stock"), "N0"))
                             Lvt.SubItems.Add(Format(.Rows(I).Item("sisa"), "N0"))
                             Lvt.SubItems.Add(Format((.Rows(I).Item("stock") - .Rows(I).Item("sisa")), "N0"))
@@ -125,7 +127,7 @@ Public Class Cek_Selisih_Stock
                             "kode_modal = '" & SqlText(.Rows(I).Item("kode_modal")) & "' and " & _
                             "kode_supplier = '" & SqlText(.Rows(I).Item("kode_supplier")) & "'")
 
-                            WriteLog("update Detail_Pembelian set sisa = '" & CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier")) & "' where urut = ''")
+                            WriteLog("update Detail_Pembelian set sisa = '" & General_Module.CekStock(KodePerusahaan, .Rows(I).Item("kode_stock_owner"), .Rows(I).Item("kode_jenis"), .Rows(I).Item("kode_merk"), .Rows(I).Item("kode_kategori"), .Rows(I).Item("kode_barang"), .Rows(I).Item("kode_modal"), .Rows(I).Item("kode_supplier"), TglServer) & "' where urut = ''")
 
                         End If
 

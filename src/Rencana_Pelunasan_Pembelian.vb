@@ -484,7 +484,7 @@ Public Class Rencana_Pelunasan_Pembelian
                 ' Setting the date fires TglPP_ValueChanged, which overwrites TxtKodePP with a
                 ' newly generated code. The next line must stay after this one so the loaded
                 ' kode_pp is put back.
-                TglPP.Text = R.Item("tanggal")
+                TglPP.Value = CDate(R.Item("tanggal"))
                 TxtKodePP.Text = R.Item("kode_pp")
                 TxtKodeVoucher.Text = CekNULL(R("kode_voucher"))
                 TxtKdSupplier.Text = R.Item("kode_supplier")

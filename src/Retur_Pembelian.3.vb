@@ -208,6 +208,7 @@ Partial Public Class Retur_Pembelian
             End Try
 
             CloseConn()
+            TxtKdSupplier_Leave(TxtKdSupplier, e)
             TxtKdBarang.Focus()
 
         End If

@@ -181,9 +181,9 @@ Public Class PurchasingTests
 
     ''' <summary>
     ''' Rencana Pelunasan Pembelian, then Pelunasan Pembelian: a supplier's open invoice and return
-    ''' are planned (the plan is printed with its amount in words) and then paid from the plan in
-    ''' cash for the invoice less the return; the invoice becomes paid, the return used, and the
-    ''' journal debits the payable against the cash. A plan with nothing ticked and a payment that
+    ''' are planned (the plan is printed with its amount in words, loads again by its code and
+    ''' reprints) and then paid from the plan in cash for the invoice less the return; the invoice
+    ''' becomes paid, the return used, and the journal debits the payable against the cash. A plan with nothing ticked and a payment that
     ''' does not cover the plan are refused first.
     ''' </summary>
     <Fact>
@@ -206,6 +206,12 @@ Public Class PurchasingTests
         Assert.Equal(New Double() {1000000, -250000}, Column(Of Double)("select nilai_faktur from pelunasan_pembelian_rencana where kode_pp = '" & Code & "' order by no_faktur"))
         Assert.IsType(Of Rencana_Pelunasan_Pembelian_Rpt)(Shown())
         Assert.Equal("TUJUH RATUS LIMA PULUH RIBU RUPIAH", CStr(Shown().DataDefinition.ParameterFields("Terbilang").CurrentValues(0).Value).Trim(""""c).Trim().ToUpper())
+        Dim Printed As Object = Shown()
+        Plan.TxtKodePP.Text = Code
+        Raise(Plan.TxtKodePP, "OnLeave", EventArgs.Empty)
+        Assert.Equal(Code & " " & Supplier & " 750.000", Plan.TxtKodePP.Text & " " & Plan.TxtKdSupplier.Text & " " & Plan.TxtGTotal.Text)
+        Dialogs(Sub() Plan.BtnCetak.PerformClick())
+        Assert.NotSame(Printed, Shown())
         Plan.Close()
 
         Dim Payment As Pelunasan_Pembelian = FromMenu(Of Pelunasan_Pembelian)("Pembelian", "Pelunasan Pembelian")
@@ -432,6 +438,39 @@ Public Class PurchasingTests
         Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?", "Stock tidak mencukupi untuk item : " & vbCr & Item & vbCr}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
         Assert.Equal(0, CInt(Scalar("select count(*) from retur_pembelian where kode_supplier = '" & Supplier & "'")))
         Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Item & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Retur Pembelian, update: a saved one-line return is loaded by its number (typed, then a
+    ''' click into the list), its quantity raised and updated; the journal debits the supplier's
+    ''' payables account with the new total (PPN included) against stock.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedReturnIsUpdatedAgainstTheSuppliersPayables()
+        Dim Screen As Retur_Pembelian = FromMenu(Of Retur_Pembelian)("Pembelian", "Retur Pembelian")
+        Dim Supplier As String = NewSupplier()
+        Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Invoice As String = NewPurchase(Supplier, Item, 3, 100000)
+        PickSupplier(Screen.TxtKdSupplier, Supplier)
+        Screen.TxtKet.Text = "RUSAK"
+        Screen.TxtNoFak.Text = Invoice
+        PickItem(Screen.TxtKdBarang, Screen.LBarang, Item, Screen.TxtJlh, 1, Screen.TxtNominal)
+        Screen.CmbJenis.SelectedIndex = 0
+        Dim Number As String = Screen.TxtNoFaktur.Text
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Grant("UPDATE DATA RETUR PEMBELIAN")
+        Screen.TxtNoFaktur.Focus()
+        Screen.TxtNoFaktur.Text = Number
+        Screen.LvItems.Focus()
+        DoubleClick(Screen.LvItems, Screen.LvItems.Items(0))
+        Screen.TxtJlh.Text = "2"
+        Dialogs(Sub() Press(Screen.TxtNominal, Chr(13)))
+        Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+
+        Assert.Equal(1, CInt(Scalar("select stock from barang where kode_barang = '" & Item & "'")))
+        Assert.Equal(New String() {"210100 222000 0", "110400 0 222000"}, Rows("select b.kode_account, b.debit, b.kredit from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' order by b.debit desc").Rows.Cast(Of DataRow)().Select(Function(R) R(0) & " " & CDec(R(1)).ToString("0") & " " & CDec(R(2)).ToString("0")).ToArray())
         Screen.Close()
     End Sub
 

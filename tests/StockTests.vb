@@ -284,12 +284,13 @@ Public Class StockTests
     ''' <summary>
     ''' Cek Selisih Stock: an item whose stock no longer agrees with its lots and its movements is
     ''' listed with the recounted stock, and the statements to set it right are written to
-    ''' "Update LOG.txt".
+    ''' "Update LOG.txt"; an item received through Stock In, whose stock agrees, is not listed.
     ''' </summary>
     <Fact>
     Public Sub StockDifferenceCheckListsAnItemWhoseStockDisagrees()
         Dim Item As String = NewItem("PST", 3, 100000)
         ExecuteSql("update barang set stock = 4 where kode_barang = @b", New SqlParameter("@b", Item))
+        Dim Received As String = NewItem("PST", 2, 100000, Kind:="SI")
         Dim Log As String = IO.Path.GetFullPath("Update LOG.txt")
         Dim Before As Long = If(IO.File.Exists(Log), New IO.FileInfo(Log).Length, 0)
         Dim Screen As Cek_Selisih_Stock = FromMenu(Of Cek_Selisih_Stock)("Stock", "Cek Selisih Stock")
@@ -298,6 +299,7 @@ Public Class StockTests
 
         Dim Row As ListViewItem = Screen.Lv1.Items.Cast(Of ListViewItem)().Single(Function(I) I.Text.Contains("|" & Item & "|"))
         Assert.Equal("3 4 3 1", String.Join(" ", Enumerable.Range(1, 4).Select(Function(C) Row.SubItems(C).Text)))
+        Assert.DoesNotContain(Screen.Lv1.Items.Cast(Of ListViewItem)(), Function(I) I.Text.Contains("|" & Received & "|"))
         Dim Written As String = IO.File.ReadAllText(Log).Substring(CInt(Before))
         Assert.Contains("update barang set stock = '3' where", Written)
         Assert.Contains("kode_barang = '" & Item & "'", Written)
@@ -557,9 +559,10 @@ Public Class StockTests
     ''' <summary>
     ''' A new item (of type Jenis, brand CASIO, kategori PRIA, supplier SUP, its modal the price code of Price) at
     ''' branch SO with a unique code; with Stock above 0 it was bought this month in a purchase invoice (yyMMdd PI ...) as one
-    ''' lot, so its stock, its lots and the stock the program recounts all agree. Returns the code.
+    ''' lot, so its stock, its lots and the stock the program recounts all agree. Kind "SI" makes that a Stock In receipt
+    ''' (yyMMdd SI ...) as Stock In writes it. Returns the code.
     ''' </summary>
-    Private Shared Function NewItem(ByVal SO As String, ByVal Stock As Integer, ByVal Price As Integer, Optional ByVal Jenis As String = "JAM") As String
+    Private Shared Function NewItem(ByVal SO As String, ByVal Stock As Integer, ByVal Price As Integer, Optional ByVal Jenis As String = "JAM", Optional ByVal Kind As String = "PI") As String
         If String.IsNullOrEmpty(UserName) Then Login()
         Threading.Thread.Sleep(2)
         Dim Code As String = "ST" & DateTime.Now.ToString("MMddHHmmssfff")
@@ -568,13 +571,18 @@ Public Class StockTests
                 New SqlParameter("@p", KodePerusahaan), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
                 New SqlParameter("@price", Price), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@stock", Stock), New SqlParameter("@jenis", Jenis))
         If Stock > 0 Then
-            Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PI" & Code
+            Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & Kind & Code
             ExecuteSql("insert into purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, userid, gtotal, lunas) values (@p, @f, getdate(), 'SUP', 'ADMIN', @total, 'Y')",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@total", Price * Stock))
             ExecuteSql("insert into purchase_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga, total, harga_jual, sisa, tgl_beli, counter) " &
                     "values (@p, @f, @so, @jenis, 'CASIO', 'PRIA', @code, @modal, 'SUP', @stock, @price, @total, @jual, @stock, getdate(), 0)",
                     New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur), New SqlParameter("@so", SO), New SqlParameter("@code", Code), New SqlParameter("@modal", Dekripsi(EncryptKey, CStr(Price))),
                     New SqlParameter("@stock", Stock), New SqlParameter("@price", Price), New SqlParameter("@total", Price * Stock), New SqlParameter("@jual", Price * 3 \ 2), New SqlParameter("@jenis", Jenis))
+            If Kind = "SI" Then
+                ExecuteSql("insert into stock_in (kode_perusahaan, no_faktur, tanggal, kode_supplier, keterangan, userid) values (@p, @f, getdate(), 'SUP', 'KIRIMAN', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur))
+                ExecuteSql("insert into stock_in_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_modal, kode_supplier, kode_barang, jumlah, harga_beli, harga_jual, total) " &
+                           "select kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_modal, kode_supplier, kode_barang, jumlah, harga, harga_jual, total from purchase_details where no_faktur = @f", New SqlParameter("@f", Faktur))
+            End If
         End If
         Return Code
     End Function
