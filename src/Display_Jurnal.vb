@@ -169,7 +169,7 @@ Public Class Display_Jurnal
     End Sub
 
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles L1.DoubleClick
-        With Jurnal_New : .Show() : .MdiParent = Dynamic_Menu
+        With Jurnal_New : .MdiParent = Dynamic_Menu : .Show()
             ' The code is set before the Leave handler is called directly, with Nothing as sender
             ' and args.
             .TxtKodeVoucher.Text = L1.FocusedItem.Text

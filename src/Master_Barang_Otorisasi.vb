@@ -166,8 +166,8 @@ Public Class Master_Barang_Otorisasi
         ' FocusedItem can be Nothing, for example when the menu opens with no row focused.
         If Lv1.Items.Count = 0 OrElse Lv1.FocusedItem Is Nothing Then Exit Sub
         With Master_Barang
-            .Show()
             .MdiParent = Dynamic_Menu
+            .Show()
             .CmbSO.Text = Lv1.FocusedItem.Text
             .CmbJenis.Text = Lv1.FocusedItem.SubItems(1).Text
             .CmbMerk.Text = Lv1.FocusedItem.SubItems(2).Text

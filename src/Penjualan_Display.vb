@@ -184,8 +184,8 @@ Public Class Penjualan_Display
             Exit Sub
         End If
         With My.Forms.Penjualan
-            .Show()
             .MdiParent = My.Forms.Dynamic_Menu
+            .Show()
             .TxtNoFaktur.Text = Me.LJual.FocusedItem.Text
             ' This runs the form's own Leave handler so it loads the invoice just as if the user
             ' had typed the number and left the field.

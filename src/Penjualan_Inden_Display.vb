@@ -171,8 +171,8 @@ Public Class Penjualan_Inden_Display
     Private Sub LJual_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LJual.DoubleClick
         If LJual.Items.Count = 0 Then Exit Sub
         With Penjualan_Inden
-            .Show()
             .MdiParent = Dynamic_Menu
+            .Show()
             .TxtNoFaktur.Text = LJual.FocusedItem.Text
             ' Calling the Leave handler directly makes the entry form load the invoice just placed
             ' in its number box.

@@ -266,8 +266,8 @@ Public Class Retur_Pembelian_Display
     Private Sub LvRetur_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvRetur.DoubleClick
         If LvRetur.Items.Count = 0 Then Exit Sub
         With My.Forms.Retur_Pembelian
-            ' The edit form is shown first and then placed inside the menu MDI window.
-            .Show() : .MdiParent = My.Forms.Dynamic_Menu
+            ' The edit form is placed inside the menu MDI window first and then shown.
+            .MdiParent = My.Forms.Dynamic_Menu : .Show()
             .TxtNoFaktur.Text = LvRetur.FocusedItem.Text
             ' The Leave handler is called directly to load the return as if the user had typed the
             ' number and left the field.

@@ -263,9 +263,9 @@ Public Class Retur_Penjualan_Display
         ' My.Forms gives the single default instance, so an entry screen that is already open is
         ' reused.
         Dim Frm As Retur_Penjualan = My.Forms.Retur_Penjualan
-        Frm.Show()
-        ' The parent is set after Show, and the return is loaded only after that.
+        ' The parent is set before Show, and the return is loaded only after that.
         Frm.MdiParent = Dynamic_Menu
+        Frm.Show()
         Frm.TxtNoFaktur.Text = LvRetur.FocusedItem.Text
         ' Calling the Leave handler directly loads the return from the number just placed in the
         ' box, with no change of focus needed.

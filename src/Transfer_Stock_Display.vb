@@ -178,8 +178,8 @@ Public Class Transfer_Stock_Display
         ' My.Forms returns the default instance, so repeated double-clicks reuse the same edit
         ' form.
         Dim f As Transfer_Stock1 = My.Forms.Transfer_Stock1
-        f.Show()
         f.MdiParent = Dynamic_Menu
+        f.Show()
         f.TxtNoFaktur.Text = LTs.FocusedItem.Text
         ' Setting Text does not raise Leave, so the Leave handler is called directly to load the
         ' transfer.
