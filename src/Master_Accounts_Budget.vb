@@ -92,6 +92,51 @@ Public Class Master_Accounts_Budget
     End Sub
 
     Private Sub BtnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSimpan.Click
+        If CmbAccount.Text.Trim.Length = 0 Then
+            MessageBox.Show("Kode account harus diisi . . ! !", "Accounting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            CmbAccount.Focus()
+            Exit Sub
+        End If
+        If CmbBulan.Text.Trim.Length = 0 Then
+            MessageBox.Show("Bulan budget harus diisi . . ! !", "Accounting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            CmbBulan.Focus()
+            Exit Sub
+        End If
+        If TxtTahun.Text.Trim.Length = 0 Then
+            MessageBox.Show("Tahun budget harus diisi . . ! !", "Accounting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            TxtTahun.Focus()
+            Exit Sub
+        End If
+        If TxtBudget.Text.Trim.Length = 0 Then
+            MessageBox.Show("Jumlah budget harus diisi . . ! !", "Accounting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            TxtBudget.Focus()
+            Exit Sub
+        End If
 
+        Call OpenConn()
+        ' A second save for the same account, month and year replaces the budget saved before.
+        Cmd.CommandText = "Delete From Accounts_Budget Where kode_perusahaan = @kode_perusahaan and kode_account = @kode_account and bulan = @bulan and tahun = @tahun; " & _
+                          "Insert Into Accounts_Budget(Kode_Perusahaan,Kode_Account,Bulan,Tahun,Budget) Values(@kode_perusahaan,@kode_account,@bulan,@tahun,@budget)"
+        Cmd.Parameters.AddWithValue("@kode_perusahaan", KodePerusahaan)
+        Cmd.Parameters.AddWithValue("@kode_account", CmbAccount.Text.Split("|")(0).Trim)
+        Cmd.Parameters.AddWithValue("@bulan", Microsoft.VisualBasic.Left(CmbBulan.Text, 2))
+        Cmd.Parameters.AddWithValue("@tahun", TxtTahun.Text)
+        Cmd.Parameters.AddWithValue("@budget", Val(TxtBudget.Text))
+        Cmd.ExecuteNonQuery()
+
+        L1.Items.Clear()
+        Cmd.CommandText = "Select b.kode_account,a.keterangan,b.bulan,b.tahun,b.budget From Accounts_Budget b Inner Join Accounts a On a.kode_perusahaan = b.kode_perusahaan and a.kode_account = b.kode_account Where b.kode_perusahaan = @kode_perusahaan Order by b.tahun,b.bulan,b.kode_account"
+        Using RD As SqlDataReader = Cmd.ExecuteReader
+            Do While RD.Read
+                With L1.Items.Add(RD.Item("kode_account") & " | " & RD.Item("keterangan"))
+                    .SubItems.Add(RD.Item("bulan"))
+                    .SubItems.Add(RD.Item("tahun"))
+                    .SubItems.Add(Format(RD.Item("budget"), "N0"))
+                End With
+            Loop
+        End Using
+        Call CloseConn()
+        Call Kosong()
+        CmbAccount.Focus()
     End Sub
 End Class

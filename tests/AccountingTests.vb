@@ -76,6 +76,28 @@ Public Class AccountingTests
     End Sub
 
     <Fact>
+    Public Sub BudgetIsSavedAndListedPerAccountMonthAndYearAndASecondSaveReplacesIt()
+        Dim A As String = NewAccountCode()
+        AddAccount(A, "BIAYA SEWA " & A, "D")
+        Dim B As String = NewAccountCode()
+        AddAccount(B, "BIAYA GAJI " & B, "D")
+        Dim Screen As Master_Accounts_Budget = FromMenu(Of Master_Accounts_Budget)("Akuntansi", "Budget Account")
+        Dim Save = Function(Code As String, Budget As String) Dialogs(Sub()
+                                                                          Screen.CmbAccount.SelectedIndex = IndexOf(Screen.CmbAccount, Code)
+                                                                          Screen.CmbBulan.SelectedIndex = 2
+                                                                          Screen.TxtBudget.Text = Budget
+                                                                          Screen.BtnSimpan.PerformClick()
+                                                                      End Sub)
+        Assert.Empty(Save(A, "500000"))
+        Assert.Empty(Save(B, "750000"))
+        Assert.Empty(Save(A, "600000"))
+        Assert.Equal("Jumlah budget harus diisi . . ! !", Save(B, "").Single())
+        Assert.Equal(New String() {A & " | BIAYA SEWA " & A & "|03|" & Now.Year & "|600.000", B & " | BIAYA GAJI " & B & "|03|" & Now.Year & "|750.000"},
+                     Screen.L1.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).Where(Function(r) r.StartsWith(A) OrElse r.StartsWith(B)).ToArray())
+        Screen.Close()
+    End Sub
+
+    <Fact>
     Public Sub OpeningBalanceIsSavedSearchedChangedAndDeletedPerAccountAndPeriod()
         Dim Code As String = NewAccountCode()
         AddAccount(Code, "BANK BARU " & Code, "D")

@@ -11,6 +11,16 @@ CREATE TABLE accounts (
 )
 GO
 
+CREATE TABLE accounts_budget (
+    kode_perusahaan varchar(50) NOT NULL,
+    kode_account varchar(50) NOT NULL,
+    bulan varchar(2) NOT NULL,
+    tahun varchar(4) NOT NULL,
+    budget money NULL,
+    PRIMARY KEY (kode_perusahaan, kode_account, bulan, tahun)
+)
+GO
+
 CREATE TABLE adjustment (
     kode_perusahaan varchar(50) NOT NULL,
     kode_adjustment varchar(50) NOT NULL,
