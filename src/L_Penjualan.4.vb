@@ -307,14 +307,14 @@ Partial Public Class L_Penjualan
                 SQL += "ORDER BY dbo.Penjualan_Details.Kode_Sales, dbo.Penjualan.No_Faktur"
                 Using Ds As DataSet = Binding(SQL, False)
                     With Ds.Tables("MyTable")
+                        ' Work rows are keyed by UserID, so deleting only this user's rows
+                        ' leaves other users' work rows in place.
+                        Execute("Delete From Laporan_Penjualan_Per_Sales where userid = '" & SqlText(UserID) & "'", False)
                         If .Rows.Count <> 0 Then
                             Dim SalesX As String = "" : Dim TotalHg As Double = 0 : Dim Diskon As Double = 0
                             Dim TotalHg1 As Double = 0 : Dim NomD As Double = 0
                             Dim TotModal As Double = 0
                             Dim FirstR As Boolean = True
-                            ' Work rows are keyed by UserID, so deleting only this user's rows
-                            ' leaves other users' work rows in place.
-                            Execute("Delete From Laporan_Penjualan_Per_Sales where userid = '" & SqlText(UserID) & "'", False)
                             For i = 0 To .Rows.Count - 1
                                 ' This is a control break. When the key changes, the totals
                                 ' collected for the previous key are written, and the counters
@@ -457,15 +457,15 @@ Partial Public Class L_Penjualan
                 SQL += "ORDER BY dbo.Penjualan_Details.Kode_Sales, dbo.Penjualan.No_Faktur"
                 Using Ds As DataSet = Binding(SQL, False)
                     With Ds.Tables("MyTable")
+                        Execute("Delete From Laporan_Penjualan_Per_Sales where userid = '" & SqlText(UserID) & "'", False)
+                        ' Laporan_Penjualan_Per_Sales1 is cleared for this user before the
+                        ' loop. This method itself never inserts into it.
+                        Execute("Delete From Laporan_Penjualan_Per_Sales1 where userid = '" & SqlText(UserID) & "'", False)
                         If .Rows.Count <> 0 Then
                             Dim SalesX As String = "" : Dim TotalHg As Double = 0 : Dim Diskon As Double = 0
                             Dim TotalHg1 As Double = 0 : Dim NomD As Double = 0
                             Dim TotModal As Double = 0
                             Dim FirstR As Boolean = True
-                            Execute("Delete From Laporan_Penjualan_Per_Sales where userid = '" & SqlText(UserID) & "'", False)
-                            ' Laporan_Penjualan_Per_Sales1 is cleared for this user before the
-                            ' loop. This method itself never inserts into it.
-                            Execute("Delete From Laporan_Penjualan_Per_Sales1 where userid = '" & SqlText(UserID) & "'", False)
                             For i = 0 To .Rows.Count - 1
                                 If SalesX <> .Rows(i).Item("kode_sales") Then
                                     If FirstR = False Then
@@ -605,12 +605,12 @@ Partial Public Class L_Penjualan
                 SQL += "ORDER BY FORMAT(dbo.Penjualan.Tanggal,'yyyy-MM-dd'), dbo.Penjualan.No_Faktur"
                 Using Ds As DataSet = Binding(SQL, False)
                     With Ds.Tables("MyTable")
+                        Execute("Delete From Laporan_Penjualan_Per_Tanggal where userid = '" & SqlText(UserID) & "'", False)
                         If .Rows.Count <> 0 Then
                             Dim SalesX As String = "" : Dim TotalHg As Double = 0 : Dim Diskon As Double = 0
                             Dim TotalHg1 As Double = 0 : Dim NomD As Double = 0
                             Dim TotModal As Double = 0
                             Dim FirstR As Boolean = True
-                            Execute("Delete From Laporan_Penjualan_Per_Tanggal where userid = '" & SqlText(UserID) & "'", False)
                             For i = 0 To .Rows.Count - 1
                                 ' The key is the day string from the query, compared as text with
                                 ' the previous row's key.
@@ -744,13 +744,13 @@ Partial Public Class L_Penjualan
                 SQL += "ORDER BY dbo.Penjualan.Kode_Kategori, dbo.Penjualan.Kode_Customer, dbo.Penjualan.No_Faktur"
                 Using Ds As DataSet = Binding(SQL, False)
                     With Ds.Tables("MyTable")
+                        Execute("Delete From Laporan_Penjualan_Per_Customer where userid = '" & SqlText(UserID) & "'", False)
                         If .Rows.Count <> 0 Then
                             Dim Kat As String = ""
                             Dim SalesX As String = "" : Dim TotalHg As Double = 0 : Dim Diskon As Double = 0
                             Dim TotalHg1 As Double = 0 : Dim NomD As Double = 0
                             Dim TotModal As Double = 0
                             Dim FirstR As Boolean = True
-                            Execute("Delete From Laporan_Penjualan_Per_Customer where userid = '" & SqlText(UserID) & "'", False)
                             For i = 0 To .Rows.Count - 1
                                 If SalesX <> .Rows(i).Item("kode_customer") Then
                                     If FirstR = False Then
@@ -883,12 +883,12 @@ Partial Public Class L_Penjualan
                 SQL += "ORDER BY dbo.Penjualan_Details.Kode_Supplier, dbo.Penjualan.No_Faktur"
                 Using Ds As DataSet = Binding(SQL, False)
                     With Ds.Tables("MyTable")
+                        Execute("Delete From Laporan_Penjualan_Per_Supplier where userid = '" & SqlText(UserID) & "'", False)
                         If .Rows.Count <> 0 Then
                             Dim SalesX As String = "" : Dim TotalHg As Double = 0 : Dim Diskon As Double = 0
                             Dim TotalHg1 As Double = 0 : Dim NomD As Double = 0
                             Dim TotModal As Double = 0
                             Dim FirstR As Boolean = True
-                            Execute("Delete From Laporan_Penjualan_Per_Supplier where userid = '" & SqlText(UserID) & "'", False)
                             For i = 0 To .Rows.Count - 1
                                 If SalesX <> .Rows(i).Item("kode_supplier") Then
                                     If FirstR = False Then

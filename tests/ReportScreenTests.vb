@@ -240,7 +240,8 @@ Public Class ReportScreenTests
 
     ''' <summary>
     ''' The sales reports that total the period's invoices into a work table (per sales person,
-    ''' per date, per customer, per supplier): quantity, sales and cost of the period only.
+    ''' per date, per customer, per supplier): quantity, sales and cost of the period only; a
+    ''' period without sales then says so, keeping none of the earlier run's rows.
     ''' </summary>
     <Theory>
     <InlineData(3, "L_Penjualan_Per_Sales", "Kode_Sales", "S1", 2, 200000, 120000)>
@@ -262,6 +263,11 @@ Public Class ReportScreenTests
         Assert.Equal(Modal, CInt(Found("Total_Modal")))
         Assert.Equal(If(Kind = 6, 1, 2), Rpt.DataSource.Tables(0).Rows.Count)
         If Kind = 4 Then Assert.Equal(50000, CInt(Scalar("select total_jual from laporan_penjualan_per_sales1 where kode_sales = 'S2" & Y & "' and kode_jenis = 'JAM'")))
+
+        Screen.Tgl1.Value = New Date(Y, 5, 1)
+        Screen.Tgl2.Value = New Date(Y, 5, 31)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Tidak ada data yang dapat dicetak . . ! !"}, Messages.ToArray())
         Screen.Close()
     End Sub
 
