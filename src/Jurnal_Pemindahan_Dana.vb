@@ -554,8 +554,8 @@ Public Class Jurnal_Pemindahan_Dana
                                     SQL = SQL & "values('" & KodePerusahaan & "','" & SqlText(.Rows(i)("no_pelunasan")) & "','" & SqlText(RsP.Tables("MyTable").Rows(0)("no_faktur_jual")) & "','"
                                     SQL = SQL & Format(RsP.Tables("MyTable").Rows(0)("tgl_faktur_jual"), "yyyy-MM-dd") & "','" & Format(.Rows(i)("tanggal"), "yyyy-MM-dd") & "','"
                                     SQL = SQL & SqlText(RsP.Tables("MyTable").Rows(0)("nama")) & "','" & SqlText(.Rows(i)("cara_bayar")) & "','"
-                                    SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & .Rows(i)("total") & "','"
-                                    SQL = SQL & .Rows(i)("total") & "','" & UserID & "')"
+                                    SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','"
+                                    SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','" & UserID & "')"
                                     Execute(SQL, False)
                                 ElseIf RsP.Tables("MyTable").Rows.Count > 1 Then
                                     charge = 0
@@ -567,7 +567,7 @@ Public Class Jurnal_Pemindahan_Dana
                                         SQL = SQL & Format(RsP.Tables("MyTable").Rows(xc)("tgl_faktur_jual"), "yyyy-MM-dd") & "','" & Format(.Rows(i)("tanggal"), "yyyy-MM-dd") & "','"
                                         SQL = SQL & SqlText(RsP.Tables("MyTable").Rows(xc)("nama")) & "','" & SqlText(.Rows(i)("cara_bayar")) & "','"
                                         SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & RsP.Tables("MyTable").Rows(xc)("total") - charge & "','"
-                                        SQL = SQL & .Rows(i)("total") & "','" & UserID & "')"
+                                        SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','" & UserID & "')"
                                         Execute(SQL, False)
                                     Next
                                 End If
@@ -647,8 +647,8 @@ Public Class Jurnal_Pemindahan_Dana
                                         SQL = SQL & "values('" & KodePerusahaan & "','" & SqlText(.Rows(i)("no_pelunasan")) & "','" & SqlText(RsP.Tables("MyTable").Rows(0)("no_faktur_jual")) & "','"
                                         SQL = SQL & Format(RsP.Tables("MyTable").Rows(0)("tgl_faktur_jual"), "yyyy-MM-dd") & "','" & Format(.Rows(i)("tanggal"), "yyyy-MM-dd") & "','"
                                         SQL = SQL & SqlText(RsP.Tables("MyTable").Rows(0)("nama")) & "','" & SqlText(.Rows(i)("cara_bayar")) & "','"
-                                        SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & .Rows(i)("total") & "','"
-                                        SQL = SQL & .Rows(i)("total") & "','" & UserID & "')"
+                                        SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','"
+                                        SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','" & UserID & "')"
                                         Execute(SQL, False)
                                     End If
                                 ElseIf RsP.Tables("MyTable").Rows.Count > 1 Then
@@ -662,7 +662,7 @@ Public Class Jurnal_Pemindahan_Dana
                                             SQL = SQL & Format(RsP.Tables("MyTable").Rows(xc)("tgl_faktur_jual"), "yyyy-MM-dd") & "','" & Format(.Rows(i)("tanggal"), "yyyy-MM-dd") & "','"
                                             SQL = SQL & SqlText(RsP.Tables("MyTable").Rows(xc)("nama")) & "','" & SqlText(.Rows(i)("cara_bayar")) & "','"
                                             SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("persen_charge"))) & "','" & ChangeCommaToDot(CStr(.Rows(i)("charge"))) & "','" & RsP.Tables("MyTable").Rows(xc)("total") - charge & "','"
-                                            SQL = SQL & .Rows(i)("total") & "','" & UserID & "')"
+                                            SQL = SQL & ChangeCommaToDot(CStr(.Rows(i)("total"))) & "','" & UserID & "')"
                                             Execute(SQL, False)
                                         Next
                                     End If

@@ -206,9 +206,10 @@ Public Class SalesTests
     End Sub
 
     ''' <summary>
-    ''' Jurnal Pemindahan Dana: a card (EDC) receipt of the day is found for the branch and group,
-    ''' ticked and moved to the bank; the receipt is marked moved and the journal puts the amount
-    ''' less the card charge in the bank and the charge in its cost account.
+    ''' Jurnal Pemindahan Dana: the EDC report of the day lists a card (EDC) receipt at its amount;
+    ''' it is found for the branch and group, ticked and moved to the bank; the receipt is marked
+    ''' moved and the journal puts the amount less the card charge in the bank and the charge in
+    ''' its cost account.
     ''' </summary>
     <Fact>
     Public Sub CardReceiptIsMovedToTheBankLessItsCharge()
@@ -225,6 +226,10 @@ Public Class SalesTests
         Dim Faktur As String = CStr(Scalar("select no_faktur from penjualan_details where kode_barang = '" & Kode & "A'"))
         Dim Screen As Jurnal_Pemindahan_Dana = FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana")
 
+        Screen.BtnCetak1.PerformClick()
+        Dim Edc As DataRow = Rows("select total, total_bayar from laporan_daftar_piutang_edc where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.Equal(New Decimal() {360000D, 360000D}, New Decimal() {CDec(Edc("total")), CDec(Edc("total_bayar"))})
+        IxsaDex.My.MyProject.Forms.Print_Form.Close()
         Screen.CmbSO.SelectedItem = "PST"
         Screen.CmbGCB.SelectedItem = "EDC"
         Screen.BtnCari.PerformClick()
