@@ -205,7 +205,7 @@ Partial Public Class Pelunasan_Penjualan
                         If ChangeDotToNothing(LFaktur.Items(i).SubItems(3).Text) > 0 Then
                             SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
                             SQL = SQL & "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & xSplit(3).Trim & "','"
-                            SQL = SQL & "PIUTANG : " & LFaktur.Items(i).Text & "',0,'" & ChangeDotToNothing(LFaktur.Items(i).SubItems(8).Text) + NilaiReturnya - ChangeDotToNothing(LFaktur.Items(i).SubItems(5).Text) - ChangeDotToNothing(LFaktur.Items(i).SubItems(6).Text) & "',1,'Y')"
+                            SQL = SQL & "PIUTANG : " & LFaktur.Items(i).Text & "',0,'" & ChangeDotToNothing(LFaktur.Items(i).SubItems(8).Text) + NilaiReturnya + ChangeDotToNothing(LFaktur.Items(i).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(i).SubItems(6).Text) & "',1,'Y')"
                             ExecuteTrans(SQL, False)
                         End If
 

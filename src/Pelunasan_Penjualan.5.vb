@@ -164,6 +164,7 @@ Partial Public Class Pelunasan_Penjualan
             ' Only the first journal whose ref_no is this settlement number supplies the voucher
             ' whose lines and header are removed below.
             SQL = "Select kode_voucher from jurnal where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & TxtNoVal.Text.Replace("'", "''") & "'"
+            KodeVoucher = ""
             Using Rjr As SqlDataReader = OpenTrans(SQL, False)
                 If Rjr.Read Then
                     KodeVoucher = Rjr.Item("kode_voucher")

@@ -173,20 +173,26 @@ Public Class SalesTests
         Screen.Close()
     End Sub
     ''' <summary>
-    ''' Pelunasan Penjualan: a credit invoice is collected in full in cash; the invoice is marked
-    ''' paid, the settlement and its payment are posted and the journal takes the cash against the
-    ''' receivable.
+    ''' Pelunasan Penjualan: a credit invoice is collected in full in cash, with or without a
+    ''' discount; the invoice is marked paid, the settlement and its payment are posted and the
+    ''' journal takes the cash and the discount against the receivable. Deleting a cash sale's
+    ''' receipt (it has no journal of its own) afterwards on the same screen leaves that journal.
     ''' </summary>
-    <Fact>
-    Public Sub CollectingACreditInvoiceMarksItPaidAndPostsCashAgainstReceivable()
+    <Theory>
+    <InlineData(0)>
+    <InlineData(5000)>
+    Public Sub CollectingACreditInvoiceMarksItPaidAndPostsCashAgainstReceivable(ByVal Diskon As Integer)
         Dim Kode As String = "P" & Unique()
         Dim Faktur As String = Terjual(Kode, False)
+        Dim Tunai As String = Terjual(Kode & "T", True)
         Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
 
         Screen.TxtKeterangan.Text = "PELUNASAN " & Kode
         Screen.TxtNoFaktur.Text = Faktur
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
         Assert.Equal("360.000", Screen.TxtNilai.Text)
+        Screen.TxtNominal.Text = CStr(Diskon)
+        Screen.TxtBayar.Text = "360000"
         Assert.Equal(New String() {"Input faktur lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13)), {DialogResult.No}).ToArray())
         Screen.CmbCB.SelectedIndex = Screen.CmbCB.FindString("TUNAI")
         Screen.TxtJumlah.Text = "360000"
@@ -199,9 +205,16 @@ Public Class SalesTests
         Assert.Equal("Y", Scalar("select flag_lunas from penjualan where no_faktur = '" & Faktur & "'"))
         Assert.Equal(360000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_pelunasan = '" & Pelunasan & "' and no_faktur_jual = '" & Faktur & "'")))
         Assert.Equal("TUNAI", Scalar("select cara_bayar from pelunasan_penjualan_bayar where no_pelunasan = '" & Pelunasan & "'"))
-        AssertJurnal(Pelunasan, 360000D)
+        AssertJurnal(Pelunasan, 360000D + Diskon)
         Assert.Equal(360000D, CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pelunasan & "' and b.kode_account = '110100'")))
+        Assert.Equal(360000D + Diskon, CDec(Scalar("select b.kredit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pelunasan & "' and b.keterangan = 'PIUTANG : " & Faktur & "'")))
         Assert.Equal(0, Screen.LFaktur.Items.Count)
+
+        Screen.TxtNoVal.Text = CStr(Scalar("select no_pelunasan from pelunasan_penjualan_details where no_faktur_jual = '" & Tunai & "'"))
+        Raise(Screen.TxtNoVal, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Anda yakin akan hapus data pelunasan ini . . ! !"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Tunai & "'")))
+        AssertJurnal(Pelunasan, 360000D + Diskon)
         Screen.Close()
     End Sub
 
