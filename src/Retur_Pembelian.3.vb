@@ -153,7 +153,6 @@ Partial Public Class Retur_Pembelian
                         LvX.SubItems.Add(Read.Item("NF_Pembelian"))
 
 
-                        LDummy.Items.Clear()
 
                         Lvy = LDummy.Items.Add(Read.Item("kode_stock_owner"))
                         Lvy.SubItems.Add(Read.Item("kode_jenis"))

@@ -442,20 +442,24 @@ Public Class PurchasingTests
     End Sub
 
     ''' <summary>
-    ''' Retur Pembelian, update: a saved one-line return is loaded by its number (typed, then a
-    ''' click into the list), its quantity raised and updated; the journal debits the supplier's
-    ''' payables account with the new total (PPN included) against stock.
+    ''' Retur Pembelian, update: a saved two-line return is loaded by its number (typed, then a
+    ''' click into the list), its second line's quantity raised and updated; only that item's stock
+    ''' and lot drop by one, and the journal debits the supplier's payables account with the new
+    ''' total (PPN included) against stock.
     ''' </summary>
     <Fact>
     Public Sub SavedReturnIsUpdatedAgainstTheSuppliersPayables()
         Dim Screen As Retur_Pembelian = FromMenu(Of Retur_Pembelian)("Pembelian", "Retur Pembelian")
         Dim Supplier As String = NewSupplier()
         Dim Item As String = NewItem(Supplier, 0, 100000, 150000)
+        Dim Second As String = NewItem(Supplier, 0, 20000, 30000)
         Dim Invoice As String = NewPurchase(Supplier, Item, 3, 100000)
+        NewPurchase(Supplier, Second, 3, 20000, Invoice)
         PickSupplier(Screen.TxtKdSupplier, Supplier)
         Screen.TxtKet.Text = "RUSAK"
         Screen.TxtNoFak.Text = Invoice
         PickItem(Screen.TxtKdBarang, Screen.LBarang, Item, Screen.TxtJlh, 1, Screen.TxtNominal)
+        PickItem(Screen.TxtKdBarang, Screen.LBarang, Second, Screen.TxtJlh, 1, Screen.TxtNominal)
         Screen.CmbJenis.SelectedIndex = 0
         Dim Number As String = Screen.TxtNoFaktur.Text
         Dialogs(Sub() Screen.BtnSimpan.PerformClick())
@@ -464,13 +468,14 @@ Public Class PurchasingTests
         Screen.TxtNoFaktur.Focus()
         Screen.TxtNoFaktur.Text = Number
         Screen.LvItems.Focus()
-        DoubleClick(Screen.LvItems, Screen.LvItems.Items(0))
+        DoubleClick(Screen.LvItems, Screen.LvItems.Items(1))
         Screen.TxtJlh.Text = "2"
         Dialogs(Sub() Press(Screen.TxtNominal, Chr(13)))
         Assert.Equal(New String() {"Anda yakin akan simpan . . ? ?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
 
-        Assert.Equal(1, CInt(Scalar("select stock from barang where kode_barang = '" & Item & "'")))
-        Assert.Equal(New String() {"210100 222000 0", "110400 0 222000"}, Rows("select b.kode_account, b.debit, b.kredit from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' order by b.debit desc").Rows.Cast(Of DataRow)().Select(Function(R) R(0) & " " & CDec(R(1)).ToString("0") & " " & CDec(R(2)).ToString("0")).ToArray())
+        Assert.Equal(New Integer() {2, 1}, Column(Of Integer)("select stock from barang where kode_supplier = '" & Supplier & "' order by kode_barang"))
+        Assert.Equal(New Integer() {2, 1}, Column(Of Integer)("select sisa from purchase_details where no_faktur = '" & Invoice & "' order by kode_barang"))
+        Assert.Equal(New String() {"210100 155400 0", "110400 0 155400"}, Rows("select b.kode_account, b.debit, b.kredit from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' order by b.debit desc").Rows.Cast(Of DataRow)().Select(Function(R) R(0) & " " & CDec(R(1)).ToString("0") & " " & CDec(R(2)).ToString("0")).ToArray())
         Screen.Close()
     End Sub
 
