@@ -29,6 +29,8 @@ Partial Public Class Service_Jam_AAAA
                 TxtAcc.Text = RsTemp.Item("kode_account_piutang")
                 CmbTeknisi.Text = RsTemp.Item("kode_teknisi")
                 TxtKet.Text = RsTemp.Item("keterangan")
+                TxtTBJ.Text = CekZERO(RsTemp.Item("grand_total"))
+                TxtTDP.Text = CekZERO(RsTemp.Item("dp"))
                 If IsDBNull(RsTemp.Item("dp")) Then
                     fBaru = True
                 Else

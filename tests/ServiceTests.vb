@@ -626,9 +626,11 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
-    ''' The older multi-watch order (Service Jam Lama), left for service: a new customer, a watch
-    ''' with its condition and request, its photo and a cash DP; the watch is saved with both as
-    ''' typed, and keeps them when the order is opened by its number and updated.
+    ''' The older multi-watch order (Service Jam Lama), left for service: a new customer, two watches
+    ''' with their condition and request, a photo, a total of 80.000 and a cash DP of 20.000; the
+    ''' watches are saved as typed. Opened by its number it shows the total and DP, and after one
+    ''' watch's request is changed, Update saves the new request and keeps the total, the DP and
+    ''' the DP's settlement (sisa 60.000, bayar 20.000, cash 20.000).
     ''' </summary>
     <Fact>
     Public Sub OlderMultiWatchOrderSavesConditionAndRequest()
@@ -642,32 +644,46 @@ Public Class ServiceTests
         Screen.TxtHP.Text = "0815" & Unique()
         Screen.CmbTeknisi.SelectedItem = "TEK1"
         Screen.TxtKet.Text = "SERVIS"
-        Screen.CmbJenis.SelectedItem = "JAM"
-        Screen.CmbMerk.SelectedItem = "CASIO"
-        Screen.TxtKdBarang.Text = "W" & Unique()
-        Screen.TxtWarnaDial.Text = "PUTIH"
-        Screen.CmbJenisTali.SelectedItem = "KULIT"
-        Screen.TxtWarnaTali.Text = "HITAM"
-        Screen.TxtKondisi.Text = "mati"
-        Screen.TxtPermintaan.Text = "ganti mesin"
+        Dim AddWatch As Action(Of String) = Sub(Request As String)
+                                                Screen.CmbJenis.SelectedItem = "JAM"
+                                                Screen.CmbMerk.SelectedItem = "CASIO"
+                                                Screen.TxtKdBarang.Text = "W" & Unique()
+                                                Screen.TxtWarnaDial.Text = "PUTIH"
+                                                Screen.CmbJenisTali.SelectedItem = "KULIT"
+                                                Screen.TxtWarnaTali.Text = "HITAM"
+                                                Screen.TxtKondisi.Text = "mati"
+                                                Screen.TxtPermintaan.Text = Request
+                                                Press(Screen.TxtPermintaan, Chr(13))
+                                            End Sub
         Dim Messages As List(Of String) = Dialogs(Sub()
-                                                      Press(Screen.TxtPermintaan, Chr(13))
-                                                      Screen.TxtTBJ.Text = "50000"
+                                                      AddWatch("ganti mesin")
+                                                      AddWatch("ganti baterai")
+                                                      Screen.TxtTBJ.Text = "80000"
                                                       Screen.TxtTDP.Text = "20000"
                                                       AddPayment(Screen.CmbGCB, Screen.CmbCB, Nothing, Screen.TxtCBJlh, "TUNAI")
                                                       TakePhoto(Screen.TxtNoFaktur.Text & " 1", Screen.BtnAdd)
                                                       Screen.BtnSimpan.PerformClick()
-                                                  End Sub, New DialogResult() {DialogResult.No, DialogResult.No})
+                                                  End Sub, New DialogResult() {DialogResult.Yes, DialogResult.No, DialogResult.No})
 
-        Assert.Equal(New String() {"Input data jam lain?", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(New String() {"Input data jam lain?", "Input data jam lain?", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
         Dim Faktur As String = CStr(OrderOf(Name)("no_faktur"))
-        Dim Watch As Func(Of String) = Function() String.Join("/", Rows("select kondisi, permintaan from service_jam_details where no_faktur = '" & Faktur & "'").Rows(0).ItemArray)
-        Assert.Equal("MATI/GANTI MESIN", Watch())
+        Dim Watch As Func(Of String) = Function() String.Join(", ", Rows("select kondisi, permintaan from service_jam_details where no_faktur = '" & Faktur & "' order by permintaan").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "/" & r(1)))
+        Assert.Equal("MATI/GANTI BATERAI, MATI/GANTI MESIN", Watch())
         Grant("UPDATE DATA SERVICE JAM")
         Screen.TxtNoFaktur.Text = Faktur
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
-        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
-        Assert.Equal("MATI/GANTI MESIN", Watch())
+        Assert.Equal("80000/20000", Screen.TxtTBJ.Text & "/" & Screen.TxtTDP.Text)
+        Messages = Dialogs(Sub()
+                               PickFromList(Screen.LvJam, "JAM")
+                               Screen.TxtPermintaan.Text = "poles kaca"
+                               Press(Screen.TxtPermintaan, Chr(13))
+                               Screen.BtnSimpan.PerformClick()
+                           End Sub, New DialogResult() {DialogResult.No})
+        Assert.Equal(New String() {"Input data jam lain?", "Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal("MATI/GANTI BATERAI, MATI/POLES KACA", Watch())
+        Dim Money As Func(Of String, String) = Function(Sql) String.Join("/", Rows(Sql & " = '" & Faktur & "'").Rows.Cast(Of DataRow)().SelectMany(Function(r) r.ItemArray).Select(Function(v) CDec(v).ToString("0")))
+        Assert.Equal("80000/20000", Money("select grand_total, dp from service_jam where no_faktur"))
+        Assert.Equal("80000/60000/20000/20000", Money("select a.total, a.sisa, a.bayar, b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.kode_perusahaan = b.kode_perusahaan and a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual"))
         Screen.Close()
     End Sub
 
