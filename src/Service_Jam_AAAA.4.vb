@@ -127,8 +127,10 @@ Partial Public Class Service_Jam_AAAA
         If BtnSimpan.Text = "&Simpan" Then
             If RBNew.Checked = True Then
                 ' A new customer code is generated from the first character of the category text
-                ' before the transaction opens.
+                ' before the transaction opens; the journal credits the receivables account that the
+                ' customer row below is given.
                 TxtKdCust.Text = GetKodeCustomer(Microsoft.VisualBasic.Left(CmbKCust.Text, 1))
+                TxtAcc.Text = KCustomerUmum
             End If
         End If
         Call OpenConnTrans()

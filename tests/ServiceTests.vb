@@ -628,9 +628,10 @@ Public Class ServiceTests
     ''' <summary>
     ''' The older multi-watch order (Service Jam Lama), left for service: a new customer, two watches
     ''' with their condition and request, a photo, a total of 80.000 and a cash DP of 20.000; the
-    ''' watches are saved as typed. Opened by its number it shows the total and DP, and after one
-    ''' watch's request is changed, Update saves the new request and keeps the total, the DP and
-    ''' the DP's settlement (sisa 60.000, bayar 20.000, cash 20.000).
+    ''' watches are saved as typed and the DP's journal credits the new customer's receivable
+    ''' account. Opened by its number it shows the total and DP, and after one watch's request is
+    ''' changed, Update saves the new request and keeps the total, the DP, the DP's settlement
+    ''' (sisa 60.000, bayar 20.000, cash 20.000) and its journal.
     ''' </summary>
     <Fact>
     Public Sub OlderMultiWatchOrderSavesConditionAndRequest()
@@ -669,6 +670,8 @@ Public Class ServiceTests
         Dim Faktur As String = CStr(OrderOf(Name)("no_faktur"))
         Dim Watch As Func(Of String) = Function() String.Join(", ", Rows("select kondisi, permintaan from service_jam_details where no_faktur = '" & Faktur & "' order by permintaan").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "/" & r(1)))
         Assert.Equal("MATI/GANTI BATERAI, MATI/GANTI MESIN", Watch())
+        Dim Journal As Func(Of String) = Function() String.Join(", ", Rows("select b.kode_account, b.debit, b.kredit from jurnal as a inner join detail_jurnal as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_voucher = b.kode_voucher where a.ref_no = '" & Faktur & "' order by b.debit desc").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & ":" & CDec(r(1)).ToString("0") & ":" & CDec(r(2)).ToString("0")))
+        Assert.Equal("110100:20000:0, 110300:0:20000", Journal())
         Grant("UPDATE DATA SERVICE JAM")
         Screen.TxtNoFaktur.Text = Faktur
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
@@ -684,6 +687,7 @@ Public Class ServiceTests
         Dim Money As Func(Of String, String) = Function(Sql) String.Join("/", Rows(Sql & " = '" & Faktur & "'").Rows.Cast(Of DataRow)().SelectMany(Function(r) r.ItemArray).Select(Function(v) CDec(v).ToString("0")))
         Assert.Equal("80000/20000", Money("select grand_total, dp from service_jam where no_faktur"))
         Assert.Equal("80000/60000/20000/20000", Money("select a.total, a.sisa, a.bayar, b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.kode_perusahaan = b.kode_perusahaan and a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual"))
+        Assert.Equal("110100:20000:0, 110300:0:20000", Journal())
         Screen.Close()
     End Sub
 
