@@ -238,6 +238,7 @@ Partial Public Class Adjustment_Stock
                                 ' rolled back, undoing every write of this save so far.
                                 MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Cmd.Transaction.Rollback()
+                                CloseTrans()
                                 Exit Sub
                             End If
 
@@ -296,7 +297,7 @@ Partial Public Class Adjustment_Stock
                 SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & SqlText(TxtKdAdjust.Text) & "'"
                 Using RS As SqlDataReader = OpenTrans(SQL, False)
                     If RS.Read Then
-                        If RS("ss") <> RS("jlh") Then
+                        If General_Class.CekZERO(RS("ss")) <> General_Class.CekZERO(RS("jlh")) Then
                             MessageBox.Show("Stock hasil adjust masuk sudah dipakai," & vbCr & "update adjustment tidak dapat dilakukan..!!", _
                                             "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             CloseConn()
@@ -432,6 +433,7 @@ Partial Public Class Adjustment_Stock
                                 Else
                                     MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                     Cmd.Transaction.Rollback()
+                                    CloseTrans()
                                     Exit Sub
                                 End If
                             End With
@@ -590,6 +592,7 @@ Partial Public Class Adjustment_Stock
                             Else
                                 MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Cmd.Transaction.Rollback()
+                                CloseTrans()
                                 Exit Sub
                             End If
 
