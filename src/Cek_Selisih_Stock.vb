@@ -37,6 +37,7 @@ Public Class Cek_Selisih_Stock
         Dim Lvt As ListViewItem
         Dim I As Integer
 
+        BtnStart.Enabled = False
         OpenConn()
         SQL = "Select a.kode_stock_owner,a.kode_jenis,a.kode_merk,a.kode_kategori,a.kode_barang,a.kode_modal,a.kode_supplier,"
         ' A plain SUM over b.sisa is used here. The join yields one row per purchase detail, so
@@ -132,6 +133,7 @@ Public Class Cek_Selisih_Stock
                         End If
 
                     Next I
+                    BtnStart.Enabled = True
                     ' Reaching this message means every row was checked. The progress bar and
                     ' label are cleared only after the user closes it.
                     MessageBox.Show("Proses selesai . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -143,6 +145,7 @@ Public Class Cek_Selisih_Stock
                 End If
             End With
         End Using
+        BtnStart.Enabled = True
         CloseConn()
     End Sub
 
