@@ -169,6 +169,7 @@ Public Class Cetak_QR_Code
                             If Dr.Item("counter") > 0 Then
                                 MessageBox.Show("Barang " & Lv1.Items(i).SubItems(5).Text & " sudah pernah cetak QR Code!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Lv1.Focus()
+                                HitungJlh()
                                 Exit Sub
                             End If
                         End If
