@@ -388,6 +388,7 @@ tambah:
 
     Private Sub UbahJumlahCetakQRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UbahJumlahCetakQRToolStripMenuItem.Click
         If Lv2.Items.Count = 0 Then Exit Sub
+        If Lv2.FocusedItem Is Nothing Then Exit Sub
         ' Changing the count needs authorization for this action first.
         If Not Grant_Oto("CETAK QR CODE DENGAN JUMLAH TERTENTU", True) Then Exit Sub
         Dim x As String = InputBox("Masukkan jumlah QR yang akan dicetak.", "Ubah Jumlah Cetak")
@@ -482,6 +483,7 @@ tambah:
     ''' </summary>
     Private Sub BatalkanRequestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BatalkanRequestToolStripMenuItem.Click
         If Lv2.Items.Count = 0 Then Exit Sub
+        If Lv2.FocusedItem Is Nothing Then Exit Sub
         Dim Kod As String
         Dim Jwb As String = MessageBox.Show("Hapus data " + Lv2.FocusedItem.SubItems(5).Text + "?", "Perhatian", System.Windows.Forms.MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Jwb = vbNo Then Exit Sub
@@ -489,7 +491,7 @@ tambah:
         Kod = ""
         SQL = "Select nomor from QR_Request "
         SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and urut = '" & SqlText(Lv2.FocusedItem.SubItems(12).Text) & "' and "
-        SQL = SQL & "diminta_oleh = '" & UserID & "'"
+        SQL = SQL & "sudah_cetak = 'T' and diminta_oleh = '" & UserID & "'"
         Using Rd As SqlDataReader = Open(SQL, False)
             If Rd.Read Then
                 Kod = Rd!nomor
