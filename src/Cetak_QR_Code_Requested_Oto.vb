@@ -181,10 +181,12 @@ Public Class Cetak_QR_Code_Requested_Oto
             ' A checked row is approved with the print count currently shown in column 10, so an
             ' edit made from the context menu is saved only here.
             If Lv2.Items(i).Checked Then
-                SQL = "Update QR_Request Set Otorisasi = 'Y', tgl_oto = '" & Format(TglSkr, "yyyy-MM-dd HH:mm:ss") & "'," & _
-                      "jlh_cetak_qr = '" & SqlLiteral(Lv2.Items(i).SubItems(10).Text) & "' "
-                SQL = SQL & "Where nomor = '" & SqlLiteral(Lv2.Items(i).SubItems(13).Text) & "'"
-                Execute(SQL, False)
+                If Lv2.Items(i).SubItems(17).Text <> "Y" AndAlso Val(Lv2.Items(i).SubItems(10).Text) > 0 Then
+                    SQL = "Update QR_Request Set Otorisasi = 'Y', tgl_oto = '" & Format(TglSkr, "yyyy-MM-dd HH:mm:ss") & "'," & _
+                          "jlh_cetak_qr = '" & SqlLiteral(Lv2.Items(i).SubItems(10).Text) & "' "
+                    SQL = SQL & "Where nomor = '" & SqlLiteral(Lv2.Items(i).SubItems(13).Text) & "'"
+                    Execute(SQL, False)
+                End If
             Else
                 ' An unchecked row is written only when it shows X, so unchecked rows still at T
                 ' keep their state. Rows loaded as X by a search are written again and get a new
@@ -205,7 +207,7 @@ Public Class Cetak_QR_Code_Requested_Oto
     End Sub
 
     Private Sub UbahJumlahCetakQRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UbahJumlahCetakQRToolStripMenuItem.Click
-        If Lv2.Items.Count = 0 Then Exit Sub
+        If Lv2.Items.Count = 0 OrElse Lv2.FocusedItem Is Nothing Then Exit Sub
         ' Column 17 holds Sudah_Cetak. Once printed, neither the count nor the reject can be
         ' changed.
         If Lv2.FocusedItem.SubItems(17).Text = "Y" Then
@@ -237,7 +239,7 @@ Public Class Cetak_QR_Code_Requested_Oto
     End Sub
 
     Private Sub OtorisasiTolakToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OtorisasiTolakToolStripMenuItem.Click
-        If Lv2.Items.Count = 0 Then Exit Sub
+        If Lv2.Items.Count = 0 OrElse Lv2.FocusedItem Is Nothing Then Exit Sub
         If Lv2.FocusedItem.SubItems(17).Text = "Y" Then
             MessageBox.Show("Otorisasi tolak tidak dapat dilakukan," & Chr(13) & _
                             "QR Code sudah dicetak!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
