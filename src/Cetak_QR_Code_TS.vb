@@ -294,6 +294,7 @@ Public Class Cetak_QR_Code_TS
 
         Dim QR = New ZXing.BarcodeWriter
         With QR
+            .Options = Enc
             .Options.Width = 90
             .Options.Height = 90
             .Format = ZXing.BarcodeFormat.QR_CODE
