@@ -68,7 +68,8 @@ Public Class Display_Jurnal
             If Tgl1.Value > Tgl2.Value Then
                 MessageBox.Show("Tanggal mulai tidak boleh lebih dari tanggal selesai . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Information) : Tgl1.Focus() : Exit Sub
             End If
-        ElseIf ChkParam.Checked Then
+        End If
+        If ChkParam.Checked Then
             ' Load leaves CmbKolom with no selection, so the user must pick a column.
             If CmbKolom.SelectedIndex = -1 Then
                 MessageBox.Show("Parameter filter harus diisi . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Information) : CmbKolom.Focus() : Exit Sub
