@@ -113,8 +113,12 @@ Public Class Dynamic_Menu
 
                 ' The form name must match a class in the IxsaDex namespace.
                 vSelectedForm = DynamicallyLoadedObject(vFormName)
-                vSelectedForm.MdiParent = Me
-                vSelectedForm.Show()
+                If vSelectedForm IsNot Nothing Then
+                    vSelectedForm.MdiParent = Me
+                    vSelectedForm.Show()
+                Else
+                    MsgBox("Under Construction", MsgBoxStyle.Exclamation, "Technical Error")
+                End If
             Else
                 MsgBox("Under Construction", MsgBoxStyle.Exclamation, "Technical Error")
             End If
