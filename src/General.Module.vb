@@ -317,11 +317,12 @@ Partial Module General_Module
         End Try
 
         If fotoBase64 <> "" Then
+            Dim ms As IO.MemoryStream = Nothing
             Try
                 Dim imageBytes() As Byte = Convert.FromBase64String(fotoBase64)
                 ' The stream stays open until the image is disposed, because Image.FromStream
                 ' needs its stream for as long as the image lives.
-                Dim ms As New IO.MemoryStream(imageBytes)
+                ms = New IO.MemoryStream(imageBytes)
                 _imgToPrint = Image.FromStream(ms)
                 Dim pd As New Printing.PrintDocument
                 ' PaperSize and Margins are in hundredths of an inch: 827 x 1169 is 8.27 x 11.69
@@ -331,12 +332,17 @@ Partial Module General_Module
                 AddHandler pd.PrintPage, AddressOf PrintFotoPage
 
                 pd.Print()
-                _imgToPrint.Dispose()
-                _imgToPrint = Nothing
-                ms.Close()
-                ms.Dispose()
             Catch ex As Exception
                 MessageBox.Show("Gagal mencetak foto: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                If _imgToPrint IsNot Nothing Then
+                    _imgToPrint.Dispose()
+                    _imgToPrint = Nothing
+                End If
+                If ms IsNot Nothing Then
+                    ms.Close()
+                    ms.Dispose()
+                End If
             End Try
         End If
     End Sub
