@@ -16,7 +16,7 @@ Module General_Module
         If xPThermal = "" Then xPThermal = PrinterDefault
         ' The PrintUIEntry /y switch makes the named printer the Windows default. VB6.Printer
         ' prints to the default printer, so this comes before PrinterX is created.
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
 
         Try
             Call OpenConn()
@@ -111,7 +111,7 @@ Module General_Module
         Dim PrinterDefault As String = PrintDoc.DefaultPageSettings.PrinterSettings.PrinterName
 
         If xPThermal = "" Then xPThermal = PrinterDefault
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
 
         Try
             Call OpenConn()
@@ -141,8 +141,9 @@ Module General_Module
                     ' The logo is optional. PaintPicture draws at the top left, and the blank
                     ' lines move the print position down before any text.
                     Dim FilePath As String = Application.StartupPath & "\Logo1.png"
+                    Dim Image As Image = Nothing
                     If (System.IO.File.Exists(FilePath)) Then
-                        Dim Image As Image = Image.FromFile(FilePath)
+                        Image = Image.FromFile(FilePath)
                         PrinterX.PaintPicture(Image, 0, 0, Single.NaN, Single.NaN, 0, 0, Single.NaN, Single.NaN)
                         PrinterX.Print("")
                         PrinterX.Print("")
@@ -208,6 +209,7 @@ Module General_Module
                     PrinterX.Print(Left(UserID, 15).PadRight(15) & " " & Left(DT.Rows(0)("nama"), 15).PadRight(15))
 
                     PrinterX.EndDoc()
+                    If Image IsNot Nothing Then Image.Dispose()
                 End If
                 DT = Nothing
             End Using
