@@ -679,11 +679,11 @@ Partial Module General_Module
     End Function
 
     ''' <summary>
-    ''' Calls OpenConn first, which replaces the global Cn and Cmd. It must not run while a
-    ''' transaction session is using them. Returns "" when the account does not exist.
+    ''' Calls OpenConn only when Cn is not open, so a caller's open Cn (and a reader on it) is
+    ''' kept and no connection is abandoned. Returns "" when the account does not exist.
     ''' </summary>
     Public Function GetAccountName(ByVal Kode_Perusahaan As String, ByVal AccountNumber As String) As String
-        OpenConn()
+        If Cn Is Nothing OrElse Cn.State = ConnectionState.Closed Then OpenConn()
         Using DsAccount As DataSet = General.Binding("select keterangan from accounts where kode_perusahaan = '" & Replace(Kode_Perusahaan, "'", "''") & "' and kode_account = '" & Replace(AccountNumber, "'", "''") & "'")
             Dim Dt As DataTable = DsAccount.Tables("MyTable")
             If Dt.Rows.Count <> 0 Then
