@@ -339,11 +339,12 @@ Partial Module General_Module
         qre.DisableECI = True
         qre.CharacterSet = "UTF-8"
         Dim qrw As New ZXing.BarcodeWriter()
+        qrw.Options = qre
         qrw.Options.Width = 90
         qrw.Options.Height = 90
         qrw.Format = ZXing.BarcodeFormat.QR_CODE
 
-        Dim Barcode_qr As New Bitmap(qrw.Write(isi))
+        Dim Barcode_qr As Bitmap = qrw.Write(isi)
         Return Barcode_qr
     End Function
     ''' <summary>
@@ -354,11 +355,12 @@ Partial Module General_Module
         qre.DisableECI = True
         qre.CharacterSet = "UTF-8"
         Dim qrw As New ZXing.BarcodeWriter()
+        qrw.Options = qre
         qrw.Options.Width = 65
         qrw.Options.Height = 65
         qrw.Format = ZXing.BarcodeFormat.QR_CODE
 
-        Dim Barcode_qr As New Bitmap(qrw.Write(isi))
+        Dim Barcode_qr As Bitmap = qrw.Write(isi)
         Return Barcode_qr
     End Function
     ''' <summary>
@@ -369,11 +371,12 @@ Partial Module General_Module
         qre.DisableECI = True
         qre.CharacterSet = "UTF-8"
         Dim qrw As New ZXing.BarcodeWriter()
+        qrw.Options = qre
         qrw.Options.Width = 80
         qrw.Options.Height = 80
         qrw.Format = ZXing.BarcodeFormat.QR_CODE
 
-        Dim Barcode_qr As New Bitmap(qrw.Write(isi))
+        Dim Barcode_qr As Bitmap = qrw.Write(isi)
         Return Barcode_qr
     End Function
 #End Region
