@@ -55,7 +55,7 @@ Partial Module General_Module
             End Using
 
             'set printer thermal yang dipakai
-            Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus)
+            Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
 
             SQL = "select c.alamat,c.telepon,c.whatsapp,c.instagram,c.kepala_cabang,a.tanggal,a.no_faktur,d.nama,a.kode_customer,a.kode_teknisi,a.keterangan,d.alamat,d.hp,"
             SQL = SQL & "b.kode_stock_owner,b.kode_jenis,b.kode_merk,b.kode_barang,b.warna_dial,b.jenis_tali,b.warna_tali,b.kondisi,b.permintaan,a.grand_total,a.dp, "
@@ -75,6 +75,9 @@ Partial Module General_Module
                         If DP And .Rows(0)("dp") = 0 Then
                             MessageBox.Show("Faktur ini tidak ada DP!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
+                            'set kembali ke default printer
+                            Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", _defaultPrinter), AppWinStyle.MinimizedFocus)
+
                             'call close connection
                             CloseConn()
 
@@ -83,7 +86,7 @@ Partial Module General_Module
 
                         Dim vpr As New VB6.Printer, pi As Integer
                         Dim Total_Barang As Double
-                        Dim Logo As System.Drawing.Image
+                        Dim Logo As System.Drawing.Image = Nothing
                         Dim pFile1 As String
                         Dim LinePerDetail As Integer
                         Dim LineOutput As Integer
@@ -313,6 +316,11 @@ Partial Module General_Module
 
                             ' Each pass ends the print job here, so one pass gives one receipt.
                             vpr.EndDoc()
+
+                            If Logo IsNot Nothing Then
+                                Logo.Dispose()
+                                Logo = Nothing
+                            End If
 
                             pi += 1
                         Loop
