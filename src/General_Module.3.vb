@@ -30,6 +30,7 @@ Partial Module General_Module
         Cmd.Connection = Cn
         Cmd.CommandType = CommandType.Text
         Cmd.Transaction = Cn.BeginTransaction()
+        Try
 
         ' Clears only this company and user's earlier rows, so the QR update and the report below
         ' see just the cards from this run.
@@ -120,6 +121,14 @@ Partial Module General_Module
         End Using
 
         Cmd.Transaction.Commit() : CloseTrans()
+        Catch
+            Try
+                Cmd.Transaction.Rollback()
+            Catch
+            End Try
+            CloseTrans()
+            Throw
+        End Try
         OpenConn()
 
         Img = Generate_QR_Grs(No_Faktur)
@@ -195,7 +204,7 @@ Partial Module General_Module
 
         ' The Printer object below prints to the Windows default printer, so the thermal printer
         ' is made default first. The default is put back after printing and in the error path.
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus)
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
 
         Try
             OpenConn()
