@@ -140,10 +140,10 @@ Partial Module General_Module
         Dim MyCode As String = KodeLengkap
         xSplit = MyCode.Split("|")
         SQL = "select stock,harga_beli,harga_jual from barang where kode_perusahaan = '" & KodePerusahaan & "' and "
-        SQL = SQL & "kode_stock_owner = '" & xSplit(0).Trim & "' and kode_jenis = '" & xSplit(1).Trim & "' and "
-        SQL = SQL & "kode_merk = '" & xSplit(2).Trim & "' and kode_kategori = '" & xSplit(3).Trim & "' and "
-        SQL = SQL & "kode_barang = '" & xSplit(4).Trim & "' and kode_modal = '" & xSplit(5).Trim & "' and "
-        SQL = SQL & "kode_supplier = '" & xSplit(6).Trim & "'"
+        SQL = SQL & "kode_stock_owner = '" & xSplit(0).Trim.Replace("'", "''") & "' and kode_jenis = '" & xSplit(1).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_merk = '" & xSplit(2).Trim.Replace("'", "''") & "' and kode_kategori = '" & xSplit(3).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_barang = '" & xSplit(4).Trim.Replace("'", "''") & "' and kode_modal = '" & xSplit(5).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_supplier = '" & xSplit(6).Trim.Replace("'", "''") & "'"
         Using dr As SqlDataReader = Open(SQL, False)
             If dr.Read Then
                 Return dr.Item("stock") & "|" & dr.Item("harga_beli") & "|" & dr.Item("harga_jual")
@@ -159,10 +159,10 @@ Partial Module General_Module
         Dim MyCode As String = KodeLengkap
         xSplit = MyCode.Split("|")
         SQL = "select stock,harga_beli,harga_jual from barang where kode_perusahaan = '" & KodePerusahaan & "' and "
-        SQL = SQL & "kode_stock_owner = '" & xSplit(0).Trim & "' and kode_jenis = '" & xSplit(1).Trim & "' and "
-        SQL = SQL & "kode_merk = '" & xSplit(2).Trim & "' and kode_kategori = '" & xSplit(3).Trim & "' and "
-        SQL = SQL & "kode_barang = '" & xSplit(4).Trim & "' and kode_modal = '" & xSplit(5).Trim & "' and "
-        SQL = SQL & "kode_supplier = '" & xSplit(6).Trim & "'"
+        SQL = SQL & "kode_stock_owner = '" & xSplit(0).Trim.Replace("'", "''") & "' and kode_jenis = '" & xSplit(1).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_merk = '" & xSplit(2).Trim.Replace("'", "''") & "' and kode_kategori = '" & xSplit(3).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_barang = '" & xSplit(4).Trim.Replace("'", "''") & "' and kode_modal = '" & xSplit(5).Trim.Replace("'", "''") & "' and "
+        SQL = SQL & "kode_supplier = '" & xSplit(6).Trim.Replace("'", "''") & "'"
         Using dr As SqlDataReader = OpenTrans(SQL, False)
             If dr.Read Then
                 Return dr.Item("stock") & "|" & dr.Item("harga_beli") & "|" & dr.Item("harga_jual")
