@@ -287,11 +287,12 @@ Partial Module General_Module
 
         ' A missing photo or a failed read leaves this empty, and nothing is printed.
         If fotoBase64 = "" Then Exit Sub
+        Dim ms As MemoryStream = Nothing
         Try
             Dim fotoBytes As Byte() = Convert.FromBase64String(fotoBase64)
             ' The stream stays open until the image is disposed, because an image loaded from a
             ' stream needs that stream for its lifetime.
-            Dim ms As New MemoryStream(fotoBytes)
+            ms = New MemoryStream(fotoBytes)
             _imgToPrint = Image.FromStream(ms)
 
             Dim pd As New PrintDocument()
@@ -301,13 +302,17 @@ Partial Module General_Module
             pd.DefaultPageSettings.Margins = New Margins(39, 39, 39, 39)
             AddHandler pd.PrintPage, AddressOf PrintFotoPage
             pd.Print()
-
-            _imgToPrint.Dispose()
-            _imgToPrint = Nothing
-            ms.Close()
-            ms.Dispose()
         Catch ex As Exception
             MessageBox.Show("Gagal mencetak foto: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If _imgToPrint IsNot Nothing Then
+                _imgToPrint.Dispose()
+                _imgToPrint = Nothing
+            End If
+            If ms IsNot Nothing Then
+                ms.Close()
+                ms.Dispose()
+            End If
         End Try
     End Sub
 
