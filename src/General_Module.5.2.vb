@@ -178,6 +178,7 @@ Partial Module General_Module
         logo = Image.FromFile("C:\logo.png")
         ' Draws the logo at the page origin, scaled to 180 by 70 in the page's default units.
         e.Graphics.DrawImage(logo, 0, 0, 180, 70)
+        logo.Dispose()
 
     End Sub
 
