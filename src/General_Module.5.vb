@@ -316,7 +316,7 @@ Module Module_Access
 
   Sub OpenConnAccess()
     Cn_Access = New OleDbConnection
-    Cn_Access.ConnectionString = "Data Source=192.168.100.254;" & _
+    Cn_Access.ConnectionString = "Provider=SQLOLEDB;Data Source=192.168.100.254;" & _
                     "Initial Catalog=STOCK;" & _
                     "User Id=sa;" & _
                     "Password=YOUR_ACCESS_PASSWORD_HERE;;" & _
