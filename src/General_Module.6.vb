@@ -56,7 +56,7 @@ Partial Module General_Module
             ' The Printer object created below prints to the Windows default printer, so the
             ' thermal printer is made the default first. Every later exit path switches back to
             ' sDefaultPrinter.
-            Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal))
+            Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
 
             SQL = "select c.alamat,c.telepon,c.whatsapp,c.instagram,c.kepala_cabang,a.tanggal,a.no_faktur,d.nama,a.kode_customer,a.kode_teknisi,a.keterangan,d.alamat,d.hp,"
             SQL += "b.kode_stock_owner,b.kode_jenis,b.kode_merk,b.kode_barang,b.warna_dial,b.jenis_tali,b.warna_tali,b.kondisi,b.permintaan,a.grand_total,a.dp, "
@@ -87,9 +87,10 @@ Partial Module General_Module
                             Dim Temp2 As Double = 0
                             Dim Temp As Double = 0
 
+                            Dim Gambar As System.Drawing.Image = Nothing
                             Dim Path As String = Application.StartupPath & "\Logo1.png"
                             If System.IO.File.Exists(Path) Then
-                                Dim Gambar As System.Drawing.Image = System.Drawing.Image.FromFile(Path)
+                                Gambar = System.Drawing.Image.FromFile(Path)
                                 myPrinter.PaintPicture(Gambar, 0, 0)
                                 ' PaintPicture draws at the top without moving the text position.
                                 ' These blank lines push the header text below the logo.
@@ -282,6 +283,7 @@ Partial Module General_Module
 
                             ' EndDoc sends the finished page to the printer as one job.
                             myPrinter.EndDoc()
+                            If Gambar IsNot Nothing Then Gambar.Dispose()
                         Next i
                     Else
                         ' Execution then continues to the restore below, so the default printer is
