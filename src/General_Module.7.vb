@@ -15,7 +15,7 @@ Partial Module General_Module
         ' The Power Packs Printer prints to the Windows default printer, so the thermal printer is
         ' made the default for this job. The old default is put back after the job and in the
         ' error path.
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.MinimizedFocus, True)
         Try
             OpenConn()
             SQL = "select c.alamat,c.telepon,c.whatsapp,c.instagram,c.kepala_cabang,a.tanggal,a.no_faktur,d.nama,a.kode_customer,a.kode_teknisi,d.alamat,d.hp,"
@@ -33,6 +33,7 @@ Partial Module General_Module
                     Dim printer As New Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer
                     printer = New Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer
                     Dim filePath As String
+                    Dim img As System.Drawing.Image = Nothing
                     ' When no rows are found, nothing is printed and the user only gets a warning.
                     If .Rows.Count <> 0 Then
                         ' Each detail row of the invoice gets its own slip. EndDoc at the end of
@@ -42,7 +43,7 @@ Partial Module General_Module
                             ' the picture painted at the top-left corner.
                             filePath = Application.StartupPath & "\Logo1.png"
                             If System.IO.File.Exists(filePath) Then
-                                Dim img As System.Drawing.Image = System.Drawing.Image.FromFile(filePath)
+                                If img Is Nothing Then img = System.Drawing.Image.FromFile(filePath)
                                 printer.PaintPicture(img, 0, 0)
                                 printer.Print("")
                                 printer.Print("")
@@ -137,6 +138,7 @@ Partial Module General_Module
                             printer.Print("==========================================")
                             printer.EndDoc()
                         Next
+                        If img IsNot Nothing Then img.Dispose()
                     Else
                         MessageBox.Show("Data yang dicetak tidak ditemukan!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
@@ -177,6 +179,7 @@ Partial Module General_Module
         ' The pre_order column must match the flag. An invoice saved with the other flag finds no
         ' row and gets the "not found" warning.
         SQL = SQL & "no_faktur = '" & Replace(Nomor_Faktur, "'", "''") & "' and pre_order = '" & Replace(Flag_PO, "'", "''") & "'"
+        Try
         Using MyTable As DataSet = BindingTrans(SQL, False)
             If MyTable.Tables("MyTable").Rows.Count <> 0 Then
                 ' Quick services (1) and strap/battery services (2) never print a report. They
@@ -212,9 +215,17 @@ Partial Module General_Module
                 GoTo Lanjut
             End If
         End Using
-' Every branch jumps here, so the connection opened at the start is closed on every path through
-' the Using block.
+        Catch
+            ReportDoc.Close()
+            ReportDoc.Dispose()
+            CloseConn()
+            Throw
+        End Try
+' Every branch jumps here, so the connection opened at the start is closed on every normal path
+' through the Using block; an exception closes it in the Catch above.
 Lanjut:
+        ReportDoc.Close()
+        ReportDoc.Dispose()
         CloseConn()
     End Sub
 
