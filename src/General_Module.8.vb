@@ -49,6 +49,9 @@ Partial Module General_Module
                         myReport.PrintToPrinter(3, True, 0, 0)
                     Catch ex As Exception
                         MessageBox.Show("Gagal mencetak: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Finally
+                        myReport.Close()
+                        myReport.Dispose()
                     End Try
                 End If
             Else
@@ -98,6 +101,8 @@ Partial Module General_Module
                 Judul_TT = Judul_TT & " BATERAI)"
             ElseIf adaMesin Then
                 Judul_TT = Judul_TT & " MESIN)"
+            Else
+                Judul_TT = Judul_TT & ")"
             End If
         End Using
 
@@ -127,6 +132,9 @@ Partial Module General_Module
                         myReport.PrintToPrinter(3, True, 0, 0)
                     Catch ex As Exception
                         MessageBox.Show("Gagal mencetak: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Finally
+                        myReport.Close()
+                        myReport.Dispose()
                     End Try
                 End If
             Else
@@ -180,6 +188,9 @@ Partial Module General_Module
                         myReport.PrintToPrinter(1, True, 0, 0)
                     Catch ex As Exception
                         MessageBox.Show("Gagal mencetak: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Finally
+                        myReport.Close()
+                        myReport.Dispose()
                     End Try
                 End If
             Else
@@ -309,7 +320,7 @@ Partial Module General_Module
             If dsData.Tables("MyTable").Rows.Count <> 0 Then
                 If dsData.Tables("MyTable").Rows(0).Item("jenis_service") = "1" Then
                     MessageBox.Show("Jenis service ini service cepat!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                ElseIf IsDBNull(dsData.Tables("MyTable").Rows(0).Item("nota_hilang")) = True Or dsData.Tables("MyTable").Rows(0).Item("nota_hilang") <= 0 Then
+                ElseIf IsDBNull(dsData.Tables("MyTable").Rows(0).Item("nota_hilang")) = True OrElse Val(dsData.Tables("MyTable").Rows(0).Item("nota_hilang").ToString()) <= 0 Then
                     MessageBox.Show("Service ini tidak ada nota hilang atau diwakilkan!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     Dim myReport As New Service_Jam_Surat_Pernyataan
