@@ -23,6 +23,7 @@ Partial Module General_Module
 
         OpenConnTrans()
         Cmd.Transaction = Cn.BeginTransaction
+        Try
         SQL = "Delete From Cetak_QR_Baterai Where Kode_Perusahaan = '" & KodePerusahaan & "' and userid = '" & UserID & "'"
         ExecuteTrans(SQL, False, -1, "")
 
@@ -94,6 +95,14 @@ Partial Module General_Module
 
         Cmd.Transaction.Commit()
         CloseTrans()
+        Catch
+            Try
+                Cmd.Transaction.Rollback()
+            Catch
+            End Try
+            CloseTrans()
+            Throw
+        End Try
 
         OpenConn()
         datQRCode = Generate_QR_Grs(No_Faktur)
