@@ -138,6 +138,7 @@ Partial Module General_Module
         Gambar = System.Drawing.Image.FromFile("C:\logo.png")
         ' Drawn at the page's top-left corner in the default print units of 1/100 inch.
         e.Graphics.DrawImage(Gambar, 0, 0, 180, 70)
+        Gambar.Dispose()
     End Sub
 
 End Module
