@@ -15,6 +15,13 @@ Public Class Interfacing_Stock_Accounting
     End Function
 
     ''' <summary>
+    ''' Returns the code part of a "code | description" item text, trimmed.
+    ''' </summary>
+    Private Function KodeAccount(ByVal Value As String) As String
+        Return Value.Split("|"c)(0).Trim
+    End Function
+
+    ''' <summary>
     ''' Fills all account lists, preselects the saved code in each, then refreshes the shared
     ''' settings.
     ''' </summary>
@@ -208,24 +215,23 @@ Public Class Interfacing_Stock_Accounting
         End Using
 
         If Ada Then
-            ' Left 6 keeps only the code part of the item text, e.g. "110101 | Kas" gives
-            ' "110101". This relies on six-character codes. A five-character code keeps the
-            ' trailing space ("11010 "), and a longer code is cut short. Unlike the load loops, no
-            ' split or trim is applied. An unselected box saves an empty string.
-            SQL = "Update Interfacing set persediaan = '" & SqlText(Microsoft.VisualBasic.Left(CmbPersediaan.Text, 6)) & "',"
-            SQL = SQL & "PPN_Masukan = '" & SqlText(Microsoft.VisualBasic.Left(CmbPPNMasuk.Text, 6)) & "',"
-            SQL = SQL & "retur_pembelian = '" & SqlText(Microsoft.VisualBasic.Left(CmbRBeli.Text, 6)) & "',"
-            SQL = SQL & "diskon_pembelian = '" & SqlText(Microsoft.VisualBasic.Left(CmbDiscBeli.Text, 6)) & "',"
-            SQL = SQL & "charge_edc = '" & SqlText(Microsoft.VisualBasic.Left(CmbChargeEDC.Text, 6)) & "',"
-            SQL = SQL & "pendapatan_lain = '" & SqlText(Microsoft.VisualBasic.Left(CmbPendLL.Text, 6)) & "',"
-            SQL = SQL & "penjualan = '" & SqlText(Microsoft.VisualBasic.Left(CmbPenjualan.Text, 6)) & "',"
-            SQL = SQL & "penjualan_do = '" & SqlText(Microsoft.VisualBasic.Left(CmbPenjDO.Text, 6)) & "',"
-            SQL = SQL & "retur_penjualan = '" & SqlText(Microsoft.VisualBasic.Left(CmbRJual.Text, 6)) & "',"
-            SQL = SQL & "diskon_penjualan = '" & SqlText(Microsoft.VisualBasic.Left(CmbDiscJual.Text, 6)) & "',"
-            SQL = SQL & "customer_umum = '" & SqlText(Microsoft.VisualBasic.Left(CmbCustUmum.Text, 6)) & "',"
-            SQL = SQL & "HPP = '" & SqlText(Microsoft.VisualBasic.Left(CmbHPP.Text, 6)) & "', "
-            SQL = SQL & "Pendapatan_Jasa_Service = '" & SqlText(Microsoft.VisualBasic.Left(CmbJasa.Text, 6)) & "', "
-            SQL = SQL & "Pendapatan_Barang_Service = '" & SqlText(Microsoft.VisualBasic.Left(CmbBarang.Text, 6)) & "' "
+            ' KodeAccount keeps only the code part of the item text, e.g. "110101 | Kas" gives
+            ' "110101". Like the load loops, it splits on the bar and trims, so any code length
+            ' works. An unselected box saves an empty string.
+            SQL = "Update Interfacing set persediaan = '" & SqlText(KodeAccount(CmbPersediaan.Text)) & "',"
+            SQL = SQL & "PPN_Masukan = '" & SqlText(KodeAccount(CmbPPNMasuk.Text)) & "',"
+            SQL = SQL & "retur_pembelian = '" & SqlText(KodeAccount(CmbRBeli.Text)) & "',"
+            SQL = SQL & "diskon_pembelian = '" & SqlText(KodeAccount(CmbDiscBeli.Text)) & "',"
+            SQL = SQL & "charge_edc = '" & SqlText(KodeAccount(CmbChargeEDC.Text)) & "',"
+            SQL = SQL & "pendapatan_lain = '" & SqlText(KodeAccount(CmbPendLL.Text)) & "',"
+            SQL = SQL & "penjualan = '" & SqlText(KodeAccount(CmbPenjualan.Text)) & "',"
+            SQL = SQL & "penjualan_do = '" & SqlText(KodeAccount(CmbPenjDO.Text)) & "',"
+            SQL = SQL & "retur_penjualan = '" & SqlText(KodeAccount(CmbRJual.Text)) & "',"
+            SQL = SQL & "diskon_penjualan = '" & SqlText(KodeAccount(CmbDiscJual.Text)) & "',"
+            SQL = SQL & "customer_umum = '" & SqlText(KodeAccount(CmbCustUmum.Text)) & "',"
+            SQL = SQL & "HPP = '" & SqlText(KodeAccount(CmbHPP.Text)) & "', "
+            SQL = SQL & "Pendapatan_Jasa_Service = '" & SqlText(KodeAccount(CmbJasa.Text)) & "', "
+            SQL = SQL & "Pendapatan_Barang_Service = '" & SqlText(KodeAccount(CmbBarang.Text)) & "' "
             SQL = SQL & "Where kode_perusahaan = '" & SqlText(KodePerusahaan) & "'"
         Else
 
@@ -234,14 +240,14 @@ Public Class Interfacing_Stock_Accounting
             SQL = "Insert Into Interfacing (kode_perusahaan,persediaan,ppn_masukan,retur_pembelian,diskon_pembelian,charge_edc,"
             SQL = SQL & "pendapatan_lain,penjualan,penjualan_do,retur_penjualan,diskon_penjualan,customer_umum,hpp,"
             SQL = SQL & "pendapatan_jasa_service,pendapatan_barang_service)"
-            SQL = SQL & "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbPersediaan.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbPPNMasuk.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbRBeli.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbDiscBeli.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbChargeEDC.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbPendLL.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbPenjualan.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbPenjDO.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbRJual.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbDiscJual.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbCustUmum.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbHPP.Text, 6)) & "','" & SqlText(Microsoft.VisualBasic.Left(CmbJasa.Text, 6)) & "','"
-            SQL = SQL & SqlText(Microsoft.VisualBasic.Left(CmbBarang.Text, 6)) & "')"
+            SQL = SQL & "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(KodeAccount(CmbPersediaan.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbPPNMasuk.Text)) & "','" & SqlText(KodeAccount(CmbRBeli.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbDiscBeli.Text)) & "','" & SqlText(KodeAccount(CmbChargeEDC.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbPendLL.Text)) & "','" & SqlText(KodeAccount(CmbPenjualan.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbPenjDO.Text)) & "','" & SqlText(KodeAccount(CmbRJual.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbDiscJual.Text)) & "','" & SqlText(KodeAccount(CmbCustUmum.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbHPP.Text)) & "','" & SqlText(KodeAccount(CmbJasa.Text)) & "','"
+            SQL = SQL & SqlText(KodeAccount(CmbBarang.Text)) & "')"
 
         End If
 
