@@ -559,7 +559,7 @@ Public Class Jurnal_New
             SQL = "Insert Into Jurnal (kode_perusahaan,kode_voucher,tanggal,keterangan,userid,ref_no,kode_proyek)"
             SQL += "Values('" & KodePerusahaan & "','" & KodeVoucher.ToUpper & "','"
             SQL += Format(Tgl.Value, "yyyy-MM-dd ") & Format(Now(), "HH:mm") & "','"
-            SQL += Replace(TxtKet.Text.ToUpper, "'", "''") & "','" & UserID & "','" & RefNo & "','" & CmbProyek.Text & "')"
+            SQL += Replace(TxtKet.Text.ToUpper, "'", "''") & "','" & UserID & "','" & RefNo & "','" & Replace(CmbProyek.Text, "'", "''") & "')"
             ExecuteTrans(SQL, False, -1, "")
 
             jml = 1 ' halaman
@@ -594,7 +594,7 @@ Public Class Jurnal_New
                         SQL = "Insert Into Detail_Jurnal (kode_perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                         SQL += "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & Replace(LJurnal.Items(I).Text, ".", "") & "','"
                         SQL += Replace(LJurnal.Items(I).SubItems(2).Text.ToUpper, "'", "''") & "','" & ChangeCommaToDot(ChangeDotToNothing1(LJurnal.Items(I).SubItems(4).Text)) & "',"
-                        SQL += "0,1)"
+                        SQL += "0," & jml & ")"
                         ExecuteTrans(SQL, False, -1, "")
 
                         Lev += 1
@@ -617,12 +617,12 @@ Public Class Jurnal_New
                             SQL = "Insert Into Detail_Jurnal (kode_perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                             SQL += "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & Replace(LJurnal.Items(I).Text, ".", "") & "','"
                             SQL += Replace(LJurnal.Items(I).SubItems(2).Text.ToUpper, "'", "''") & "','" & ChangeCommaToDot(ChangeDotToNothing1(LJurnal.Items(I).SubItems(4).Text)) & "',"
-                            SQL += "0,1)"
+                            SQL += "0," & jml & ")"
                             ExecuteTrans(SQL, False, -1, "")
                         Else
                             SQL = "Insert Into Detail_Jurnal (kode_perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                             SQL += "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & Replace(LJurnal.Items(I).Text, ".", "") & "','"
-                            SQL += Replace(LJurnal.Items(I).SubItems(2).Text.ToUpper, "'", "''") & "',0,'" & ChangeCommaToDot(ChangeDotToNothing1(LJurnal.Items(I).SubItems(4).Text)) & "',1)"
+                            SQL += Replace(LJurnal.Items(I).SubItems(2).Text.ToUpper, "'", "''") & "',0,'" & ChangeCommaToDot(ChangeDotToNothing1(LJurnal.Items(I).SubItems(4).Text)) & "'," & jml & ")"
                             ExecuteTrans(SQL, False, -1, "")
                         End If
 
@@ -650,6 +650,7 @@ Public Class Jurnal_New
             CloseTrans()
             WriteLog("[!!!] " + sender.ToString + " " + ex.Message)
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Kosong()
         CmbJT.Focus()
@@ -666,7 +667,7 @@ Public Class Jurnal_New
                 Kec.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                 'diterima dari
-                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & Microsoft.VisualBasic.Left(CmbKodeAcc.Text, 6) & "')"
+                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & CmbKodeAcc.Text.Split("|")(0).Trim & "')"
                 Kec.RecordSelectionFormula = "{Detail_Jurnal.Kode_Perusahaan} = '" & KodePerusahaan & "' AND {Detail_Jurnal.Kode_Voucher} = '" & KV & "' " & DrKet
                 Kec.SummaryInfo.ReportTitle = SayRupiah(ChangeDotToNothing(TxtKredit.Text))
                 .CrystalReportViewer1.ReportSource = Kec
@@ -682,7 +683,7 @@ Public Class Jurnal_New
                 Kec.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                 'diterima dari
-                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & Microsoft.VisualBasic.Left(CmbKodeAcc.Text, 6) & "')"
+                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & CmbKodeAcc.Text.Split("|")(0).Trim & "')"
                 Kec.RecordSelectionFormula = "{Detail_Jurnal.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Detail_Jurnal.Kode_Voucher} = '" & KV & "' " & DrKet
                 Kec.SummaryInfo.ReportTitle = SayRupiah(ChangeDotToNothing(TxtDebit.Text))
                 .CrystalReportViewer1.ReportSource = Kec
@@ -698,7 +699,7 @@ Public Class Jurnal_New
                 Kec.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                 'diterima dari
-                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & Microsoft.VisualBasic.Left(CmbKodeAcc.Text, 6) & "')"
+                Dim DrKet As String = "And not({Detail_Jurnal.Kode_Account} = '" & CmbKodeAcc.Text.Split("|")(0).Trim & "')"
                 Kec.RecordSelectionFormula = "{Detail_Jurnal.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Detail_Jurnal.Kode_Voucher} = '" & KV & "' " & DrKet
                 Kec.SummaryInfo.ReportTitle = SayRupiah(ChangeDotToNothing(TxtDebit.Text))
                 .CrystalReportViewer1.ReportSource = Kec
@@ -781,7 +782,7 @@ Public Class Jurnal_New
                     TxtKet.Text = .Rows(0)("headket")
                     LJurnal.Items.Clear()
                     For I As Integer = 0 To .Rows.Count - 1
-                        If .Rows(I)("ka") = Microsoft.VisualBasic.Left(CmbKodeAcc.Text, 6) Then
+                        If .Rows(I)("ka") = CmbKodeAcc.Text.Split("|")(0).Trim Then
                             'Line head
                             Continue For
                         End If
