@@ -411,7 +411,7 @@ Public Class L_Daftar_Hutang
                                             End If
                                         End Using
 
-                                        If Sisa <> 0 Then
+                                        If Sisa <> 0 AndAlso (ii = 0 OrElse CStr(Rs2.Tables("MyTable").Rows(ii).Item("no_faktur")) <> CStr(Rs2.Tables("MyTable").Rows(ii - 1).Item("no_faktur"))) Then
                                             SQL = "Insert Into Daftar_hutang (kode_perusahaan,kode_supplier,nama,no_faktur,tanggal,"
                                             SQL = SQL & "Nilai_Real,sisa,Tgl_JT,umur,Userid,keterangan,bayar,no_pelunasan,tgl_bayar,no_retur_beli,nilai_retur)"
                                             SQL = SQL & "Values('" & SqlStr(KodePerusahaan) & "','" & SqlStr(.Rows(i).Item("kode_supplier")) & "','"
@@ -419,10 +419,9 @@ Public Class L_Daftar_Hutang
                                             SQL = SQL & Format(Rs2.Tables("MyTable").Rows(ii).Item("tanggal"), "yyyy-MM-dd HH:mm:ss") & "','"
                                             SQL = SQL & + Jum & "','" & Sisa & "','" & Format(Rs2.Tables("MyTable").Rows(ii).Item("tgl_jt"), "yyyy-MM-dd") & "','"
                                             SQL = SQL & Umur & "','" & SqlStr(UserID) & "','" & SqlStr(Rs2.Tables("MyTable").Rows(ii).Item("no_invoice_supplier")) & "','"
-                                            ' The bayar stored here is the single payment line
-                                            ' from the join row, not the summed Jum2 used for
-                                            ' Sisa.
-                                            SQL = SQL & General_Class.CekZERO(Rs2.Tables("MyTable").Rows(ii).Item("bayar")) & "','"
+                                            ' One row per invoice, so bayar is the summed Jum2
+                                            ' used for Sisa, as in the dated branch.
+                                            SQL = SQL & Jum2 & "','"
                                             SQL = SQL & SqlStr(General_Class.CekNULL(Rs2.Tables("MyTable").Rows(ii).Item("no_pelunasan"))) & "',"
                                             ' Invoices with no matching settlement header get NULL
                                             ' in tgl_bayar.
