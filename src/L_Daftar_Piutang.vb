@@ -214,10 +214,10 @@ Public Class L_Daftar_Piutang
                                         ' For example, a total of 1,000,000 with 400,000 paid by
                                         ' the chosen date gives Sisa 600,000.
                                         Dim Sisa As Double = xTot - BYR
-                                        ' Age is counted from the invoice date to today, not to
-                                        ' the chosen date, even in as-of mode. An invoice of 1 Mar
-                                        ' read on 31 Mar is 30 days old.
-                                        Dim Umur As Long = DateDiff(DateInterval.Day, Table2.Tables("MyTable").Rows(b).Item("tanggal"), Now.Date)
+                                        ' Age is counted from the invoice date to the chosen
+                                        ' date in as-of mode. An invoice of 1 Mar read as of 31
+                                        ' Mar is 30 days old.
+                                        Dim Umur As Long = DateDiff(DateInterval.Day, Table2.Tables("MyTable").Rows(b).Item("tanggal"), Tgl1.Value.Date)
                                         ' Fully settled invoices are left out. An overpaid invoice
                                         ' has a negative Sisa and is still inserted.
                                         If Sisa = 0 Then
@@ -369,6 +369,9 @@ Public Class L_Daftar_Piutang
                             Using Table2
                                 If Table2.Tables("MyTable").Rows.Count <> 0 Then
                                     For b As Integer = 0 To Table2.Tables("MyTable").Rows.Count - 1
+                                        ' Rows are ordered by no_faktur, so only the first joined
+                                        ' row of each invoice is inserted.
+                                        If b > 0 AndAlso CStr(Table2.Tables("MyTable").Rows(b).Item("no_faktur")) = CStr(Table2.Tables("MyTable").Rows(b - 1).Item("no_faktur")) Then Continue For
                                         Dim xTot As Double = Table2.Tables("MyTable").Rows(b).Item("total")
                                         Dim BYR As Double = 0
                                         ' The sum with isnull always returns one row, and 0 means
@@ -401,12 +404,11 @@ Public Class L_Daftar_Piutang
                                             SQL = SQL & "','" & Umur
                                             SQL = SQL & "','" & UserID
                                             SQL = SQL & "','" & SqlText(Table2.Tables("MyTable").Rows(b).Item("keterangan"))
-                                            ' bayar is the single joined detail's amount, while
-                                            ' Sisa uses the summed total. For an invoice of
-                                            ' 1,000,000 paid as 300,000 and 200,000, this gives
-                                            ' two rows. Both have Sisa 500,000; their bayar is
-                                            ' 300,000 and 200,000.
-                                            SQL = SQL & "','" & General_Class.CekZERO(Table2.Tables("MyTable").Rows(b).Item("bayar"))
+                                            ' bayar is the summed total, as Sisa is. For an
+                                            ' invoice of 1,000,000 paid as 300,000 and 200,000,
+                                            ' this gives one row with Sisa 500,000 and bayar
+                                            ' 500,000.
+                                            SQL = SQL & "','" & BYR
                                             SQL = SQL & "','" & SqlText(General_Class.CekNULL(Table2.Tables("MyTable").Rows(b).Item("no_pelunasan")))
                                             SQL = SQL & "',"
                                             If IsDBNull(Table2.Tables("MyTable").Rows(b).Item("tgl_bayar")) Then
