@@ -164,8 +164,9 @@ Partial Public Class L_Penjualan
     End Sub
 
     Private Sub TxtKdCust_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKdCust.Leave
-        ' The default "GABUNGAN" is not skipped here. It is looked up like any typed code.
+        ' The default "GABUNGAN" is skipped here, so the all-customers choice is kept.
         If TxtKdCust.Text.Trim.Length = 0 Then Exit Sub
+        If TxtKdCust.Text.Trim.ToUpper = "GABUNGAN" Then Exit Sub
         ' The lookup is skipped while the customer list has focus, so choosing from the list does
         ' not trigger a not-found message.
         If LCustomer.Focused = True Then Exit Sub
