@@ -171,9 +171,9 @@ Partial Public Class L_Penjualan
             Dim LI As New ListViewItem
             LBarang.Items.Clear()
             Ext = ""
-            If CmbJnsBrg.SelectedIndex > 0 Then SQL &= "and Kode_Jenis = '" & CmbJnsBrg.Text & "' "
-            If CmbMerkBrg.SelectedIndex > 0 Then SQL &= "and Kode_Merk = '" & CmbMerkBrg.Text & "' "
-            If CmbKatBrg.SelectedIndex > 0 Then SQL &= "and Kode_Kategori = '" & CmbKatBrg.Text & "' "
+            If CmbJnsBrg.SelectedIndex > 0 Then Ext &= "and Kode_Jenis = '" & CmbJnsBrg.Text.Split("|"c)(0).Trim.Replace("'", "''") & "' "
+            If CmbMerkBrg.SelectedIndex > 0 Then Ext &= "and Kode_Merk = '" & CmbMerkBrg.Text.Replace("'", "''") & "' "
+            If CmbKatBrg.SelectedIndex > 0 Then Ext &= "and Kode_Kategori = '" & CmbKatBrg.Text.Replace("'", "''") & "' "
 
             SQL = "select kode_barang,kode_modal,kode_supplier from barang "
             SQL &= "where kode_perusahaan = '" & KodePerusahaan & "' and kode_barang like '" & TxtKdBarang.Text.Replace("'", "''") & "%' "
