@@ -51,6 +51,7 @@ Partial Public Class L_Penjualan
                 Brg += "'" + SqlText(LBarang1.Items(i).Text) + "'"
                 If Not i = LBarang1.Items.Count - 1 Then Brg += ","
             Next
+            If LBarang1.Items.Count = 0 Then Brg = "NULL"
             SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" + Brg + ")"
         End If
 
@@ -79,8 +80,8 @@ Partial Public Class L_Penjualan
                         SQL = "Insert Into Laporan_Penjualan_Per_Sales1(Kode_Perusahaan,UserID,Kode_Sales,Kode_Jenis," + _
                                     "Jumlah,Total_Jual,Total_Modal)"
                         SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(xSales) & "','" & SqlText(.Rows(i).Item("kode_jenis").ToString()) & "','"
-                        SQL += .Rows(i).Item("jumlah") & "','" & .Rows(i).Item("total") & "','"
-                        SQL += .Rows(i).Item("totalmodal") & "')"
+                        SQL += Convert.ToString(.Rows(i).Item("jumlah"), Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(.Rows(i).Item("total"), Globalization.CultureInfo.InvariantCulture) & "','"
+                        SQL += Convert.ToString(.Rows(i).Item("totalmodal"), Globalization.CultureInfo.InvariantCulture) & "')"
                         Execute(SQL, False)
                     Next
                 End If
