@@ -38,7 +38,7 @@ Public Class L_Retur_Penjualan
         Using Rs As SqlDataReader = Open("select * from Customers where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' order by nama", False)
             While Rs.Read
                 ' Items are "nama | kode_customer"; BtnCetak_Click splits on "|" and reads the
-                ' second part as the customer code, so both sides must keep this format.
+                ' last part as the customer code, so both sides must keep this format.
                 CmbCustomer.Items.Add(Rs.Item("nama") & " | " & Rs.Item("kode_customer"))
             End While
         End Using
@@ -103,7 +103,7 @@ Public Class L_Retur_Penjualan
             If Not Grant_Oto("CETAK LAPORAN RETUR PENJUALAN DETAIL KHUSUS ADMIN", True) Then Exit Sub
         End If
 
-        ' Splitting always runs, but xSplit(1) is read only when a real customer is chosen;
+        ' Splitting always runs, but the last part is read only when a real customer is chosen;
         ' "GABUNGAN" contains no "|".
         Dim Y As String : Y = CmbCustomer.Text : xSplit = Y.Split("|"c)
         OpenConn()
@@ -129,8 +129,8 @@ Public Class L_Retur_Penjualan
         End If
 
         If CmbCustomer.SelectedIndex > 0 Then
-            SQL += "AND dbo.Retur_Penjualan.Kode_Customer = '" & Replace(xSplit(1).Trim, "'", "''") & "' "
-            CRSF += "AND {Retur_Penjualan.Kode_Customer} = '" & xSplit(1).Trim & "' "
+            SQL += "AND dbo.Retur_Penjualan.Kode_Customer = '" & Replace(xSplit(UBound(xSplit)).Trim, "'", "''") & "' "
+            CRSF += "AND {Retur_Penjualan.Kode_Customer} = '" & xSplit(UBound(xSplit)).Trim & "' "
         End If
 
         Using DS As DataSet = Binding(SQL, False)
@@ -187,13 +187,20 @@ Public Class L_Retur_Penjualan
         CmbCustomer.Items.Clear()
         CmbCustomer.Items.Add("GABUNGAN")
 
+        Dim KatFilter As String = ""
+        If CmbKat.SelectedIndex > 0 Then KatFilter = " and kode_kategori = '" & Replace(CmbKat.Text, "'", "''") & "'"
+
+        ' During Load the connection is already open; a later change of category opens its own.
+        Dim Buka As Boolean = Cn Is Nothing OrElse Cn.State <> ConnectionState.Open
+        If Buka Then OpenConn()
         Using Rs As SqlDataReader = Open("select * from Customers " & _
-                  "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and kode_kategori = '" & Replace(CmbKat.Text, "'", "''") & "' order by nama", False)
+                  "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "'" & KatFilter & " order by nama", False)
 
             While Rs.Read
                 CmbCustomer.Items.Add(Rs.Item("nama") & " | " & Rs.Item("kode_customer"))
             End While
         End Using
+        If Buka Then CloseConn()
 
     End Sub
 
