@@ -262,7 +262,7 @@ Public Class L_Service_Jam
             ' it counts by invoice date. For example, Grand_Total 500 with DP 200 leaves 300 and
             ' goes by Tgl_Ambil, while DP 500 goes by Tanggal.
             Case 3
-                SQL = SQL + "AND "
+                SQL = SQL + "AND ("
                 SQL = SQL + "(b." & LTanggal.Item(CmbJenis.SelectedIndex) & _
                 " Between '" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & _
                     "' and '"
@@ -270,7 +270,7 @@ Public Class L_Service_Jam
                 SQL = SQL + "AND a.Grand_Total - a.DP <> 0) "
                 SQL = SQL + "OR "
                 SQL = SQL + "(a.Tanggal Between '" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd 23:59:59") & "' AND "
-                SQL = SQL + "a.DP = a.Grand_Total) "
+                SQL = SQL + "a.DP = a.Grand_Total)) "
 
                 CRSF = CRSF + "AND "
                 CRSF = CRSF + "("
@@ -371,7 +371,7 @@ Public Class L_Service_Jam
                             "' and '"
                 SQL = SQL + Format(Tgl2.Value, "yyyy-MM-dd 23:59:59") & "' "
 
-                CRSF = CRSF + "AND ISNULL({Service_Jam_Barang.Batal}) "
+                CRSF = CRSF + "AND ISNULL({Service_Jam.Batal}) "
                 CRSF = CRSF + "AND {Service_Jam_Barang." & LTanggal.Item(CmbJenis.SelectedIndex) & _
                         "} >= #" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & "# and "
                 CRSF = CRSF + "{Service_Jam_Barang." & LTanggal.Item(CmbJenis.SelectedIndex) & _
@@ -394,7 +394,7 @@ Public Class L_Service_Jam
                 SQL = SQL + Format(Tgl2.Value, "yyyy-MM-dd 23:59:59") & "' "
                 SQL = SQL + "AND b.diskon_nominal > 0 "
 
-                CRSF = CRSF + "AND ISNULL({Service_Jam_Barang.Batal}) "
+                CRSF = CRSF + "AND ISNULL({Service_Jam.Batal}) "
                 CRSF = CRSF + "AND {Service_Jam_Barang." & LTanggal.Item(CmbJenis.SelectedIndex) & _
                         "} >= #" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & "# and "
                 CRSF = CRSF + "{Service_Jam_Barang." & LTanggal.Item(CmbJenis.SelectedIndex) & _
