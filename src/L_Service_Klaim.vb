@@ -119,6 +119,8 @@ Public Class L_Service_Klaim
 
     Private Sub TxtKdCust_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtKdCust.Leave
         If TxtKdCust.Text.Trim.Length = 0 Then Exit Sub
+        ' GABUNGAN means all customers, so there is no single customer to look up.
+        If TxtKdCust.Text.Trim.ToUpper = "GABUNGAN" Then Exit Sub
         ' Skips validation when focus left for the lookup list, so a partly typed code is not
         ' rejected while a row is being picked.
         If LCustomer.Focused = True Then Exit Sub
@@ -298,6 +300,7 @@ Public Class L_Service_Klaim
         If CmbJenis.SelectedIndex = 1 Then
             If UserLevel = "3" Then
                 MessageBox.Show("Anda tidak dapat mencetak laporan ini!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                CloseConn()
                 Exit Sub
             End If
         End If
