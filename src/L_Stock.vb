@@ -173,9 +173,9 @@ Partial Public Class L_Stock
 
         SQLKDBRG = ""
 
-        If CmbJBarang.SelectedIndex > 0 Then SQL = SQL & "and Kode_Jenis = '" & CmbJBarang.Text & "' "
-        If CmbMerk.SelectedIndex > 0 Then SQL = SQL & "and Kode_Merk = '" & CmbMerk.Text & "' "
-        If CmbKatBrg.SelectedIndex > 0 Then SQL = SQL & "and Kode_Kategori = '" & CmbKatBrg.Text & "' "
+        If CmbJBarang.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Jenis = '" & CmbJBarang.Text.Split(New String() {" | "}, StringSplitOptions.None)(0).Replace("'", "''") & "' "
+        If CmbMerk.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Merk = '" & CmbMerk.Text.Replace("'", "''") & "' "
+        If CmbKatBrg.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Kategori = '" & CmbKatBrg.Text.Replace("'", "''") & "' "
 
         SQL = "select kode_barang,kode_supplier,kode_modal from barang where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & CmbSO.Text.Replace("'", "''") & "' and "
         SQL = SQL & "kode_barang = '" & TxtKdBarang.Text.Replace("'", "''") & "' and aktif = 'Y' " & SQLKDBRG
@@ -219,9 +219,9 @@ Partial Public Class L_Stock
         LV.SubItems.Add("Gabungan")
 
         SQLKDBRG = ""
-        If CmbJBarang.SelectedIndex > 0 Then SQL = SQL & "and Kode_Jenis = '" & CmbJBarang.Text & "' "
-        If CmbMerk.SelectedIndex > 0 Then SQL = SQL & "and Kode_Merk = '" & CmbMerk.Text & "' "
-        If CmbKatBrg.SelectedIndex > 0 Then SQL = SQL & "and Kode_Kategori = '" & CmbKatBrg.Text & "' "
+        If CmbJBarang.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Jenis = '" & CmbJBarang.Text.Split(New String() {" | "}, StringSplitOptions.None)(0).Replace("'", "''") & "' "
+        If CmbMerk.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Merk = '" & CmbMerk.Text.Replace("'", "''") & "' "
+        If CmbKatBrg.SelectedIndex > 0 Then SQLKDBRG = SQLKDBRG & "and Kode_Kategori = '" & CmbKatBrg.Text.Replace("'", "''") & "' "
 
         SQL = "select kode_barang,kode_supplier,kode_modal "
         SQL = SQL & "from barang where kode_perusahaan = '" & KodePerusahaan & "' "
