@@ -104,7 +104,7 @@ Public Class Login_System
             End If
         End Using
 
-        Using DA As SqlDataReader = Open("Select * from interfacing where kode_perusahaan = '" & KodePerusahaan & "'", False)
+        Using DA As SqlDataReader = Open("Select * from interfacing where kode_perusahaan = '" & xSplit(0).Trim & "'", False)
             If DA.Read Then
                 KPersediaan = General_Class.CekNULL(DA.Item("Persediaan"))
                 KPPNMasukan = General_Class.CekNULL(DA.Item("ppn_masukan"))
