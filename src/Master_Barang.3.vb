@@ -106,10 +106,10 @@ Partial Public Class Master_Barang
         Call OpenConn()
         SQL = "Select nama,satuan,harga_jual,aktif,tgl_input,tgl_update,garansi,garansi_baterai,Harga_Beli_Awal,PPn,disc1,disc2,disc3,disc4,bonus,"
         SQL += "rp_disc1,rp_disc2,rp_disc3,rp_disc4,modal_non_value "
-        SQL += "From barang Where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & Stock_Owner & "' and "
-        SQL += "kode_jenis = '" & Jenis & "' and kode_merk = '" & Merk & "' and kode_kategori = '" & Kategori & _
-            "' and kode_barang = '" & Kode_Barang & "' and kode_modal = '" & Kode_Modal & _
-            "' and kode_supplier = '" & Kode_Supplier & "'"
+        SQL += "From barang Where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(Stock_Owner) & "' and "
+        SQL += "kode_jenis = '" & SqlText(Jenis) & "' and kode_merk = '" & SqlText(Merk) & "' and kode_kategori = '" & SqlText(Kategori) & _
+            "' and kode_barang = '" & SqlText(Kode_Barang) & "' and kode_modal = '" & SqlText(Kode_Modal) & _
+            "' and kode_supplier = '" & SqlText(Kode_Supplier) & "'"
         Using RS2 As SqlDataReader = Open(SQL, False)
             If RS2.Read Then
                 TxtHBeli1.Text = ChangeDotToNothing(RS2.Item("Harga_Beli_Awal"))
@@ -242,10 +242,10 @@ Partial Public Class Master_Barang
         Mode = "" : Oto = ""
         xSplit = CmbSupplier.Text.Split("|"c)
         SQL = "Select kode_barang,otorisasi "
-        SQL += "From barang Where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & CmbSO.Text & "' and "
-        SQL += "kode_jenis = '" & CmbJenis.Text & "' and kode_merk = '" & CmbMerk.Text & "' and kode_kategori = '" & CmbKat.Text & _
-            "' and kode_barang = '" & TxtKdBrg.Text & "' and kode_modal = '" & TxtKdModal.Text & _
-            "' and kode_supplier = '" & xSplit(0).Trim & "'"
+        SQL += "From barang Where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(CmbSO.Text) & "' and "
+        SQL += "kode_jenis = '" & SqlText(CmbJenis.Text) & "' and kode_merk = '" & SqlText(CmbMerk.Text) & "' and kode_kategori = '" & SqlText(CmbKat.Text) & _
+            "' and kode_barang = '" & SqlText(TxtKdBrg.Text) & "' and kode_modal = '" & SqlText(TxtKdModal.Text) & _
+            "' and kode_supplier = '" & SqlText(xSplit(0).Trim) & "'"
         Using RS As SqlDataReader = Open(SQL, False)
             If RS.Read Then
                 Mode = "U" : Oto = RS.Item("otorisasi")
@@ -274,33 +274,33 @@ Partial Public Class Master_Barang
             SQL = "Insert Into barang(Kode_Perusahaan,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_barang,Harga_Beli_Awal,ppn,disc1,Rp_Disc1,disc2,Rp_disc2,"
             SQL += "disc3,Rp_Disc3,disc4,Rp_Disc4,harga_beli_bersih,harga_beli_ppn,harga_beli,kode_modal,kode_supplier,nama,satuan,harga_jual,stock,aktif,"
             SQL += "tgl_input,tgl_update,garansi,garansi_baterai,otorisasi,bonus,modal_non_value)"
-            SQL += "Values('" & KodePerusahaan & "','" & CmbSO.Text.Trim.ToUpper & "','" & CmbJenis.Text.Trim.ToUpper & "','" & CmbMerk.Text.Trim.ToUpper & "','"
-            SQL += CmbKat.Text.Trim.ToUpper & "','" & TxtKdBrg.Text.Trim.ToUpper & "','" & TxtHBeli1.Text & "','" & PPn & "','" & _
-                TxtD1.Text & "','" & ChangeDotToNothing(TxtRp1.Text) & "','" & TxtD2.Text & "','" & ChangeDotToNothing(TxtRp2.Text) & "','"
-            SQL += TxtD3.Text & "','" & ChangeDotToNothing(TxtRp3.Text) & "','" & TxtD4.Text & "','" & ChangeDotToNothing(TxtRp4.Text) & "','" & _
-                TxtHBeli3.Text & "','" & TxtHBeli4.Text & "','" & TxtHBeli2.Text & "','" & _
-                TxtKdModal.Text.Trim.ToUpper & "','" & xSplit(0).Trim & "','"
-            SQL += TxtKdBrg.Text.Trim.ToUpper & "','" & TxtSatuan.Text.Trim.ToUpper & "','" & _
-                TxtHJual.Text & "','0','" & Aktif & "','" & Format(TglInput.Value, "yyyy-MM-dd HH:mm:ss") & "','" & Format(TglUpdate.Value, "yyyy-MM-dd HH:mm:ss") & "','"
-            SQL += TxtGaransi.Text & "','" & TxtGrsBat.Text & _
-                "','T','" & TxtBonus.Text.Trim.ToUpper & "','" & ChangeDotToNothing(TxtModalNV.Text) & "')"
+            SQL += "Values('" & KodePerusahaan & "','" & SqlText(CmbSO.Text.Trim.ToUpper) & "','" & SqlText(CmbJenis.Text.Trim.ToUpper) & "','" & SqlText(CmbMerk.Text.Trim.ToUpper) & "','"
+            SQL += SqlText(CmbKat.Text.Trim.ToUpper) & "','" & SqlText(TxtKdBrg.Text.Trim.ToUpper) & "','" & SqlText(TxtHBeli1.Text) & "','" & PPn & "','" & _
+                SqlText(TxtD1.Text) & "','" & ChangeDotToNothing(SqlText(TxtRp1.Text)) & "','" & SqlText(TxtD2.Text) & "','" & ChangeDotToNothing(SqlText(TxtRp2.Text)) & "','"
+            SQL += SqlText(TxtD3.Text) & "','" & ChangeDotToNothing(SqlText(TxtRp3.Text)) & "','" & SqlText(TxtD4.Text) & "','" & ChangeDotToNothing(SqlText(TxtRp4.Text)) & "','" & _
+                SqlText(TxtHBeli3.Text) & "','" & SqlText(TxtHBeli4.Text) & "','" & SqlText(TxtHBeli2.Text) & "','" & _
+                SqlText(TxtKdModal.Text.Trim.ToUpper) & "','" & SqlText(xSplit(0).Trim) & "','"
+            SQL += SqlText(TxtKdBrg.Text.Trim.ToUpper) & "','" & SqlText(TxtSatuan.Text.Trim.ToUpper) & "','" & _
+                SqlText(TxtHJual.Text) & "','0','" & Aktif & "','" & Format(TglInput.Value, "yyyy-MM-dd HH:mm:ss") & "','" & Format(TglUpdate.Value, "yyyy-MM-dd HH:mm:ss") & "','"
+            SQL += SqlText(TxtGaransi.Text) & "','" & SqlText(TxtGrsBat.Text) & _
+                "','T','" & SqlText(TxtBonus.Text.Trim.ToUpper) & "','" & ChangeDotToNothing(SqlText(TxtModalNV.Text)) & "')"
             Execute(SQL, False)
         Else
-            SQL = "Update barang Set nama = '" & TxtKdBrg.Text.Trim.ToUpper & "',satuan = '" & TxtSatuan.Text.Trim.ToUpper & "',"
-            SQL += "harga_beli_awal = '" & TxtHBeli1.Text & "',ppn = '" & PPn & "',"
-            SQL += "disc1 = '" & TxtD1.Text & "',rp_disc1 = '" & ChangeDotToNothing(TxtRp1.Text) & "',"
-            SQL += "disc2 = '" & TxtD2.Text & "',rp_disc2 = '" & ChangeDotToNothing(TxtRp2.Text) & "',"
-            SQL += "disc3 = '" & TxtD3.Text & "',rp_disc3 = '" & ChangeDotToNothing(TxtRp3.Text) & "',"
-            SQL += "disc4 = '" & TxtD4.Text & "',rp_disc4 = '" & ChangeDotToNothing(TxtRp4.Text) & "',"
-            SQL += "harga_beli_bersih = '" & TxtHBeli3.Text & "',harga_beli_ppn = '" & TxtHBeli4.Text & "',"
-            SQL += "harga_beli = '" & TxtHBeli2.Text & "',harga_jual = '" & TxtHJual.Text & "',aktif = '" & Aktif & "',"
+            SQL = "Update barang Set nama = '" & SqlText(TxtKdBrg.Text.Trim.ToUpper) & "',satuan = '" & SqlText(TxtSatuan.Text.Trim.ToUpper) & "',"
+            SQL += "harga_beli_awal = '" & SqlText(TxtHBeli1.Text) & "',ppn = '" & PPn & "',"
+            SQL += "disc1 = '" & SqlText(TxtD1.Text) & "',rp_disc1 = '" & ChangeDotToNothing(SqlText(TxtRp1.Text)) & "',"
+            SQL += "disc2 = '" & SqlText(TxtD2.Text) & "',rp_disc2 = '" & ChangeDotToNothing(SqlText(TxtRp2.Text)) & "',"
+            SQL += "disc3 = '" & SqlText(TxtD3.Text) & "',rp_disc3 = '" & ChangeDotToNothing(SqlText(TxtRp3.Text)) & "',"
+            SQL += "disc4 = '" & SqlText(TxtD4.Text) & "',rp_disc4 = '" & ChangeDotToNothing(SqlText(TxtRp4.Text)) & "',"
+            SQL += "harga_beli_bersih = '" & SqlText(TxtHBeli3.Text) & "',harga_beli_ppn = '" & SqlText(TxtHBeli4.Text) & "',"
+            SQL += "harga_beli = '" & SqlText(TxtHBeli2.Text) & "',harga_jual = '" & SqlText(TxtHJual.Text) & "',aktif = '" & Aktif & "',"
             SQL += "tgl_update = '" & Format(TglUpdate.Value, "yyyy-MM-dd HH:mm:ss") & "',"
-            SQL += "garansi = '" & TxtGaransi.Text & "',garansi_baterai = '" & TxtGrsBat.Text & "',otorisasi = 'T',"
-            SQL += "bonus = '" & TxtBonus.Text.Trim.ToUpper & "',modal_non_value = '" & ChangeDotToNothing(TxtModalNV.Text) & "' "
-            SQL += "where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & CmbSO.Text & "' and "
-            SQL += "kode_jenis = '" & CmbJenis.Text & "' and kode_merk = '" & CmbMerk.Text & "' and "
-            SQL += "kode_kategori = '" & CmbKat.Text & "' and kode_barang = '" & TxtKdBrg.Text & "' and "
-            SQL += "kode_modal = '" & TxtKdModal.Text & "' and kode_supplier = '" & xSplit(0).Trim & "'"
+            SQL += "garansi = '" & SqlText(TxtGaransi.Text) & "',garansi_baterai = '" & SqlText(TxtGrsBat.Text) & "',otorisasi = 'T',"
+            SQL += "bonus = '" & SqlText(TxtBonus.Text.Trim.ToUpper) & "',modal_non_value = '" & ChangeDotToNothing(SqlText(TxtModalNV.Text)) & "' "
+            SQL += "where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(CmbSO.Text) & "' and "
+            SQL += "kode_jenis = '" & SqlText(CmbJenis.Text) & "' and kode_merk = '" & SqlText(CmbMerk.Text) & "' and "
+            SQL += "kode_kategori = '" & SqlText(CmbKat.Text) & "' and kode_barang = '" & SqlText(TxtKdBrg.Text) & "' and "
+            SQL += "kode_modal = '" & SqlText(TxtKdModal.Text) & "' and kode_supplier = '" & SqlText(xSplit(0).Trim) & "'"
             Execute(SQL, False)
         End If
         Call CloseConn()
@@ -313,10 +313,10 @@ Partial Public Class Master_Barang
     Function Ketemu(ByVal TableName As String, ByVal Fields As String) As Boolean
         xSplit = Fields.Trim.Split("|"c)
         SQL = "Select top 1 * from " & TableName & " "
-        SQL += "where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & xSplit(0).Trim & "' and "
-        SQL += "kode_jenis = '" & xSplit(1).Trim & "' and kode_merk = '" & xSplit(2).Trim & "' and kode_kategori = '" & xSplit(3).Trim & _
-            "' and kode_barang = '" & xSplit(4).Trim & "' and kode_modal = '" & xSplit(5).Trim & _
-            "' and kode_supplier = '" & xSplit(6).Trim & "'"
+        SQL += "where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(xSplit(0).Trim) & "' and "
+        SQL += "kode_jenis = '" & SqlText(xSplit(1).Trim) & "' and kode_merk = '" & SqlText(xSplit(2).Trim) & "' and kode_kategori = '" & SqlText(xSplit(3).Trim) & _
+            "' and kode_barang = '" & SqlText(xSplit(4).Trim) & "' and kode_modal = '" & SqlText(xSplit(5).Trim) & _
+            "' and kode_supplier = '" & SqlText(xSplit(6).Trim) & "'"
         Using RS As SqlDataReader = Open(SQL, False)
             If RS.Read Then
                 MessageBox.Show("Penghapusan tidak dapat dilakukan," & Chr(13) & "karena masih dipakai di : " & TableName, Judul, MessageBoxButtons.OK, MessageBoxIcon.Information)
