@@ -121,7 +121,7 @@ Partial Public Class Master_Barang
                     Report.SetDatabaseLogon(CUserID, CPassword, CServer, CDatabase)
                     Report.RecordSelectionFormula = CrWhere
                     Report.SummaryInfo.ReportTitle = CrSubTitle
-                    .Text &= " | Daftar Barang"
+                    If Not .Text.EndsWith(" | Daftar Barang") Then .Text &= " | Daftar Barang"
                     .CrystalReportViewer1.ReportSource = Report
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
