@@ -151,7 +151,7 @@ Public Class Master_Barang_Otorisasi
                     MyReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     MyReport.RecordSelectionFormula = xybar
                     MyReport.SummaryInfo.ReportTitle = xJdl
-                    .Text = .Text & " | Daftar Barang Belum Otorisasi"
+                    If Not .Text.EndsWith(" | Daftar Barang Belum Otorisasi") Then .Text &= " | Daftar Barang Belum Otorisasi"
                     .CrystalReportViewer1.ReportSource = MyReport
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
@@ -182,9 +182,9 @@ Public Class Master_Barang_Otorisasi
                     Exit For
                 End If
             Next
-            ' The last split supplier entry is passed on, which is the matched one when the loop
-            ' exits early.
-            .CekBarang(.CmbSO.Text, .CmbJenis.Text, .CmbMerk.Text, .CmbKat.Text, .TxtKdBrg.Text, .TxtKdModal.Text, xSplit(0).Trim)
+            ' The focused row's supplier code is passed on, which equals the matched entry when the
+            ' loop exits early.
+            .CekBarang(.CmbSO.Text, .CmbJenis.Text, .CmbMerk.Text, .CmbKat.Text, .TxtKdBrg.Text, .TxtKdModal.Text, Lv1.FocusedItem.SubItems(12).Text)
         End With
     End Sub
 End Class
