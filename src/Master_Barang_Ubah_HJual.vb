@@ -115,6 +115,7 @@ Public Class Master_Barang_Ubah_HJual
     End Sub
 
     Private Sub LvBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvBarang.DoubleClick
+        If LvBarang.FocusedItem Is Nothing Then Exit Sub
         LvBarang.Visible = False
         OpenConn()
         SQL = "select kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_barang,kode_modal,kode_supplier,stock,harga_beli,harga_jual "
@@ -126,6 +127,7 @@ Public Class Master_Barang_Ubah_HJual
         SQL = SQL & "order by kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_barang,kode_modal,kode_supplier "
 
         LvBarang1.Items.Clear()
+        LvDetails.Items.Clear()
         Using RsTemp As SqlDataReader = Open(SQL, False)
             Do While RsTemp.Read = True
                 Lv = LvBarang1.Items.Add(RsTemp.Item("kode_stock_owner"))
@@ -294,7 +296,7 @@ Public Class Master_Barang_Ubah_HJual
                     Rpt.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     Rpt.RecordSelectionFormula = StrKriteria1
                     Rpt.SummaryInfo.ReportTitle = StrKriteria2
-                    .Text = .Text & " | Daftar Ubah Harga Jual Barang"
+                    If Not .Text.EndsWith(" | Daftar Ubah Harga Jual Barang") Then .Text &= " | Daftar Ubah Harga Jual Barang"
                     .CrystalReportViewer1.ReportSource = Rpt
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
