@@ -85,11 +85,11 @@ Public Class Master_Jenis_Penjualan
             Exit Sub
         End If
         OpenConn()
-        ' The mode comes from the button caption, which only Kosong and TxtJenis_Leave set.
+        ' The mode comes from the button caption, which only Kosong, TxtJenis_Leave and Lv1_DoubleClick set.
         If BtnSimpan.Text = "&Simpan" Then
             Execute("Insert Into Jenis_Penjualan(Kode_Perusahaan,Jenis_penjualan) Values('" & KodePerusahaan & "','" & TxtJenis.Text.ToUpper.Trim.Replace("'", "''") & "')", False)
         Else
-            Execute("Update Jenis_Penjualan Set Jenis_Penjualan = '" & TxtJenis.Text.ToUpper.Replace("'", "''") & "' where kode_perusahaan = '" & KodePerusahaan & "' and Jenis_Penjualan = '" & OldMedia.Replace("'", "''") & "'", False)
+            Execute("Update Jenis_Penjualan Set Jenis_Penjualan = '" & TxtJenis.Text.ToUpper.Trim.Replace("'", "''") & "' where kode_perusahaan = '" & KodePerusahaan & "' and Jenis_Penjualan = '" & OldMedia.Replace("'", "''") & "'", False)
         End If
         CloseConn()
         Kosong()
@@ -100,7 +100,7 @@ Public Class Master_Jenis_Penjualan
         a = MessageBox.Show("Anda yakin data ini akan dihapus . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If a = vbYes Then
             OpenConn()
-            Execute("Delete From Jenis_Penjualan where Kode_Perusahaan = '" & KodePerusahaan & "' and Jenis_Penjualan = '" & TxtJenis.Text.Replace("'", "''") & "'", False)
+            Execute("Delete From Jenis_Penjualan where Kode_Perusahaan = '" & KodePerusahaan & "' and Jenis_Penjualan = '" & OldMedia.Replace("'", "''") & "'", False)
             CloseConn()
         Else
             MessageBox.Show("Penghapusan dibatalkan . . ! !", Judul, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -143,6 +143,7 @@ Public Class Master_Jenis_Penjualan
     Private Sub Lv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Lv1.DoubleClick
         If Lv1.Items.Count = 0 Then Exit Sub
         TxtJenis.Text = Lv1.Items(Lv1.FocusedItem.Index).Text
+        BtnSimpan.Text = "&Simpan"
         ' Runs the same lookup as leaving the box, which switches the form to update mode for the
         ' chosen entry.
         TxtJenis_Leave(Lv1, e)
