@@ -156,8 +156,9 @@ Public Class Master_Kategori_Customer
         If Pesan = vbYes Then
             OpenConn()
             ' Stops before the delete while any customer of this company still uses this category.
-            If Ketemu("Customers", TxtKdKat.Text) Then Exit Sub
-            Execute("Delete From kategori_customer where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_kategori = '" & TxtKdKat.Text.Replace("'", "''") & "'", False)
+            If Not Ketemu("Customers", TxtKdKat.Text) Then
+                Execute("Delete From kategori_customer where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_kategori = '" & TxtKdKat.Text.Replace("'", "''") & "'", False)
+            End If
             CloseConn()
         Else
             MessageBox.Show("Penghapusan dibatalkan . . ! !", Judul, MessageBoxButtons.OK, MessageBoxIcon.Warning)
