@@ -5,6 +5,8 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Master_Lemari
 
+    Private KodeSOLemari As String = ""
+
     Private Sub Master_Lemari_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         CmbSO.Focus()
     End Sub
@@ -99,6 +101,7 @@ Public Class Master_Lemari
             If DBRead.Read = True Then
                 TxtKdLemari.Text = DBRead.Item("kode_lemari")
                 TxtKet.Text = DBRead.Item("keterangan")
+                KodeSOLemari = DBRead.Item("kode_stock_owner").ToString
 
                 ' Only user level "1" may update or delete. Other levels can view the cabinet but
                 ' both buttons stay disabled.
@@ -151,7 +154,7 @@ Public Class Master_Lemari
             ' New cabinets are stored with the code and description in upper case.
             Call Execute("Insert Into lemari(Kode_Perusahaan,kode_stock_owner,kode_lemari,keterangan) Values('" & KodePerusahaan & "','" & SqlText(xSplit(0).Trim) & "','" & SqlText(TxtKdLemari.Text.ToUpper) & "','" & SqlText(TxtKet.Text.ToUpper) & "')", False)
         Else
-            Call Execute("Update lemari Set keterangan = '" & SqlText(TxtKet.Text.ToUpper) & "' where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(xSplit(0).Trim) & "' and kode_lemari = '" & SqlText(TxtKdLemari.Text) & "'", False)
+            Call Execute("Update lemari Set keterangan = '" & SqlText(TxtKet.Text.ToUpper) & "' where kode_perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(KodeSOLemari) & "' and kode_lemari = '" & SqlText(TxtKdLemari.Text) & "'", False)
         End If
         Call CloseConn()
 
@@ -166,7 +169,7 @@ Public Class Master_Lemari
             Call OpenConn()
 
             xSplit = CmbSO.Text.Split("|")
-            Call Execute("Delete From lemari where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(xSplit(0).Trim) & "' and kode_lemari = '" & SqlText(TxtKdLemari.Text) & "'", False)
+            Call Execute("Delete From lemari where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(KodeSOLemari) & "' and kode_lemari = '" & SqlText(TxtKdLemari.Text) & "'", False)
 
             Call CloseConn()
         Else
