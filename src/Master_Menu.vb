@@ -162,10 +162,10 @@ Public Class Master_Menu
         Dim Isi As String
         Hitung = 1
         Isi = ""
-        ' Picks the highest child code that starts with the parent's code. The parent row also
+        ' Picks the highest child code among the rows that name this parent. The parent row also
         ' matches, but it sorts below its children in descending order, so it comes back only when
         ' no child exists yet.
-        SQL = "select top 1 * from master_menu where left(child," & Pisah(0).Trim.Length & ") = '" & Aman(Pisah(0).Trim) & "' order by child desc"
+        SQL = "select top 1 * from master_menu where parent = '" & Aman(Pisah(0).Trim) & "' or child = '" & Aman(Pisah(0).Trim) & "' order by child desc"
         Rd = Open(SQL, False)
         Using Rd
             If Rd.Read Then
@@ -367,11 +367,18 @@ Public Class Master_Menu
                 TextBox3.Text = Rd("caption")
                 TextBox4.Text = Rd("formname")
                 Button1.Text = "&Update"
-                Button2.Enabled = True
+                If UserLevel = "1" Then
+                    Button1.Enabled = True
+                    Button2.Enabled = True
+                Else
+                    Button1.Enabled = False
+                    Button2.Enabled = False
+                End If
             Else
                 TextBox3.Text = ""
                 TextBox4.Text = ""
                 Button1.Text = "&Simpan"
+                Button1.Enabled = True
                 Button2.Enabled = False
             End If
         End Using
