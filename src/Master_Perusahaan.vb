@@ -443,6 +443,7 @@ Public Class Master_Perusahaan
             OpenConn()
             If Ketemu("Perusahaan", TxtKode.Text) Then
                 ' This path leaves the form as it is and skips the reload.
+                CloseConn()
                 Exit Sub
             Else
                 Execute("Delete From Perusahaan where Kode_Perusahaan = '" + SqlText(TxtKode.Text) + "'", False)
