@@ -67,7 +67,7 @@ Public Class Master_Proyek
         If BtnSimpan.Text = "&Simpan" Then
             Execute("Insert Into Proyek(Kode_Perusahaan,Kode_Proyek) Values('" & KodePerusahaan & "','" & TxtProyek.Text.ToUpper.Trim.Replace("'", "''") & "')", False)
         Else
-            Execute("Update Proyek Set Kode_Proyek = '" & TxtProyek.Text.ToUpper.Replace("'", "''") & "' where kode_perusahaan = '" & KodePerusahaan & "' and Kode_Proyek = '" & OldProyek.Replace("'", "''") & "'", False)
+            Execute("Update Proyek Set Kode_Proyek = '" & TxtProyek.Text.ToUpper.Trim.Replace("'", "''") & "' where kode_perusahaan = '" & KodePerusahaan & "' and Kode_Proyek = '" & OldProyek.Replace("'", "''") & "'", False)
         End If
         CloseConn()
         Kosong()
@@ -79,7 +79,7 @@ Public Class Master_Proyek
         Konfirmasi = MessageBox.Show("Anda yakin data ini akan dihapus . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Konfirmasi = vbYes Then
             OpenConn()
-            Execute("Delete From Proyek where Kode_Perusahaan = '" & KodePerusahaan & "' and Kode_Proyek = '" & TxtProyek.Text.Replace("'", "''") & "'", False)
+            Execute("Delete From Proyek where Kode_Perusahaan = '" & KodePerusahaan & "' and Kode_Proyek = '" & OldProyek.Replace("'", "''") & "'", False)
             CloseConn()
         Else
             MessageBox.Show("Penghapusan dibatalkan . . ! !", Judul, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -114,6 +114,7 @@ Public Class Master_Proyek
         If LvProyek.Items.Count = 0 Then Exit Sub
 
         TxtProyek.Text = LvProyek.Items(LvProyek.FocusedItem.Index).Text
+        BtnSimpan.Text = "&Simpan"
         TxtProyek_Leave(LvProyek, e)
     End Sub
 
