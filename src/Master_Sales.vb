@@ -270,7 +270,10 @@ Public Class Master_Sales
 
             ' Ketemu blocks the delete while any Penjualan_Details row still carries this code.
             ' The exit skips Kosong, so the blocked record stays on the form.
-            If Ketemu("Penjualan_Details", TxtKdSales.Text) Then Exit Sub
+            If Ketemu("Penjualan_Details", TxtKdSales.Text) Then
+                CloseConn()
+                Exit Sub
+            End If
 
             Execute("Delete From sales where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_sales = '" & EscapeSql(TxtKdSales.Text) & "'", False)
 
