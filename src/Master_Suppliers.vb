@@ -283,18 +283,21 @@ Public Class Master_Suppliers
                                  MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If vPesan = vbYes Then
             OpenConn()
-            If Ketemu("Adjustment_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Penjualan_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Purchase_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Purchase_Order_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Retur_Pembelian_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Retur_Pembelian_Kembali_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Retur_Penjualan_Details", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Saldo_Stock", TxtKdSupp.Text) = True Then Exit Sub
-            If Ketemu("Transfer_Stock_Details", TxtKdSupp.Text) = True Then Exit Sub
+            Try
+                If Ketemu("Adjustment_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Penjualan_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Purchase_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Purchase_Order_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Retur_Pembelian_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Retur_Pembelian_Kembali_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Retur_Penjualan_Details", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Saldo_Stock", TxtKdSupp.Text) = True Then Exit Sub
+                If Ketemu("Transfer_Stock_Details", TxtKdSupp.Text) = True Then Exit Sub
 
-            Call Execute("Delete From suppliers where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_supplier = '" & SqlText(TxtKdSupp.Text) & "'", False)
-            CloseConn()
+                Call Execute("Delete From suppliers where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_supplier = '" & SqlText(TxtKdSupp.Text) & "'", False)
+            Finally
+                CloseConn()
+            End Try
         Else
             MessageBox.Show("Penghapusan dibatalkan . . ! !", _
                    Judul, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
