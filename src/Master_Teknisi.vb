@@ -279,7 +279,10 @@ Public Class Master_Teknisi
         Dim Ya As String = MessageBox.Show("Anda yakin data ini akan dihapus . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Ya = MsgBoxResult.Yes Then
             Call OpenConn()
-            If Ketemu("Penjualan_Details", TxtKdTeknisi.Text) = True Then Exit Sub
+            If Ketemu("Penjualan_Details", TxtKdTeknisi.Text) = True Then
+                Call CloseConn()
+                Exit Sub
+            End If
             Call Execute("Delete From Teknisi where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SqlText(CmbSO.Text) & "' and kode_Teknisi = '" & SqlText(TxtKdTeknisi.Text) & "'", False)
             Call CloseConn()
         Else
