@@ -35,7 +35,7 @@ Public Class Master_Users
                     .SubItems.Add(DR("Userid"))
                     .SubItems.Add(DR("username"))
                     .SubItems.Add(DR("userlevel"))
-                    .SubItems.Add(General_Class.CekNULL(DR("kode_account")) & " | " & GetAccountName(KodePerusahaan, General_Class.CekNULL(DR("kode_account"))))
+                    .SubItems.Add(General_Class.CekNULL(DR("kode_account")) & " | " & GetAccountName(General_Class.CekNULL(DR("kode_perusahaan")), General_Class.CekNULL(DR("kode_account"))))
                     .SubItems.Add(General_Class.CekNULL(DR("Computer_ID")))
                     .SubItems.Add(DR("hak_otorisasi"))
                 End With
@@ -136,7 +136,7 @@ Public Class Master_Users
             TxtUserName.Focus()
             Exit Sub
         End If
-        If TxtPass.Text.Trim.Length = 0 Then
+        If TxtPass.Text.Trim.Length = 0 And (BtnSimpan.Text = "&Simpan" Or ChkUpdate.Checked) Then
             MessageBox.Show("Password harus diisi . . ! !", Judul, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TxtPass.Focus()
             Exit Sub
@@ -217,59 +217,7 @@ Public Class Master_Users
         Using DR As SqlClient.SqlDataReader = Open("select * from users where kode_perusahaan = '" & Pisah(0).Trim & "' and userid = '" & AmanSQL(TxtUserID.Text) & "'", False)
             If DR.Read Then
                 TxtUserName.Text = DR("username")
-                TxtPass.Text = DR("pass")
-                If DR("userlevel") = "1" Then
-                    CmbUserLevel.SelectedIndex = 0
-                ElseIf DR("userlevel") = "2" Then
-                    CmbUserLevel.SelectedIndex = 1
-                Else
-                    CmbUserLevel.SelectedIndex = 2
-                End If
-                For I = 0 To (CmbAccount.Items.Count) - 1
-                    xSplit = CmbAccount.Items(I).ToString.Split("|")
-                    If xSplit(0).Trim = General_Class.CekNULL(DR("kode_account")) Then
-                        CmbAccount.SelectedIndex = I
-                        Exit For
-                    End If
-                Next
-                TxtCompID.Text = General_Class.CekNULL(DR("computer_id"))
-                If DR("hak_otorisasi") = "Y" Then
-                    ChkOto.Checked = True
-                Else
-                    ChkOto.Checked = False
-                End If
-                If UserLevel = "1" Then
-                    BtnSimpan.Text = "&Update"
-                    BtnSimpan.Enabled = True
-                    BtnHapus.Enabled = True
-                Else
-                    BtnSimpan.Text = "&Update"
-                    BtnSimpan.Enabled = False
-                    BtnHapus.Enabled = False
-                End If
-            Else
-                TxtUserName.Text = ""
                 TxtPass.Text = ""
-                CmbUserLevel.SelectedIndex = -1
-                TxtCompID.Text = ""
-                ChkOto.Checked = False
-                BtnSimpan.Text = "&Simpan"
-                BtnSimpan.Enabled = True
-                BtnHapus.Enabled = False
-            End If
-        End Using
-        CloseConn()
-    End Sub
-
-    Private Sub TxtUserID_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserID.Leave
-        If CmbPerusahaan.Text.Trim.Length = 0 Then Exit Sub
-        If TxtUserID.Text.Trim.Length = 0 Then Exit Sub
-        OpenConn()
-        Pisah = CmbPerusahaan.Text.Split("-")
-        Using DR As SqlClient.SqlDataReader = Open("select * from users where kode_perusahaan = '" & Pisah(0).Trim & "' and userid = '" & AmanSQL(TxtUserID.Text) & "'", False)
-            If DR.Read Then
-                TxtUserName.Text = DR("username")
-                TxtPass.Text = DR("pass")
                 TxtPassMobile.Text = DR("pass_mobile")
                 If DR("userlevel") = "1" Then
                     CmbUserLevel.SelectedIndex = 0
@@ -305,6 +253,62 @@ Public Class Master_Users
                 TxtPass.Text = ""
                 CmbUserLevel.SelectedIndex = -1
                 TxtCompID.Text = ""
+                TxtPassMobile.Text = ""
+                ChkOto.Checked = False
+                BtnSimpan.Text = "&Simpan"
+                BtnSimpan.Enabled = True
+                BtnHapus.Enabled = False
+            End If
+        End Using
+        CloseConn()
+    End Sub
+
+    Private Sub TxtUserID_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserID.Leave
+        If CmbPerusahaan.Text.Trim.Length = 0 Then Exit Sub
+        If TxtUserID.Text.Trim.Length = 0 Then Exit Sub
+        OpenConn()
+        Pisah = CmbPerusahaan.Text.Split("-")
+        Using DR As SqlClient.SqlDataReader = Open("select * from users where kode_perusahaan = '" & Pisah(0).Trim & "' and userid = '" & AmanSQL(TxtUserID.Text) & "'", False)
+            If DR.Read Then
+                TxtUserName.Text = DR("username")
+                TxtPass.Text = ""
+                TxtPassMobile.Text = DR("pass_mobile")
+                If DR("userlevel") = "1" Then
+                    CmbUserLevel.SelectedIndex = 0
+                ElseIf DR("userlevel") = "2" Then
+                    CmbUserLevel.SelectedIndex = 1
+                Else
+                    CmbUserLevel.SelectedIndex = 2
+                End If
+                For I = 0 To (CmbAccount.Items.Count) - 1
+                    xSplit = CmbAccount.Items(I).ToString.Split("|")
+                    If xSplit(0).Trim = General_Class.CekNULL(DR("kode_account")) Then
+                        CmbAccount.SelectedIndex = I
+                        Exit For
+                    End If
+                Next
+                TxtCompID.Text = General_Class.CekNULL(DR("computer_id"))
+                If DR("hak_otorisasi") = "Y" Then
+                    ChkOto.Checked = True
+                Else
+                    ChkOto.Checked = False
+                End If
+                If UserLevel = "1" Then
+                    BtnSimpan.Text = "&Update"
+                    BtnSimpan.Enabled = True
+                    BtnHapus.Enabled = True
+                Else
+                    BtnSimpan.Text = "&Update"
+                    BtnSimpan.Enabled = False
+                    BtnHapus.Enabled = False
+                End If
+            Else
+                TxtUserName.Text = ""
+                TxtPass.Text = ""
+                CmbUserLevel.SelectedIndex = -1
+                TxtCompID.Text = ""
+                TxtPassMobile.Text = ""
+                ChkOto.Checked = False
                 BtnSimpan.Text = "&Simpan"
                 BtnSimpan.Enabled = True
                 BtnHapus.Enabled = False
@@ -316,7 +320,7 @@ Public Class Master_Users
 
     Function Ketemu(ByVal TableName As String, ByVal Fields As String) As Boolean
         SQL = "Select top 1 * from " & TableName & " "
-        SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & AmanSQL(Fields) & "'"
+        SQL = SQL & "where kode_perusahaan = '" & Pisah(0).Trim & "' and userid = '" & AmanSQL(Fields) & "'"
         Using DR As SqlClient.SqlDataReader = Open(SQL, False)
             If DR.Read Then
                 MessageBox.Show("Penghapusan tidak dapat dilakukan," & Chr(13) & "karena masih dipakai di : " & TableName, Judul, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -334,12 +338,12 @@ Public Class Master_Users
         If Pesan = 6 Then
             Pisah = CmbPerusahaan.Text.Split("-")
             OpenConn()
-            If Ketemu("Users_Cara_Bayar", TxtUserID.Text) = True Then Exit Sub
-            If Ketemu("Users_Settings", TxtUserID.Text) = True Then Exit Sub
-            If Ketemu("Users_Stock_Owner", TxtUserID.Text) = True Then Exit Sub
-            If Ketemu("UsersMenu", TxtUserID.Text) = True Then Exit Sub
-            If Ketemu("Users_Accounts", TxtUserID.Text) = True Then Exit Sub
-            If Ketemu("UsersMenu_Laporan", TxtUserID.Text) = True Then Exit Sub
+            If Ketemu("Users_Cara_Bayar", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
+            If Ketemu("Users_Settings", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
+            If Ketemu("Users_Stock_Owner", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
+            If Ketemu("UsersMenu", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
+            If Ketemu("Users_Accounts", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
+            If Ketemu("UsersMenu_Laporan", TxtUserID.Text) = True Then CloseConn() : Kosong() : CmbPerusahaan.Focus() : Exit Sub
             Execute("Delete From Users where kode_perusahaan = '" & Pisah(0).Trim & "' and userid = '" & AmanSQL(TxtUserID.Text) & "'", False)
             CloseConn()
         Else
@@ -363,7 +367,7 @@ Public Class Master_Users
                 nData.SubItems.Add(DR("Userid"))
                 nData.SubItems.Add(DR("username"))
                 nData.SubItems.Add(DR("userlevel"))
-                nData.SubItems.Add(General_Class.CekNULL(DR("kode_account")) & " | " & GetAccountName(KodePerusahaan, General_Class.CekNULL(DR("kode_account"))))
+                nData.SubItems.Add(General_Class.CekNULL(DR("kode_account")) & " | " & GetAccountName(General_Class.CekNULL(DR("kode_perusahaan")), General_Class.CekNULL(DR("kode_account"))))
                 nData.SubItems.Add(General_Class.CekNULL(DR("Computer_ID")))
                 nData.SubItems.Add(DR("hak_otorisasi"))
             Loop
