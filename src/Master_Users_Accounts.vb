@@ -133,6 +133,8 @@ Public Class Master_Users_Accounts
             If rs.Read Then
                 MessageBox.Show("User ID dan cara bayar sudah ada, input id dan cara bayar lain . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 CmbUser.Focus()
+                rs.Close()
+                CloseConn()
                 Exit Sub
             End If
         End Using
