@@ -122,6 +122,8 @@ Public Class Master_Users_Cara_Bayar
         SQL = SQL & "userid = '" & CmbUser.Text.Replace("'", "''") & "' and cara_bayar = '" & xSplit(0).Trim.ToUpper.Replace("'", "''") & "'"
         Using Rs As SqlDataReader = Open(SQL, False)
             If Rs.Read Then
+                Rs.Close()
+                Call CloseConn()
                 MessageBox.Show("User ID dan cara bayar sudah ada, input id dan cara bayar lain . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 CmbUser.Focus()
                 Exit Sub
