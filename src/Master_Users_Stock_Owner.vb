@@ -108,6 +108,7 @@ Public Class Master_Users_Stock_Owner
             If Rs.Read Then
                 MessageBox.Show("User ID dan stock owner sudah ada, input id dan stock owner lain . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 CmbUser.Focus()
+                CloseConn()
                 Exit Sub
             End If
         End Using
