@@ -19,7 +19,7 @@ Module Module_Access
 
     Public Sub OpenConnAccess()
         Cn_Access = New OleDbConnection
-        Cn_Access.ConnectionString = "Data Source=" & CServer_Access & ";Initial Catalog=" & CDatabase_Access & _
+        Cn_Access.ConnectionString = "Provider=SQLOLEDB;Data Source=" & CServer_Access & ";Initial Catalog=" & CDatabase_Access & _
         ";User Id=" & CUserId_Access & ";Password=" & CPassword_Access & ";" & _
         ";Connect Timeout=30;Max Pool Size=400"
         Cn_Access.Open()
