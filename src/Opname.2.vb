@@ -342,7 +342,7 @@ Partial Public Class Opname
                 Lv.SubItems.Add(Format(RsOpnamedetail.Item("harga_jual"), "N0"))
                 Lv.SubItems.Add(Format(RsOpnamedetail.Item("harga_beli"), "N0"))
                 Lv.SubItems.Add(Format(RsOpnamedetail.Item("tgl_jam_scan"), "yyyy-MM-dd HH:mm:ss"))
-                Lv.SubItems.Add(UserID)
+                Lv.SubItems.Add(RsOpnamedetail.Item("userid"))
             End While
         End Using
 
