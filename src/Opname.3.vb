@@ -7,6 +7,8 @@ Imports System.Data.SqlClient
 Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
+    Private Memuat As Boolean
+
  
     Private Sub TxtBerapa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBerapa.KeyPress
         If e.KeyChar = ChrW(13) Then
@@ -65,11 +67,11 @@ Partial Public Class Opname
 
                     If Tanda = True Then
                         Label = Label + "'" & LvMerk.Items.Item(i).Text & "'"
-                        NLabel = NLabel + "'" & LvMerk.Items.Item(i).Text & "'"
+                        NLabel = NLabel + "'" & Replace(LvMerk.Items.Item(i).Text, "'", "''") & "'"
                         Tanda = False
                     Else
                         Label = Label + ",'" & LvMerk.Items.Item(i).Text & "'"
-                        NLabel = NLabel + ",'" & LvMerk.Items.Item(i).Text & "'"
+                        NLabel = NLabel + ",'" & Replace(LvMerk.Items.Item(i).Text, "'", "''") & "'"
                     End If
                 Else
                     Tand = Tand + "0"
@@ -165,11 +167,11 @@ Partial Public Class Opname
 
                     If Tanda = True Then
                         Label = Label + "'" & LvMerk.Items.Item(i).Text & "'"
-                        NLabel = NLabel + "'" & LvMerk.Items.Item(i).Text & "'"
+                        NLabel = NLabel + "'" & Replace(LvMerk.Items.Item(i).Text, "'", "''") & "'"
                         Tanda = False
                     Else
                         Label = Label + ",'" & LvMerk.Items.Item(i).Text & "'"
-                        NLabel = NLabel + ",'" & LvMerk.Items.Item(i).Text & "'"
+                        NLabel = NLabel + ",'" & Replace(LvMerk.Items.Item(i).Text, "'", "''") & "'"
                     End If
                 Else
                     Tand = Tand + "0"
@@ -231,6 +233,7 @@ Partial Public Class Opname
         If e.KeyChar = Chr(13) Then
             ' Nothing is searched until a count code has been typed.
             If TxtKdOp.Text.Trim.Length = 0 Then Exit Sub
+            If Memuat Then Exit Sub
 
             OpenConn()
             ' Counters and the list are reset on each search, so the totals cover only this
@@ -246,6 +249,8 @@ Partial Public Class Opname
             SQL = SQL + "kode_barang like '%" + Replace(TxtKdBrg.Text, "'", "''") + "%'"
             SQL = SQL + "order by urutan_scan "
 
+            Memuat = True
+            Try
             Using DR As SqlDataReader = Open(SQL, False)
                 Do While DR.Read
                     ' This lets the form repaint while the rows load.
@@ -269,10 +274,12 @@ Partial Public Class Opname
                     Lv.SubItems.Add(Format(DR("harga_jual"), "N0"))
                     Lv.SubItems.Add(Format(DR("harga_beli"), "N0"))
                     Lv.SubItems.Add(Format(DR("tgl_jam_scan"), "yyyy-MM-dd HH:mm:ss"))
-                    ' The last column takes UserID rather than a field of the row.
-                    Lv.SubItems.Add(UserID)
+                    Lv.SubItems.Add(DR("userid"))
                 Loop
             End Using
+            Finally
+                Memuat = False
+            End Try
 
             ' After listing, focus moves to TxtScan.
             TxtScan.Focus()
