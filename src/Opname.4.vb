@@ -2,7 +2,10 @@ Imports System.Data.OleDb
 Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
+    Private Proses As Boolean = False
+
     Private Sub BtnCBanding_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCBanding.Click
+        If Proses Then Exit Sub
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Tgl1.Value = Now.Date
@@ -45,6 +48,8 @@ Partial Public Class Opname
                 End If
         End If
 
+        Proses = True
+        Try
         OpenConn()
         ' Clears this company's and this user's earlier comparison rows, so the report shows only
         ' this run. Other users' rows stay untouched.
@@ -168,6 +173,9 @@ Partial Public Class Opname
             End With
         End Using
         CloseConn()
+        Finally
+            Proses = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -227,6 +235,7 @@ Partial Public Class Opname
     End Sub
 
     Private Sub BtnCetak_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCetak.Click
+        If Proses Then Exit Sub
         ' Same range check as the period report. Both pickers are reset to today so the next
         ' attempt starts valid.
         If Tgl1.Value > Tgl2.Value Then
@@ -237,6 +246,8 @@ Partial Public Class Opname
             Exit Sub
         End If
 
+        Proses = True
+        Try
         OpenConn()
         Execute("Delete From Opname_Pembanding where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & UserID & "'", False)
 
@@ -277,7 +288,7 @@ Partial Public Class Opname
             End With
         End Using
 
-        SQL = "select top 1 * from opname_pembanding where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & UserID & "'"
+        SQL = "select * from opname_pembanding where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & UserID & "'"
         Using ds As DataSet = Binding(SQL, False)
             With ds.Tables("MyTable")
                 If .Rows.Count Then
@@ -308,5 +319,8 @@ Partial Public Class Opname
             End With
         End Using
         CloseConn()
+        Finally
+            Proses = False
+        End Try
     End Sub
 End Class
