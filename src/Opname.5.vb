@@ -6,6 +6,7 @@ Partial Public Class Opname
     Inherits System.Windows.Forms.Form
 
     Private Sub BtnCBandingS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCBandingS.Click
+        If Proses Then Exit Sub
         If Tgl1.Value > Tgl2.Value Then
             MessageBox.Show("Tanggal 1 tidak boleh lebih dari tanggal 2 . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Tgl1.Value = Now.Date
@@ -13,6 +14,8 @@ Partial Public Class Opname
             Tgl1.Focus()
             Exit Sub
         End If
+        Proses = True
+        Try
         OpenConn()
         Execute("Delete From Opname_Pembanding where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & UserID & "'", False)
         SQL = "select * from barang where kode_perusahaan = '" & KodePerusahaan & "' "
@@ -155,6 +158,9 @@ Partial Public Class Opname
             End With
         End Using
         CloseConn()
+        Finally
+            Proses = False
+        End Try
     End Sub
 
 End Class
