@@ -14,6 +14,14 @@ Partial Public Class Opname
         Dim Total As Double = 0
         Dim Jenis_SO As String
 
+        Kode_Stock_Owner = Replace(Kode_Stock_Owner, "'", "''")
+        Kode_Jenis = Replace(Kode_Jenis, "'", "''")
+        Kode_Merk = Replace(Kode_Merk, "'", "''")
+        Kode_Kategori = Replace(Kode_Kategori, "'", "''")
+        Kode_Barang = Replace(Kode_Barang, "'", "''")
+        Kode_Modal = Replace(Kode_Modal, "'", "''")
+        Kode_Supplier = Replace(Kode_Supplier, "'", "''")
+
         If Use_Open_Conn = True Then OpenConn()
         Jenis_SO = ""
 
@@ -65,7 +73,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as Total "
         SQL = SQL & "from retur_penjualan as a inner join retur_penjualan_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.no_retur_jual = b.no_retur_jual "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
         SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -82,7 +90,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as Total "
         SQL = SQL & "from adjustment as a inner join adjustment_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.kode_adjustment = b.kode_adjustment "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and b.pembeda = 'I' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and b.pembeda = 'I' and "
         SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -98,7 +106,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as Total "
         SQL = SQL & "from stock_in as a inner join stock_in_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.no_faktur = b.no_faktur "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
         SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -116,7 +124,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as Total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_asal <> '" & Kode_Stock_Owner & "' and b.gudang_transit = '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -133,7 +141,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.Tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.Tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_tujuan = '" & Kode_Stock_Owner & "' and b.gudang_transit <> '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -153,7 +161,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.Tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.Tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_asal = '" & Kode_Stock_Owner & "' and b.gudang_transit <> '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -171,8 +179,8 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
         SQL = SQL & "from penjualan as a inner join penjualan_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.no_faktur = b.no_faktur "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
-        SQL = SQL & "b.kode_stock_owner = '" & CmbSO.Text & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
         SQL = SQL & "b.kode_modal = '" & Kode_Modal & "' and b.kode_supplier = '" & Kode_Supplier & "'"
@@ -188,7 +196,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga),0), 0) as total "
         SQL = SQL & "from retur_pembelian as a inner join retur_pembelian_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.no_retur_beli = b.no_retur_beli "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
         SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -205,7 +213,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga),0), 0) as total "
         SQL = SQL & "from retur_pembelian_kembali as a inner join retur_pembelian_kembali_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.no_retur_beli = b.no_retur_beli "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
         SQL = SQL & "b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -222,7 +230,7 @@ Partial Public Class Opname
         SQL = "select isnull(sum(b.jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
         SQL = SQL & "from adjustment as a inner join adjustment_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL & "a.kode_adjustment = b.kode_adjustment "
-        SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
         SQL = SQL & "b.pembeda = 'O' and b.kode_stock_owner = '" & Kode_Stock_Owner & "' and "
         SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
         SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -240,7 +248,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_tujuan <> '" & Kode_Stock_Owner & "' and b.gudang_transit = '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -259,7 +267,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tgl_terima between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_asal <> '" & Kode_Stock_Owner & "' and b.gudang_transit = '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
@@ -278,7 +286,7 @@ Partial Public Class Opname
             SQL = "select isnull(sum(b.Jumlah), 0) as Jumlah, isnull(ROUND(sum(b.jumlah * b.harga_beli),0), 0) as total "
             SQL = SQL & "from Transfer_stock as a inner join transfer_stock_details as b on a.kode_perusahaan = b.kode_perusahaan and "
             SQL = SQL & "a.No_Faktur = b.No_Faktur "
-            SQL = SQL & "where a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.tanggal between '" & Tgl_Awal & "' and '" & Tgl_Akhir & "' and "
             SQL = SQL & "b.gudang_transit <> '" & Kode_Stock_Owner & "' and b.gudang_asal = '" & Kode_Stock_Owner & "' and "
             SQL = SQL & "b.kode_jenis = '" & Kode_Jenis & "' and b.kode_merk = '" & Kode_Merk & "' and "
             SQL = SQL & "b.kode_kategori = '" & Kode_Kategori & "' and b.kode_barang = '" & Kode_Barang & "' and "
