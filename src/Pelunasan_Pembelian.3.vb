@@ -143,7 +143,7 @@ Partial Public Class Pelunasan_Pembelian
                     TxtBayar.Focus()
                     Exit Sub
                 End If
-                If ChangeDotToNothing(TxtBayar.Text) < ChangeDotToNothing(TxtSisa.Text) Then
+                If ChangeDotToNothing(TxtBayar.Text) < SisaNian Then
                     Hsl = MessageBox.Show("Jumlah bayar anda kurang dari nilai hutang, lanjut . . ? ?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If Hsl = vbNo Then
                         TxtBayar.Focus()
@@ -200,9 +200,9 @@ Partial Public Class Pelunasan_Pembelian
             End If
         End If
 
-        ' This runs after the Enter branch too. Only digits and backspace reach the box, and Enter
-        ' itself is swallowed.
-        If Not ((e.KeyChar >= Chr(48) And e.KeyChar <= Chr(57)) Or e.KeyChar = Chr(8)) Then
+        ' This runs after the Enter branch too. Only digits, the minus sign and backspace reach the
+        ' box, and Enter itself is swallowed.
+        If Not ((e.KeyChar >= Chr(48) And e.KeyChar <= Chr(57)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(45)) Then
             e.KeyChar = Chr(0)
         End If
     End Sub
