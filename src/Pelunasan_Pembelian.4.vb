@@ -43,22 +43,24 @@ Partial Public Class Pelunasan_Pembelian
         Dim VarP As String
         Dim Total As Double
         Dim i, j, k As Integer
+        Dim TglBayar As String = Format(TglVal.Value, "yyyy-MM-dd")
+        If LPembayaran.Items.Count > 0 Then TglBayar = LPembayaran.Items.Item(0).SubItems(1).Text
 
         TglServer = GetServerDate()
         OpenConn()
 
         If BtnSimpan.Text = "&Simpan" Then
             TxtNoVal.Text = Format(TglVal.Value, "yyMMdd") & "VB" & General_Class.Get_Last_Number("pelunasan_pembelian", "no_pelunasan", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_pelunasan,8)", Format(TglVal.Value, "yyMMdd") & "VB")
-            KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items.Item(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items.Item(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+            KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(TglBayar, 4) & Mid(TglBayar, 6, 2), "JE01", KodePerusahaan)
         Else
             Using RDR As SqlDataReader = Open("select * From Jurnal Where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & SqlText(TxtNoVal.Text) & "'", False)
                 If RDR.Read = True Then
                     KodeVoucher = RDR("kode_voucher")
                     If KodeVoucher.Trim.Length = 0 Then
-                        KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items.Item(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items.Item(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+                        KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(TglBayar, 4) & Mid(TglBayar, 6, 2), "JE01", KodePerusahaan)
                     End If
                 Else
-                    KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(LPembayaran.Items.Item(0).SubItems(1).Text, 4) & Mid(LPembayaran.Items.Item(0).SubItems(1).Text, 6, 2), "JE01", KodePerusahaan)
+                    KodeVoucher = GetLastNumber(Microsoft.VisualBasic.Left(TglBayar, 4) & Mid(TglBayar, 6, 2), "JE01", KodePerusahaan)
                 End If
             End Using
         End If
@@ -72,7 +74,7 @@ Partial Public Class Pelunasan_Pembelian
             If BtnSimpan.Text = "&Simpan" Then
                 SQL = "Insert Into Pelunasan_Pembelian (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input,kode_pp)"
                 SQL = SQL + "values('" & KodePerusahaan & "','" & SqlText(TxtNoVal.Text.ToUpper) & "','"
-                SQL = SQL + SqlText(LPembayaran.Items.Item(0).SubItems(1).Text) & "','" & SqlText(TxtKeterangan.Text.ToUpper) & "','" & UserID & "','" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "','" & SqlText(TxtKodePP.Text.Trim.ToUpper) & "')"
+                SQL = SQL + SqlText(TglBayar) & "','" & SqlText(TxtKeterangan.Text.ToUpper) & "','" & UserID & "','" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "','" & SqlText(TxtKodePP.Text.Trim.ToUpper) & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
                 For j = 0 To LFaktur.Items.Count - 1
@@ -125,7 +127,7 @@ Partial Public Class Pelunasan_Pembelian
 
                 SQL = "Insert Into Jurnal (kode_perusahaan,kode_voucher,tanggal,keterangan,userid,Ref_No,kode_proyek)"
                 SQL = SQL + "Values('" & KodePerusahaan & "','" & KodeVoucher & "','"
-                SQL = SQL + SqlText(LPembayaran.Items(0).SubItems(1).Text) & "','"
+                SQL = SQL + SqlText(TglBayar) & "','"
                 SQL = SQL + "PELUNASAN PEMBELIAN : " & SqlText(TxtNoVal.Text.ToUpper) & "','" & UserID & "','" & SqlText(TxtNoVal.Text.ToUpper) & "','" & xProyek & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
@@ -160,7 +162,11 @@ Partial Public Class Pelunasan_Pembelian
                     If ChangeDotToNothing(LFaktur.Items(j).SubItems(3).Text) > 0 Then
                         SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                         SQL = SQL + "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & SqlText(xSplit(2).Trim) & "','"
-                        SQL = SQL + "HUTANG : " & SqlText(LFaktur.Items(j).Text) & "','" & ChangeDotToNothing(LFaktur.Items(j).SubItems(8).Text) - ChangeDotToNothing(LFaktur.Items(j).SubItems(5).Text) - ChangeDotToNothing(LFaktur.Items(j).SubItems(6).Text) + Total & "',0,1)"
+                        If Total <> 0 And VarP = LFaktur.Items(j).Text Then
+                            SQL = SQL + "HUTANG : " & SqlText(LFaktur.Items(j).Text) & "','" & ChangeDotToNothing(LFaktur.Items(j).SubItems(8).Text) + ChangeDotToNothing(LFaktur.Items(j).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(j).SubItems(6).Text) + Total & "',0,1)"
+                        Else
+                            SQL = SQL + "HUTANG : " & SqlText(LFaktur.Items(j).Text) & "','" & ChangeDotToNothing(LFaktur.Items(j).SubItems(8).Text) + ChangeDotToNothing(LFaktur.Items(j).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(j).SubItems(6).Text) & "',0,1)"
+                        End If
                         ExecuteTrans(SQL, False, -1, "")
                     End If
 
@@ -202,7 +208,7 @@ Partial Public Class Pelunasan_Pembelian
                 End Using
 
                 SQL = "Update Pelunasan_Pembelian "
-                SQL = SQL + "Set Tanggal = '" & SqlText(LPembayaran.Items(0).SubItems(1).Text) & "',"
+                SQL = SQL + "Set Tanggal = '" & SqlText(TglBayar) & "',"
                 SQL = SQL + "keterangan = '" & SqlText(TxtKeterangan.Text.ToUpper) & "',"
                 SQL = SQL + "user_validasi = '" & UserID & "',tgl_input = '" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "', "
                 SQL = SQL + "kode_pp = '" & SqlText(TxtKodePP.Text.Trim.ToUpper) & "' "
@@ -268,7 +274,7 @@ Partial Public Class Pelunasan_Pembelian
 
                 SQL = "Insert Into Jurnal (kode_perusahaan,kode_voucher,tanggal,keterangan,userid,Ref_No,kode_proyek)"
                 SQL = SQL + "Values('" & KodePerusahaan & "','" & KodeVoucher & "','"
-                SQL = SQL + SqlText(LPembayaran.Items(0).SubItems(1).Text) & "','"
+                SQL = SQL + SqlText(TglBayar) & "','"
                 SQL = SQL + "PELUNASAN PEMBELIAN : " & SqlText(TxtNoVal.Text.ToUpper) & "','" & UserID & "','" & SqlText(TxtNoVal.Text.ToUpper) & "','" & xProyek & "')"
                 ExecuteTrans(SQL, False, -1, "")
 
@@ -352,6 +358,7 @@ Partial Public Class Pelunasan_Pembelian
             CloseTrans()
             WriteLog("[!!!] " & sender.ToString & " " & ex.Message)
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Kosong()
