@@ -13,7 +13,7 @@ Partial Public Class Pelunasan_Pembelian
                 Report.SetDataSource(objDs)
                 Report.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                 CRSF = "{pelunasan_pembelian_rencana.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                "{pelunasan_pembelian_rencana.Kode_PP} = '" & KodePP & "'"
+                "{pelunasan_pembelian_rencana.Kode_PP} = '" & KodePP.Replace("'", "''") & "'"
                 Report.RecordSelectionFormula = CRSF
                 Report.SummaryInfo.ReportTitle = ""
 
@@ -112,8 +112,8 @@ Partial Public Class Pelunasan_Pembelian
         SQL = SQL & "where b.kode_perusahaan = '" & KodePerusahaan & "' and b.no_pelunasan = '" & TxtNoVal.Text.Replace("'", "''") & "'"
         Dr2 = Open(SQL)
         Try
+            LPembayaran.Items.Clear()
             If Dr2.Read Then
-                LPembayaran.Items.Clear()
                 ' The item text packs payment method and account as "method | account". A
                 ' double-click copies that whole text back into CmbCB.
                 Lv = LPembayaran.Items.Add(Dr2.Item("cara_Bayar") & " | " & Dr2.Item("kode_account"))
