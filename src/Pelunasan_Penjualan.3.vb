@@ -173,7 +173,7 @@ Partial Public Class Pelunasan_Penjualan
                     TxtBayar.Focus()
                     Exit Sub
                 End If
-                If ChangeDotToNothing(TxtBayar.Text) < ChangeDotToNothing(TxtSisa.Text) Then
+                If ChangeDotToNothing(TxtSisa.Text) > 0 Then
                     Dim Jawab As String = MessageBox.Show("Jumlah bayar anda kurang dari nilai piutang, lanjut . . ? ?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If Jawab = vbNo Then
                         TxtBayar.Focus()
