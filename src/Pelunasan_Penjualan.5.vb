@@ -193,6 +193,7 @@ Partial Public Class Pelunasan_Penjualan
             ExecuteTrans(SQL, False, -1, "")
             '===========================================================================
             Cmd.Transaction.Commit()
+            CloseTrans()
         Catch ex As Exception
             ' On failure the transaction connection is closed without a commit; the form is still
             ' cleared below in both cases.
