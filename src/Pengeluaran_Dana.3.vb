@@ -175,7 +175,7 @@ Partial Public Class Pengeluaran_Dana
         ' both commit together.
         If xByServiceJam Then
             SQL = "Update service_jam set kode_transaksi = '" & Kutip(TxtKdTrans.Text.Trim.ToUpper) & "' "
-            SQL &= "where no_faktur = '" & Kutip(TxtNoService.Text.Trim.ToUpper) & "'"
+            SQL &= "where kode_perusahaan = '" & General_Module.KodePerusahaan & "' and no_faktur = '" & Kutip(TxtNoService.Text.Trim.ToUpper) & "'"
             Call General_Module.ExecuteTrans(SQL, False, -1, "")
         End If
 
@@ -191,8 +191,8 @@ Partial Public Class Pengeluaran_Dana
             SQL &= "acc_debit,acc_kas_bank,jumlah,status,terbilang,jenis,kode_pp,kode_proyek,no_faktur_service,kode_stock_owner)"
             SQL &= "values('" & General_Module.KodePerusahaan & "','" & Kutip(TxtKdTrans.Text.Trim.ToUpper) & "','"
             SQL &= Format(TglTrans.Value, "yyyy-MM-dd") & "','" & Kutip(TxtKet.Text.Trim.ToUpper) & "','" & Kutip(TxtRek.Text.Trim.ToUpper) & "','"
-            ' The amount has its dots removed and commas turned into dots before it is stored.
-            SQL &= Kutip(xSplit(0).Trim) & "','" & Kutip(xSplit2(0).Trim) & "','" & Kutip(General_Module.ChangeCommaToDot(General_Module.ChangeDotToNothing1(TxtJlh.Text))) & "',"
+            ' The amount has commas turned into dots before it is stored.
+            SQL &= Kutip(xSplit(0).Trim) & "','" & Kutip(xSplit2(0).Trim) & "','" & Kutip(General_Module.ChangeCommaToDot(TxtJlh.Text)) & "',"
             ' Jenis is stored as the first character of the combo text. Loading maps B, P, S and H
             ' back to indices 0 to 3, so the combo order must match.
             SQL &= "'" & Kutip(xSplit4(0).Trim) & "','" & Kutip(xDesimal) & "','" & Kutip(Strings.Left(Me.CmbJenis.Text, 1)) & "','"
@@ -200,7 +200,7 @@ Partial Public Class Pengeluaran_Dana
         Else
             SQL = "Update pengeluaran_dana set keterangan = '" & Kutip(TxtKet.Text.Trim.ToUpper) & "',rekening_tujuan = '" & Kutip(TxtRek.Text.Trim.ToUpper) & "',"
             SQL &= "acc_debit = '" & Kutip(xSplit(0).Trim) & "',acc_kas_bank = '" & Kutip(xSplit2(0).Trim) & "',"
-            SQL &= "jumlah = '" & Kutip(General_Module.ChangeCommaToDot(General_Module.ChangeDotToNothing1(TxtJlh.Text))) & "',terbilang = '" & Kutip(xDesimal) & "',"
+            SQL &= "jumlah = '" & Kutip(General_Module.ChangeCommaToDot(TxtJlh.Text)) & "',terbilang = '" & Kutip(xDesimal) & "',"
             SQL &= "jenis = '" & Kutip(Strings.Left(Me.CmbJenis.Text, 1)) & "',kode_pp = '" & Kutip(Me.TxtKdPP.Text.Trim.ToUpper) & "', "
             SQL &= "status = '" & Kutip(xSplit4(0).Trim) & "',kode_proyek = '" & Kutip(Me.CmbProyek.Text) & "',"
             SQL &= "no_faktur_service = '" & Kutip(Me.TxtNoService.Text.Trim) & "', "
