@@ -170,7 +170,7 @@ Partial Public Class Pengeluaran_Dana
         SQL = SQL + "a.acc_kas_bank = c.kode_account "
         SQL = SQL + "where a.kode_perusahaan = '" & KodePerusahaan & "' "
         If ChkTgl.Checked Then
-            SQL = SQL + "And a." & KolomTgl & " between '" & Format(Tgl1.Value, "yyyy-MM-dd") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd") & "' "
+            SQL = SQL + "And a." & KolomTgl & " between '" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd 23:59:59") & "' "
         End If
         If CmbKolom.SelectedIndex >= 0 And TxtValue.Text.Trim.Length <> 0 Then
             ' Single quotes are doubled so the typed value stays inside the SQL literal.
@@ -374,8 +374,12 @@ Partial Public Class Pengeluaran_Dana
                     Report.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     Report.RecordSelectionFormula = CRSF
                     Report.SummaryInfo.ReportTitle = ""
-                    .Text = .Text + " | " + "Bukti Pengeluaran Dana "
+                    If Not .Text.EndsWith(" | " + "Bukti Pengeluaran Dana ") Then
+                        .Text = .Text + " | " + "Bukti Pengeluaran Dana "
+                    End If
+                    Dim ReportLama As Object = .CrystalReportViewer1.ReportSource
                     .CrystalReportViewer1.ReportSource = Report
+                    If TypeOf ReportLama Is IDisposable Then DirectCast(ReportLama, IDisposable).Dispose()
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
                     .Show()
