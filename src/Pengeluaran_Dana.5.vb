@@ -77,8 +77,10 @@ Partial Public Class Pengeluaran_Dana
                     Rpt.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     Rpt.RecordSelectionFormula = CRSF
                     Rpt.SummaryInfo.ReportTitle = ""
-                    .Text = .Text & " | Bukti Pengeluaran Dana "
+                    If Not .Text.Contains(" | Bukti Pengeluaran Dana ") Then .Text = .Text & " | Bukti Pengeluaran Dana "
+                    Dim ReportLama As Object = .CrystalReportViewer1.ReportSource
                     .CrystalReportViewer1.ReportSource = Rpt
+                    If TypeOf ReportLama Is IDisposable Then DirectCast(ReportLama, IDisposable).Dispose()
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
                     .Show()
@@ -148,8 +150,10 @@ Partial Public Class Pengeluaran_Dana
                         Rpt.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                         Rpt.RecordSelectionFormula = CRSF
                         Rpt.SummaryInfo.ReportTitle = ""
-                        .Text = .Text & " | Bukti Pengeluaran Dana "
+                        If Not .Text.Contains(" | Bukti Pengeluaran Dana ") Then .Text = .Text & " | Bukti Pengeluaran Dana "
+                        Dim ReportLama As Object = .CrystalReportViewer1.ReportSource
                         .CrystalReportViewer1.ReportSource = Rpt
+                        If TypeOf ReportLama Is IDisposable Then DirectCast(ReportLama, IDisposable).Dispose()
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
                         .Show()
@@ -311,6 +315,7 @@ Partial Public Class Pengeluaran_Dana
     Private Sub LvRek_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvRek.DoubleClick
         ' The picked account is written as "name | number | bank". The payment-plan path at 199
         ' writes "bank | number | name".
+        If LvRek.FocusedItem Is Nothing Then Exit Sub
         Dim SRek As String = LvRek.FocusedItem.Text & " | " & LvRek.FocusedItem.SubItems(1).Text & " | " & LvRek.FocusedItem.SubItems(2).Text
 
         TxtRek.Text = SRek
