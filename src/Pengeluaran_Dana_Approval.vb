@@ -73,6 +73,11 @@ Public Class Pengeluaran_Dana_Approval
         Pesan = MessageBox.Show("Anda yakin akan otorisasi . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Pesan = vbNo Then Exit Sub
         Try
+            If Not TxtKdOto.Text.StartsWith(Format(TglOto.Value, "yyyyMM") & "OTO") Then
+                OpenConn()
+                TxtKdOto.Text = Format(TglOto.Value, "yyyyMM") & "OTO" & General_Class.Get_Last_Number("pengeluaran_dana", "kode_otorisasi", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(kode_otorisasi,9)", Format(TglOto.Value, "yyyyMM") & "OTO")
+                CloseConn()
+            End If
             OpenConnTrans()
             ' All updates share one transaction, and any failure skips Commit.
             Cmd.Transaction = Cn.BeginTransaction
