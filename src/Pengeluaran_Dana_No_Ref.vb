@@ -96,8 +96,10 @@ Public Class Pengeluaran_Dana_No_Ref
                     rptdoc.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     rptdoc.RecordSelectionFormula = CRSF
                     rptdoc.SummaryInfo.ReportTitle = ""
-                    .Text = .Text & " | Bukti Pengeluaran Dana "
+                    If Not .Text.Contains(" | Bukti Pengeluaran Dana ") Then .Text = .Text & " | Bukti Pengeluaran Dana "
+                    Dim ReportLama As Object = .CrystalReportViewer1.ReportSource
                     .CrystalReportViewer1.ReportSource = rptdoc
+                    If TypeOf ReportLama Is IDisposable Then DirectCast(ReportLama, IDisposable).Dispose()
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
                     .Show()
