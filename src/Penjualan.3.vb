@@ -297,6 +297,7 @@ Partial Public Class Penjualan
         If ChangeDotToNothing(TxtDiscN.Text) > xBatasDiskon Then
             MessageBox.Show("Diskon tidak boleh lebih dari Rp." & Format(xBatasDiskon, "N0") & "!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TxtDiscN.Text = "0"
+            HDN = 0
         End If
 
         Total = Total - HDN
