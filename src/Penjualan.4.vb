@@ -144,7 +144,7 @@ Partial Public Class Penjualan
             End If
         End Using
         If xDistNF = True Then
-            If Grant_Oto("JUAL DIBAWAH HARGA MODAL", True) = False Then Exit Sub
+            If Grant_Oto("JUAL DIBAWAH HARGA MODAL", True) = False Then CloseConn() : Exit Sub
         End If
 
         CloseConn()
