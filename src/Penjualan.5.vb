@@ -94,6 +94,7 @@ Partial Public Class Penjualan
 
                     If BtnSimpan.Text.ToUpper = "&UPDATE" Then
                         If Grant_Oto("UPDATE DATA PENJUALAN", True) = False Then
+                            Call CloseConn()
                             Exit Sub
                         End If
                     End If
@@ -306,6 +307,7 @@ Partial Public Class Penjualan
                                             Else
                                                 MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                                 Cmd.Transaction.Rollback()
+                                                Call CloseTrans()
                                                 Exit Sub
                                             End If
                                         End With
@@ -683,6 +685,7 @@ Partial Public Class Penjualan
                                                     Else
                                                         MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                                         Cmd.Transaction.Rollback()
+                                                        Call CloseTrans()
                                                         Exit Sub
                                                     End If
                                                 End With
@@ -791,6 +794,7 @@ Partial Public Class Penjualan
                                                 Else
                                                     MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                                     Cmd.Transaction.Rollback()
+                                                    Call CloseTrans()
                                                     Exit Sub
                                                 End If
                                             End With
