@@ -26,7 +26,7 @@ Partial Public Class Penjualan
         ' The VB6-compatible Printer prints to the Windows default printer, so the default is
         ' switched to the thermal printer here. It is put back after printing and in the error
         ' path.
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal), AppWinStyle.Hide, True)
 
         PSiz = ""
 
@@ -254,6 +254,8 @@ Partial Public Class Penjualan
 
                     ' Prints one uncollated copy of pages 1 to 2500.
                     CR.PrintToPrinter(1, False, 1, 2500)
+                    CR.Close()
+                    CR.Dispose()
                 End If
             End Using
             Call CloseConn()
@@ -299,6 +301,7 @@ Partial Public Class Penjualan
     Public Function SetPrinter(ByVal strPrinterName As String) As Boolean
         Dim strOldPrinter As String = ""
         Dim locPrintDocument As New System.Drawing.Printing.PrintDocument
+        strOldPrinter = locPrintDocument.PrinterSettings.PrinterName
 
         Dim lobjPrinter As Object = CreateObject("WScript.Network")
         Try
