@@ -83,7 +83,9 @@ Public Class Penjualan_Display
                 Case 0, 1, 2, 3, 4, 5, 6
                     SQL &= "AND dbo.Penjualan_Details." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
                 Case Else
-                    SQL &= "AND dbo.Customers." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
+                    If CmbKolom.Text <> "" Then
+                        SQL &= "AND dbo.Customers." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
+                    End If
             End Select
         End If
         ' Sorting on No_Faktur after Tanggal keeps all rows of one invoice next to each other. The
