@@ -412,6 +412,7 @@ Partial Public Class Penjualan_Inden
                             Format(xBatasDiskon, "N0") & "!", "Perhatian", _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             TxtDiscN.Text = "0"
+            Dsc = 0
         End If
 
         detail = detail - Dsc
