@@ -100,7 +100,7 @@ Partial Public Class Penjualan_Inden
 
         If GrantOto = True Then
             ' If approval is refused, the line is not added and every input keeps its value.
-            If Grant_Oto("JUAL DIBAWAH HARGA MODAL", True) = False Then Exit Sub
+            If Grant_Oto("JUAL DIBAWAH HARGA MODAL", True) = False Then Call CloseConn() : Exit Sub
         End If
         Call CloseConn()
 
