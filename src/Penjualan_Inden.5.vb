@@ -19,7 +19,7 @@ Partial Public Class Penjualan_Inden
         ' nothing.
         If xPThermal = "" Then xPThermal = DefaultPrinterName
         ' Quotes are removed from the name because the command wraps it in quotes.
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal.Replace("""", "")))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", xPThermal.Replace("""", "")), AppWinStyle.MinimizedFocus, True)
 
         PrinterName = ""
         Try
@@ -193,7 +193,7 @@ Partial Public Class Penjualan_Inden
     ''' </summary>
     Public Function SetPrinter(ByVal strPrinterName As String) As Boolean
         Dim pDoc As New System.Drawing.Printing.PrintDocument
-        Dim strDefaultPrinter As String = ""
+        Dim strDefaultPrinter As String = pDoc.PrinterSettings.PrinterName
         Dim objNetwork = CreateObject("WScript.Network")
 
         Try
@@ -206,7 +206,7 @@ Partial Public Class Penjualan_Inden
                 SetPrinter = False
             End If
         Catch ex As Exception
-            objNetwork.SetDefaultPrinter(strDefaultPrinter)
+            If strDefaultPrinter <> "" Then objNetwork.SetDefaultPrinter(strDefaultPrinter)
             SetPrinter = False
         Finally
             objNetwork = Nothing
