@@ -162,7 +162,7 @@ Public Class Proses_Tutup_Saldo_Hutang_Piutang
                                 Using DsLunasBeli As DataSet = Binding(SQL, False)
                                     If DsLunasBeli.Tables("MyTable").Rows.Count <> 0 Then
                                         For j As Integer = 0 To DsLunasBeli.Tables("MyTable").Rows.Count - 1
-                                            If Mid(DsLunasBeli.Tables("MyTable").Rows(j).Item("no_faktur_beli"), 7, 2) <> "PI" Then
+                                            If Mid(DsLunasBeli.Tables("MyTable").Rows(j).Item("no_faktur_beli"), 7, 2) = "PI" Then
                                                 StockNow -= DsLunasBeli.Tables("MyTable").Rows(j).Item("total")
                                                 InvNow -= 1
                                             Else
@@ -201,17 +201,17 @@ Public Class Proses_Tutup_Saldo_Hutang_Piutang
                                     If DsLunasJual.Tables("MyTable").Rows.Count <> 0 Then
                                         For j As Integer = 0 To DsLunasJual.Tables("MyTable").Rows.Count - 1
                                             If Mid(DsLunasJual.Tables("MyTable").Rows(j).Item("no_faktur_jual"), 7, 2) <> "RJ" Then
-                                                StockNow += DsLunasJual.Tables("MyTable").Rows(j).Item("total")
-                                            Else
                                                 StockNow -= DsLunasJual.Tables("MyTable").Rows(j).Item("total")
                                                 InvNow -= 1
+                                            Else
+                                                StockNow += DsLunasJual.Tables("MyTable").Rows(j).Item("total")
                                             End If
                                         Next
                                     End If
                                 End Using
                             End If
                             '4. Hitung total stock sekarang lalu update stock bulan ini
-                            If StockNow <> 0 Then
+                            If StockNow <> 0 OrElse StockBulanLalu <> 0 Then
                                 If CmbHP.SelectedIndex = 0 Then
                                     SQL = "select * from saldo_hutang where kode_perusahaan = '" & SqlText(KodePerusahaan) & "' and " & _
                                                                             "kode_supplier = '" & SqlText(.Rows(i)("kode_supplier")) & "' and " & _
@@ -232,7 +232,8 @@ Public Class Proses_Tutup_Saldo_Hutang_Piutang
                                                   "kode_supplier = '" & SqlText(.Rows(i).Item("kode_supplier")) & "' and " & _
                                                   "Periode = '" & TxtTahun.Text & Microsoft.VisualBasic.Right("0" & (CmbBulan.SelectedIndex + 1), 2) & "'"
                                         Else
-                                            SQL = "update saldo_piutang set total = " & ChangeCommaToDot(StockBulanLalu + StockNow) & _
+                                            SQL = "update saldo_piutang set total = " & ChangeCommaToDot(StockBulanLalu + StockNow) & ", " & _
+                                                  "inv = " & InvBulanLalu + InvNow & _
                                                   " where kode_perusahaan = '" & SqlText(KodePerusahaan) & "' and " & _
                                                   "kode_kategori = '" & SqlText(.Rows(i).Item("kode_kategori")) & "' and " & _
                                                   "kode_customer = '" & SqlText(.Rows(i).Item("kode_customer")) & "' and " & _
