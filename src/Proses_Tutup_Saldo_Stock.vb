@@ -17,7 +17,7 @@ Public Class Proses_Tutup_Saldo_Stock
                 CmbSO.Items.Add(RSX.Item("kode_stock_owner") & " | " & RSX.Item("jenis"))
             Loop
         End Using
-        CmbSO.SelectedIndex = 0
+        If CmbSO.Items.Count > 0 Then CmbSO.SelectedIndex = 0
 
         CloseConn()
 
@@ -81,6 +81,8 @@ Public Class Proses_Tutup_Saldo_Stock
         barisData = MessageBox.Show("Proses tutup stock . . ? ?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If barisData = System.Windows.Forms.DialogResult.No Then Exit Sub
 
+        BtnProses.Enabled = False
+        BtnExit.Enabled = False
         Try
             OpenConn()
 
@@ -398,7 +400,6 @@ Public Class Proses_Tutup_Saldo_Stock
                         End If
 
                         '~~> isi dulu di saldo stock
-                        If saldo_stock <> 0 Then
                             '~~> ambil dulu saldo
                             SQL = "Select * From Saldo_Stock "
                             SQL = SQL & "Where Kode_Perusahaan = '" & KodePerusahaan & "' and "
@@ -427,9 +428,8 @@ Public Class Proses_Tutup_Saldo_Stock
                                     SQL = SQL & "kode_modal = '" & .Rows(a).Item("kode_modal") & "' and kode_supplier = '" & .Rows(a).Item("kode_supplier") & "' "
                                 End If
 
-                                Execute(SQL, True)
+                                If saldo_stock <> 0 OrElse RSx.Tables("MyTable").Rows.Count <> 0 Then Execute(SQL, True)
                             End Using
-                        End If
                     Next
                     End If
                 End With
@@ -445,6 +445,8 @@ Public Class Proses_Tutup_Saldo_Stock
             WriteLog("[!!!] " & sender.ToString & " " & ex.Message & " " & SQL)
             MessageBox.Show(ex.Message)
         End Try
+        BtnProses.Enabled = True
+        BtnExit.Enabled = True
 
         CmbSO.Focus()
     End Sub
