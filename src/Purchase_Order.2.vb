@@ -128,6 +128,7 @@ Partial Public Class Purchase_Order
                 ' entered.
                 TxtKdSupplier.Text = ""
                 TxtNamaSupplier.Text = ""
+                TxtAlamat.Text = ""
                 TxtCP.Text = ""
                 TxtKdSupplier.Focus()
             End If
@@ -285,7 +286,7 @@ Partial Public Class Purchase_Order
                 If IsDBNull(dr("HJ")) Then
                     lst.SubItems.Add(Format(dr("harga_jual"), "N0"))
                 Else
-                    lst.SubItems.Add(Format(dr("harga_jual"), "N0"))
+                    lst.SubItems.Add(Format(dr("HJ"), "N0"))
                 End If
             Loop
         End Using
