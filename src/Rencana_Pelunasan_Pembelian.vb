@@ -256,6 +256,7 @@ Public Class Rencana_Pelunasan_Pembelian
     Private Sub LvSupplier_DoubleClick(ByVal sender As Object, _
             ByVal e As System.EventArgs) Handles LvSupplier.DoubleClick
         ' FocusedItem is the row under the double-click or the one moved to with the arrow keys.
+        If LvSupplier.FocusedItem Is Nothing Then Exit Sub
         Dim Kode As String = LvSupplier.FocusedItem.Text
         TxtKdSupplier.Text = Kode
         LvSupplier.Visible = False
