@@ -32,6 +32,7 @@ Partial Public Class Retur_Pembelian
                 ' the whole deletion. Only returns with jenis_retur = '2' are checked here.
                 If Rs.Item("jumlah") <> Rs.Item("sisa") Then
                     MessageBox.Show("Penghapusan tidak dapat dilakukan karena" & vbCr & "stock sudah kembali . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    CloseConn()
                     Exit Sub
                 End If
             End While
