@@ -5,7 +5,7 @@ Partial Public Class Retur_Pembelian
 
     Private Sub TxtKdBarang_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtKdBarang.TextChanged
 
-        If TxtNoFak.Text.Trim.Length = 0 Then
+        If TxtNoFak.Text.Trim.Length = 0 AndAlso TxtKdBarang.Text.Length > 0 Then
             MessageBox.Show("Nomor faktur pembelian harus diisi terlebih dahulu.", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' Item lookup is refused until an invoice number is entered. The code typed so far is
             ' discarded.
