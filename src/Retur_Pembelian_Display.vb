@@ -11,6 +11,10 @@ Public Class Retur_Pembelian_Display
     ''' step when adding fields.
     ''' </summary>
     Dim Arr2 As New ArrayList
+    ''' <summary>
+    ''' True while the result list is being filled.
+    ''' </summary>
+    Dim Mencari As Boolean
 
     Private Sub Display_Data_Penjualan_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ChkParam1.Focus()
@@ -119,6 +123,7 @@ Public Class Retur_Pembelian_Display
     End Sub
 
     Private Sub BtnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCari.Click
+        If Mencari Then Exit Sub
         If ChkParam1.Checked = False And ChkParam2.Checked = False Then
             MessageBox.Show("Pilih terlebih dahulu parameter pencarian data . . ! !", Judul)
             ChkParam1.Focus() : Exit Sub
@@ -133,17 +138,16 @@ Public Class Retur_Pembelian_Display
                 MessageBox.Show("Periode I tidak boleh lebih dari parameter II . . ! !", Judul)
                 Tgl1.Value = Now.Date : Tgl2.Value = Now.Date : Exit Sub
             End If
-        Else
-            ' The checks on the other parameter run only when the date filter is off.
-            If ChkParam2.Checked = True Then
-                If CmbParam.SelectedIndex = -1 Then
-                    MessageBox.Show("Parameter lain harus diisi . . ! !", Judul)
-                    CmbParam.Focus() : Exit Sub
-                End If
-                If TxtValue.Text.Trim.Length = 0 Then
-                    MessageBox.Show("Value parameter lain harus diisi . . ! !", Judul)
-                    TxtValue.Focus() : Exit Sub
-                End If
+        End If
+        ' The checks on the other parameter run whenever that filter is on.
+        If ChkParam2.Checked = True Then
+            If CmbParam.SelectedIndex = -1 Then
+                MessageBox.Show("Parameter lain harus diisi . . ! !", Judul)
+                CmbParam.Focus() : Exit Sub
+            End If
+            If TxtValue.Text.Trim.Length = 0 Then
+                MessageBox.Show("Value parameter lain harus diisi . . ! !", Judul)
+                TxtValue.Focus() : Exit Sub
             End If
         End If
 
@@ -176,52 +180,57 @@ Public Class Retur_Pembelian_Display
         ' The header loop below depends on this ordering: rows for the same return must be
         ' adjacent.
         SQL = SQL + "Order by a.no_retur_beli "
-        Call OpenConn()
+        Mencari = True
+        Try
+            Call OpenConn()
 
-        LvRetur.Items.Clear() : LvDetails.Items.Clear()
-        Ds = New DataSet : Ds = Binding(SQL, False)
-        Dim NoFaktur As String = "", Baris As Integer = 0, JlhData As Integer = 0
-        Dim LvItem As ListViewItem
-        While Baris <= Ds.Tables("MyTable").Rows.Count - 1
-            ' Pending window messages are handled on each row, so other events on this form can
-            ' run before the fill finishes.
-            System.Windows.Forms.Application.DoEvents()
-            With Ds.Tables("MyTable").Rows(Baris)
-                ' A row whose number matches the previous row's is a further item line of the same
-                ' return and is skipped. The first row always differs because NoFaktur starts
-                ' empty.
-                If NoFaktur = .Item("no_retur_beli") Then
-                Else
-                    LvItem = LvRetur.Items.Add(.Item("no_retur_beli"))
-                    LvItem.SubItems.Add(Format((.Item("tanggal")), "yyyy-MM-dd"))
-                    LvItem.SubItems.Add(.Item("kode_supplier") & " | " & .Item("nama"))
-                    LvItem.SubItems.Add(.Item("keterangan"))
-                    LvItem.SubItems.Add(.Item("userid"))
-                    LvItem.SubItems.Add(.Item("flag_pakai"))
-                    LvItem.SubItems.Add(.Item("flag_ppn"))
-                    LvItem.SubItems.Add(Format((.Item("ppn")), "N0"))
-                    LvItem.SubItems.Add(Format((.Item("gtotal")), "N0"))
-                    LvItem.SubItems.Add(Format((.Item("tgl_input")), "dd-MMM-yyyy HH:mm:ss"))
-                    ' tgl_update can be NULL for a return that was never edited, and it shows as
-                    ' blank.
-                    If IsDBNull((.Item("tgl_update"))) = True Then
-                        LvItem.SubItems.Add("")
+            LvRetur.Items.Clear() : LvDetails.Items.Clear()
+            Ds = New DataSet : Ds = Binding(SQL, False)
+            Dim NoFaktur As String = "", Baris As Integer = 0, JlhData As Integer = 0
+            Dim LvItem As ListViewItem
+            While Baris <= Ds.Tables("MyTable").Rows.Count - 1
+                ' Pending window messages are handled on each row, so other events on this form can
+                ' run before the fill finishes.
+                System.Windows.Forms.Application.DoEvents()
+                With Ds.Tables("MyTable").Rows(Baris)
+                    ' A row whose number matches the previous row's is a further item line of the same
+                    ' return and is skipped. The first row always differs because NoFaktur starts
+                    ' empty.
+                    If NoFaktur = .Item("no_retur_beli") Then
                     Else
-                        LvItem.SubItems.Add(Format((.Item("tgl_update")), "dd-MMM-yyyy HH:mm:ss"))
+                        LvItem = LvRetur.Items.Add(.Item("no_retur_beli"))
+                        LvItem.SubItems.Add(Format((.Item("tanggal")), "yyyy-MM-dd"))
+                        LvItem.SubItems.Add(.Item("kode_supplier") & " | " & .Item("nama"))
+                        LvItem.SubItems.Add(.Item("keterangan"))
+                        LvItem.SubItems.Add(.Item("userid"))
+                        LvItem.SubItems.Add(.Item("flag_pakai"))
+                        LvItem.SubItems.Add(.Item("flag_ppn"))
+                        LvItem.SubItems.Add(Format((.Item("ppn")), "N0"))
+                        LvItem.SubItems.Add(Format((.Item("gtotal")), "N0"))
+                        LvItem.SubItems.Add(Format((.Item("tgl_input")), "dd-MMM-yyyy HH:mm:ss"))
+                        ' tgl_update can be NULL for a return that was never edited, and it shows as
+                        ' blank.
+                        If IsDBNull((.Item("tgl_update"))) = True Then
+                            LvItem.SubItems.Add("")
+                        Else
+                            LvItem.SubItems.Add(Format((.Item("tgl_update")), "dd-MMM-yyyy HH:mm:ss"))
+                        End If
+                        ' Any jenis_retur value other than "1" is shown as Ganti Barang.
+                        If .Item("jenis_retur") = "1" Then
+                            LvItem.SubItems.Add("Potong Hutang")
+                        Else
+                            LvItem.SubItems.Add("Ganti Barang")
+                        End If
+                        LvItem.SubItems.Add(General_Class.CekNULL(.Item("kembali")))
+                        JlhData = JlhData + 1
                     End If
-                    ' Any jenis_retur value other than "1" is shown as Ganti Barang.
-                    If .Item("jenis_retur") = "1" Then
-                        LvItem.SubItems.Add("Potong Hutang")
-                    Else
-                        LvItem.SubItems.Add("Ganti Barang")
-                    End If
-                    LvItem.SubItems.Add(General_Class.CekNULL(.Item("kembali")))
-                    JlhData = JlhData + 1
-                End If
-                NoFaktur = .Item("No_retur_beli")
-            End With : Baris = Baris + 1
-        End While
-        CloseConn()
+                    NoFaktur = .Item("No_retur_beli")
+                End With : Baris = Baris + 1
+            End While
+            CloseConn()
+        Finally
+            Mencari = False
+        End Try
     End Sub
 
     Private Sub LvRetur_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvRetur.Click
