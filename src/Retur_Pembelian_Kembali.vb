@@ -79,6 +79,7 @@ Public Class Retur_Pembelian_Kembali
                 Lv.SubItems.Add(Format(dr("diskon"), "N0"))
                 Lv.SubItems.Add(Format(dr("total"), "N0"))
                 Lv.SubItems.Add(dr("nf_pembelian"))
+                Lv.Tag = dr("sisa")
             Loop
         End Using
         Call CloseConn()
@@ -130,7 +131,7 @@ Public Class Retur_Pembelian_Kembali
             Call OpenConnTrans()
 
             Cmd.Transaction = Cn.BeginTransaction
-            If InStr(Pilih, "0") = 0 Then
+            If InStr(Pilih, "1") > 0 Then
                 SQL = "Insert Into Retur_Pembelian_Kembali (kode_perusahaan,no_retur_beli,tanggal,kode_supplier,keterangan,userid,terbilang,flag_pakai,flag_ppn,"
                 SQL += "ppn,gtotal,tgl_input,tgl_update,jenis_retur,kembali,ref_no)"
                 SQL += "select kode_perusahaan,'" & No_Retur_Beli & "','" & Format(TglKembali.Value, "yyyy-MM-dd") & "',kode_supplier,keterangan,userid,terbilang,flag_pakai,flag_ppn,"
@@ -325,12 +326,12 @@ Public Class Retur_Pembelian_Kembali
     Private Sub InputJumlahKembaliToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InputJumlahKembaliToolStripMenuItem.Click
         If LvDetails.FocusedItem Is Nothing Then Exit Sub
         Dim Jlh As String = InputBox("Masukkan jumlah kembali . . ! !", "Perhatian")
-        If IsNumeric(Jlh) = False Then
+        If IsNumeric(Jlh) = False OrElse ChangeDotToNothing(Jlh) < 0 Then
             MessageBox.Show("Jumlah harus angka . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
-        If ChangeDotToNothing(Jlh) > ChangeDotToNothing(LvDetails.FocusedItem.SubItems(2).Text) Then
+        If ChangeDotToNothing(Jlh) > CDbl(LvDetails.FocusedItem.Tag) Then
             MessageBox.Show("Jumlah kembali harus kurang dari jumlah retur!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
