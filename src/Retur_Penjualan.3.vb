@@ -154,7 +154,7 @@ Partial Public Class Retur_Penjualan
 
                 For Nci = 0 To LvItems.Items.Count - 1
                     HrgBeliNet = Val(Enkripsi(EncryptKey, LvItems.Items(Nci).SubItems(5).Text.ToUpper))
-                    HrgBeli += HrgBeliNet
+                    HrgBeli += HrgBeliNet * ChangeDotToNothing(LvItems.Items(Nci).SubItems(8).Text)
 
                     SQL = "Insert into retur_penjualan_details (kode_perusahaan,no_retur_jual,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_modal,"
                     SQL += "kode_supplier,kode_barang,jumlah,harga,persen_diskon1,persen_diskon2,persen_diskon3,persen_diskon4,"
@@ -182,7 +182,7 @@ Partial Public Class Retur_Penjualan
                     SQL += HrgBeliNet & ",'" & LvItems.Items(Nci).SubItems(19).Text & "')"
                     ExecuteTrans(SQL, False, -1, "")
 
-                    SQL = "Update Barang set stock = stock + " & LvItems.Items(Nci).SubItems(8).Text & " "
+                    SQL = "Update Barang set stock = stock + " & ChangeDotToNothing(LvItems.Items(Nci).SubItems(8).Text) & " "
                     SQL += "Where kode_perusahaan = '" & KodePerusahaan & "' and "
                     SQL += "kode_stock_owner = '" & LvItems.Items(Nci).SubItems(1).Text & "' and "
                     SQL += "kode_jenis = '" & LvItems.Items(Nci).SubItems(2).Text & "' and "
@@ -403,7 +403,7 @@ Partial Public Class Retur_Penjualan
                 '===========
                 For Nk = 0 To LvItems.Items.Count - 1
                     HrgBeliNet = Val(Enkripsi(EncryptKey, LvItems.Items(Nk).SubItems(5).Text.ToUpper))
-                    HrgBeli += HrgBeliNet
+                    HrgBeli += HrgBeliNet * ChangeDotToNothing(LvItems.Items(Nk).SubItems(8).Text)
 
                     SQL = "Insert into retur_penjualan_details (kode_perusahaan,no_retur_jual,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_modal,"
                     SQL += "kode_supplier,kode_barang,jumlah,harga,persen_diskon1,persen_diskon2,persen_diskon3,persen_diskon4,"
@@ -431,7 +431,7 @@ Partial Public Class Retur_Penjualan
                     SQL += HrgBeliNet & ",'" & LvItems.Items(Nk).SubItems(19).Text & "')"
                     ExecuteTrans(SQL, False, -1, "")
 
-                    SQL = "Update Barang set stock = stock + " & LvItems.Items(Nk).SubItems(8).Text & " "
+                    SQL = "Update Barang set stock = stock + " & ChangeDotToNothing(LvItems.Items(Nk).SubItems(8).Text) & " "
                     SQL += "Where kode_perusahaan = '" & KodePerusahaan & "' and "
                     SQL += "kode_stock_owner = '" & LvItems.Items(Nk).SubItems(1).Text & "' and "
                     SQL += "kode_jenis = '" & LvItems.Items(Nk).SubItems(2).Text & "' and "
