@@ -23,7 +23,7 @@ Partial Public Class Retur_Penjualan
                         CRSF = "{Retur_Penjualan.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Retur_Penjualan.No_Retur_Jual} = '" & TxtNoFaktur.Text & "'"
                         myreport.RecordSelectionFormula = CRSF
                         myreport.SummaryInfo.ReportTitle = ""
-                        .Text += " | Faktur Retur Penjualan"
+                        If Not .Text.EndsWith(" | Faktur Retur Penjualan") Then .Text += " | Faktur Retur Penjualan"
                         .CrystalReportViewer1.ReportSource = myreport
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
