@@ -100,7 +100,6 @@ Partial Public Class Retur_Penjualan
                     Li.SubItems.Add(Format(rs!Diskon_nominal, "N0"))
                     Li.SubItems.Add(rs!nf_pembelian)
 
-                    LDummy.Items.Clear()
                     Lc = LDummy.Items.Add(rs!kode_stock_owner)
                     Lc.SubItems.Add(rs!kode_jenis)
                     Lc.SubItems.Add(rs!kode_merk)
