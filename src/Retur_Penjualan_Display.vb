@@ -5,6 +5,7 @@ Public Class Retur_Penjualan_Display
     ''' columns must be added in the same order.
     ''' </summary>
     Dim Arr1, Arr2 As New ArrayList
+    Dim Searching As Boolean
 
     ''' <summary>
     ''' Focus returns to the date checkbox each time the form is activated.
@@ -114,6 +115,7 @@ Public Class Retur_Penjualan_Display
     End Sub
 
     Private Sub BtnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCari.Click
+        If Searching Then Exit Sub
         If ChkParam1.Checked = False And ChkParam2.Checked = False Then
             MessageBox.Show("Pilih terlebih dahulu parameter pencarian data . . ! !", Judul)
             ChkParam1.Focus()
@@ -182,6 +184,8 @@ Public Class Retur_Penjualan_Display
         Ds = New DataSet
         Ds = Binding(SQL, False)
         b = 0
+        Searching = True
+        Try
         For a = 0 To Ds.Tables("MyTable").Rows.Count - 1
             ' This lets other events, such as a click on LvRetur, run while the list is still
             ' filling.
@@ -214,6 +218,9 @@ Public Class Retur_Penjualan_Display
                 Nfaktur = .Item("No_retur_jual")
             End With
         Next
+        Finally
+            Searching = False
+        End Try
         '*************************************************
         CloseConn()
     End Sub
