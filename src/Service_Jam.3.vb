@@ -262,12 +262,12 @@ Partial Public Class Service_Jam
     ''' and the two "N" fields untouched.
     ''' </summary>
     Private Sub Kosong1()
-        If lstDevices.Items.Count > 0 Then
+        If lstDevices.Items.Count > 0 AndAlso Not lstDevices.Items.Contains("No Capture Device") Then
             BtnStart.Enabled = True
             lstDevices.SelectedIndex = 0
             BtnStart.Enabled = True
         Else
-            lstDevices.Items.Add("No Capture Device")
+            If lstDevices.Items.Count = 0 Then lstDevices.Items.Add("No Capture Device")
             BtnStart.Enabled = False
         End If
         picCapture.Image = Nothing
