@@ -233,6 +233,8 @@ lanjut:     CloseConn()
         TxtHJualBarang.Text = ChangeDotToNothing(xSplit(8).Trim)
         ' urut sits in subitem 10, outside the pipe string.
         TxtUrut.Text = LBarang.FocusedItem.SubItems(10).Text
+        HBeli = LBarang.FocusedItem.SubItems(11).Text
+        HJual = ChangeDotToNothing(xSplit(8).Trim)
         ' Setting this text fires TxtKodeBarang_TextChanged, which clears LBarang, shows it again
         ' and reloads it. Every FocusedItem read must come before this line, and LBarang has to be
         ' hidden after it.
@@ -275,7 +277,7 @@ lanjut:     CloseConn()
         OpenConn()
         LBarang.Items.Clear()
         SQL = "select top 30 a.kode_stock_owner,a.kode_jenis,a.kode_merk,a.kode_kategori,a.kode_barang,a.kode_modal,a.kode_supplier,"
-        SQL = SQL + "a.stock,a.harga_jual,b.harga_jual as HJ,isnull(b.no_faktur,'') as no_faktur,b.sisa,b.urut "
+        SQL = SQL + "a.stock,a.harga_jual,b.harga_jual as HJ,isnull(b.no_faktur,'') as no_faktur,b.sisa,b.urut,b.harga "
         SQL = SQL + "from barang as a inner join purchase_details as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL = SQL + "a.kode_stock_owner = b.kode_stock_owner and "
         SQL = SQL + "a.kode_jenis = b.kode_jenis and a.kode_merk = b.kode_merk and "
@@ -309,6 +311,7 @@ lanjut:     CloseConn()
                 End If
                 Lv.SubItems.Add(DR.Item("no_faktur"))
                 Lv.SubItems.Add(DR.Item("urut"))
+                Lv.SubItems.Add(DR.Item("harga"))
             Loop
         End Using
         CloseConn()
