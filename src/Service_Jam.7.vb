@@ -181,6 +181,7 @@ Partial Public Class Service_Jam
                         If CmbLamaGaransi.SelectedIndex = -1 Then
                             MessageBox.Show("Lama garansi untuk sparepart mesin harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             CmbLamaGaransi.Focus()
+                            CloseConn()
                             Exit Sub
                         End If
                         GG = CmbLamaGaransi.Text
@@ -659,7 +660,8 @@ Partial Public Class Service_Jam
             SQL = SQL & "warna_tali = '" & SqlStr(TxtWarnaTali.Text.Trim.ToUpper) & "',status_garansi = '" & SqlStr(CmbGaransi.Text) & "',"
             SQL = SQL & "lama_garansi = '" & SqlStr(TxtGaransi.Text) & "',kode_teknisi = '" & SqlStr(CmbTeknisi.Text) & "',kondisi = '" & SqlStr(TxtKondisi.Text.Trim.ToUpper) & "',"
             SQL = SQL & "permintaan = '" & SqlStr(TxtPermintaan.Text.Trim.ToUpper) & "',dp = '" & ChangeDotToNothing(TxtTDP.Text) & "',"
-            SQL = SQL & "gtotal_barang = '" & ChangeDotToNothing(TxtSTBarang.Text) & "',gtotal_jasa = '" & ChangeDotToNothing(TxtSTJasa.Text) & "' "
+            SQL = SQL & "gtotal_barang = '" & ChangeDotToNothing(TxtSTBarang.Text) & "',gtotal_jasa = '" & ChangeDotToNothing(TxtSTJasa.Text) & "', "
+            SQL = SQL & "garansi_mesin = '" & GG & "' "
             SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & SqlStr(TxtNoFaktur.Text) & "'"
             ExecuteTrans(SQL, False, -1, "")
 
