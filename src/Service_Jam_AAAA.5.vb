@@ -7,6 +7,7 @@ Partial Public Class Service_Jam_AAAA
         If TxtNoFaktur.Text.Trim.Length = 0 Then Exit Sub
         Dim fBaru As Boolean = True
         Dim NoPel As String
+        Dim fAda As Boolean = False
 
         OpenConn()
         SQL = "Select a.*,b.nama,b.kode_account_piutang,b.hp "
@@ -17,6 +18,7 @@ Partial Public Class Service_Jam_AAAA
         SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.no_faktur = '" & TxtNoFaktur.Text.Replace("'", "''") & "' and batal is NULL"
         Using RsTemp = Open(SQL, False)
             If RsTemp.Read Then
+                fAda = True
                 ' The stored jenis_service is used directly as a combo index, so it must be less
                 ' than CmbJT's item count.
                 CmbJT.SelectedIndex = RsTemp.Item("jenis_service")
@@ -50,6 +52,10 @@ Partial Public Class Service_Jam_AAAA
                 End If
             End If
         End Using
+        If Not fAda Then
+            CloseConn()
+            Exit Sub
+        End If
         ' Setting TxtHP.Text above fires TxtHP_TextChanged, which may show the suggestion list, so
         ' it is hidden again here.
         LCustomer.Visible = False
