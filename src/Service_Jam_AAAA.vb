@@ -217,9 +217,14 @@ Partial Public Class Service_Jam_AAAA
                         'ini kalau ambil gambar pakai streambyte
                         Dim Pic() As Byte = Nothing
                         Pic = Dr.Item("foto")
-                        Dim Ms As New MemoryStream(Pic)
-                        Dim bmp As New Bitmap(Ms)
-                        Preview.Image = bmp
+                        Using Ms As New MemoryStream(Pic)
+                            Using Src As New Bitmap(Ms)
+                                Dim bmp As New Bitmap(Src)
+                                Dim OldImg As Image = Preview.Image
+                                Preview.Image = bmp
+                                If OldImg IsNot Nothing Then OldImg.Dispose()
+                            End Using
+                        End Using
                     Else
                         If System.IO.File.Exists(Application.StartupPath & "\" & LvFoto.FocusedItem.Text & ".jpg") Then
                             Preview.ImageLocation = Application.StartupPath & "\" & LvFoto.FocusedItem.Text & ".jpg"
