@@ -52,7 +52,7 @@ Partial Public Class Service_Jam_BT_TJ
             End If
         End Using
 
-        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "' and blacklist = 'T'"
+        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "'"
         Using DR As SqlDataReader = Open(SQL, False)
             If DR.Read = True Then
                 TxtKdCust.Text = DR.Item("kode_customer")
@@ -93,6 +93,7 @@ Partial Public Class Service_Jam_BT_TJ
     End Sub
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         Dim kd As String = LCustomer.FocusedItem.Text
         TxtKdCust.Text = kd
         ' Hide the list before calling the leave handler, which exits while the list still has
