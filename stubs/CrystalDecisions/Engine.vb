@@ -23,6 +23,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property ReportDefinition As New ReportDefinition()
         Public ReadOnly Property PrintOptions As New PrintOptions()
 
+        ''' <summary>Closes the report. The stand-in loads no .rpt file, so there is nothing to release.</summary>
+        Public Sub Close()
+        End Sub
+
         Public Sub SetDataSource(ByVal dataSet As DataSet)
             _DataSource = dataSet
         End Sub
