@@ -218,6 +218,11 @@ Public Class StockTests
         ' The print lists only the brands of merk_barang, which other jobs may have filled.
         ExecuteSql("insert into merk_barang (kode_perusahaan, kode_jenis, kode_merk, keterangan) values (@p, @j, 'CASIO', 'CASIO')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis))
         ExecuteSql("insert into opname (kode_perusahaan, kode_opname, tanggal, keterangan, userid) values (@p, @k, @t, 'OPNAME', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@k", Kode), New SqlParameter("@t", DateTime.Today))
+        ' An item of a second type, bought 2 and sold 1 this month, counted nowhere.
+        Dim Jenis2 As String = Jenis & "S"
+        ExecuteSql("insert into jenis_barang (kode_perusahaan, kode_jenis, keterangan) values (@p, @j, @j)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@j", Jenis2))
+        Dim Sold As String = NewItem("PST", 2, 100000, Jenis2)
+        Sell(Sold, 1)
         For Each Piece As Integer In {1, 2}
             ExecuteSql("insert into opname_details (kode_perusahaan, kode_opname, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, no_urut, tgl_jam_scan, jumlah, harga_beli, harga_jual, userid) " &
                     "select kode_perusahaan, @k, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut, getdate(), 1, harga, harga_jual, 'ADMIN' from purchase_details where kode_barang = @b",
@@ -249,6 +254,12 @@ Public Class StockTests
         Screen.BtnCetak.PerformClick()
         Assert.Equal(Counted & " 2 2", Comparison())
         Assert.Equal("Kode Opname : " & Kode, Viewer().CrystalReportViewer1.ReportSource.SummaryInfo.ReportTitle)
+
+        ' The comparison of all branches takes the sold piece off the item's stock.
+        Screen.MyTab.SelectedTab = Screen.TabPage2
+        Screen.CmbJenis.SelectedIndex = Screen.CmbJenis.Items.IndexOf(Jenis2)
+        Screen.BtnCBanding.PerformClick()
+        Assert.Equal(Sold & " 0 1", Comparison())
         Screen.Close()
     End Sub
 
@@ -325,6 +336,11 @@ Public Class StockTests
         Assert.Equal(New String() {"Proses tutup stock . . ? ?", "Proses tutup stock selesai . . ! !"}, Messages.ToArray())
         Dim Balance As DataTable = Rows("select jumlah, harga from saldo_stock where kode_barang = '" & Item & "' and kode_stock_owner = 'PST' and periode = '" & DateTime.Today.ToString("yyyyMM") & "'")
         Assert.Equal("3 100000", CInt(Balance.Rows(0)(0)) & " " & CDec(Balance.Rows(0)(1)).ToString("0"))
+
+        ' All three are sold in the same month and the month is closed again: the balance kept is 0.
+        Sell(Item, 3)
+        Assert.Equal(New String() {"Proses tutup stock . . ? ?", "Proses tutup stock selesai . . ! !"}, Dialogs(Sub() Screen.BtnProses.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select jumlah from saldo_stock where kode_barang = '" & Item & "' and kode_stock_owner = 'PST' and periode = '" & DateTime.Today.ToString("yyyyMM") & "'")))
         Screen.Close()
     End Sub
 
@@ -539,6 +555,15 @@ Public Class StockTests
     Private Shared Sub Grant(ByVal Name As String)
         ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = @a", New SqlParameter("@a", Name))
         ExecuteSql("insert into auth_center (kode_perusahaan, userid, group_name, auth_name) values (@p, 'ADMIN', 'STOCK', @a)", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@a", Name))
+    End Sub
+
+    ''' <summary>A sale of this day (number with PJ) of Count pieces of Item, at the item's branch and buying price.</summary>
+    Private Shared Sub Sell(ByVal Item As String, ByVal Count As Integer)
+        Dim Faktur As String = DateTime.Now.ToString("yyMMdd") & "PJ" & Item
+        ExecuteSql("insert into penjualan (kode_perusahaan, no_faktur, tanggal, flag_lunas, userid) values (@p, @f, getdate(), 'Y', 'ADMIN')", New SqlParameter("@p", KodePerusahaan), New SqlParameter("@f", Faktur))
+        ExecuteSql("insert into penjualan_details (kode_perusahaan, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, jumlah, harga_beli) " &
+                   "select kode_perusahaan, @f, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, @n, harga_beli from barang where kode_barang = @b",
+                   New SqlParameter("@f", Faktur), New SqlParameter("@n", Count), New SqlParameter("@b", Item))
     End Sub
 
     ''' <summary>The report viewer the program shows its prints in.</summary>
