@@ -318,6 +318,7 @@ Public Class Cetak_QR_Code_TS
 
     Private Sub UbahJumlahCetakQRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UbahJumlahCetakQRToolStripMenuItem.Click
         If Lv2.Items.Count = 0 Then Exit Sub
+        If Lv2.FocusedItem Is Nothing Then Exit Sub
 
         ' Every change needs Grant_Oto authorisation, even when the value entered is later
         ' rejected.
