@@ -411,6 +411,28 @@ Public Class StockTests
         Assert.Equal("Y", Scalar("select sudah_cetak from qr_request where nomor = " & Nomor))
         Assert.Equal(1, CInt(Scalar("select counter from purchase_details where urut = " & Lot)))
         Assert.DoesNotContain(Request.Lv2.Items.Cast(Of ListViewItem)(), Function(I) I.SubItems(14).Text = Nomor)
+
+        ' The approver lists the day's requests again and approves them all: the printed one keeps
+        ' the time it was approved.
+        ExecuteSql("update qr_request set tgl_oto = '2000-01-01 08:00:00' where nomor = " & Nomor)
+        Approval = FromMenu(Of Cetak_QR_Code_Requested_Oto)("Stock", "Otorisasi Cetak Ulang QR Code")
+        Approval.BtnCari.PerformClick()
+        Approval.ChkAll.Checked = True
+        Assert.Equal(New String() {"Anda yakin akan otorisasi data diatas?"}, Dialogs(Sub() Approval.BtnOto.PerformClick()).ToArray())
+        Assert.Equal(New DateTime(2000, 1, 1, 8, 0, 0), CDate(Scalar("select tgl_oto from qr_request where nomor = " & Nomor)))
+        Approval.Close()
+
+        ' A new request for the same lot, cancelled from its menu, is deleted; the printed one stays.
+        Request.TxtValue.Text = Item
+        Request.BtnCari.PerformClick()
+        Request.BtnTambah.PerformClick()
+        Request.CmbOto.SelectedIndex = Request.CmbOto.Items.IndexOf("ADMIN")
+        Dialogs(Sub() Request.BtnSimpan.PerformClick())
+        Dim Again As String = CStr(Scalar("select nomor from qr_request where kode_barang = '" & Item & "' and sudah_cetak = 'T'"))
+        Request.Lv2.Items.Cast(Of ListViewItem)().Single(Function(I) I.SubItems(14).Text = Again).Focused = True
+        Assert.Equal(New String() {"Hapus data " & Item & "?"}, Dialogs(Sub() Request.BatalkanRequestToolStripMenuItem.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from qr_request where nomor = " & Again)))
+        Assert.Equal("Y", Scalar("select sudah_cetak from qr_request where nomor = " & Nomor))
         Request.Close()
     End Sub
 
