@@ -141,7 +141,7 @@ Public Class Cetak_QR_Code_TS
                         If Rs.Read Then
                             If Rs!counter > 0 Then
                                 MessageBox.Show("Barang " & Lv1.Items.Item(i).SubItems(5).Text & " sudah pernah cetak QR Code!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                                Lv1.Focus() : Exit Sub
+                                Lv1.Focus() : HitungJlh() : Exit Sub
                             End If
                         End If
                     End Using
