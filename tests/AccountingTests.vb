@@ -460,6 +460,43 @@ Public Class AccountingTests
         Screen.Close()
     End Sub
 
+    ''' <summary>
+    ''' A customer owes 200,000 from April. In May a 350,000 invoice is added and the April invoice
+    ''' is paid, so May closes at 350,000 over one invoice; June has no sales and no payments and
+    ''' carries May's balance over. A supplier paid for April's 300,000 invoice in May, while a
+    ''' 1,000,000 invoice came in, closes May at 1,000,000 over one invoice.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthEndPayablesAndReceivablesSubtractTheMonthsPaymentsAndCarryAQuietMonth()
+        Dim Customer As String = "C" & NewAccountCode()
+        Exec("INSERT INTO customers (kode_perusahaan, kode_kategori, kode_customer, nama) VALUES ('001', 'UMUM', @p0, @p1)", Customer, "PELANGGAN " & Customer)
+        Exec("INSERT INTO saldo_piutang (kode_perusahaan, kode_kategori, kode_customer, Periode, total, inv) VALUES ('001', 'UMUM', @p0, '200304', 200000, 1)", Customer)
+        Exec("INSERT INTO Penjualan (Kode_Perusahaan, No_Faktur, Tanggal, Kode_Kategori, Kode_Customer, gtotal) VALUES ('001', @p0, @p1, 'UMUM', @p2, 350000)", "030510PS" & Customer, #5/10/2003#, Customer)
+        Exec("INSERT INTO Pelunasan_Penjualan (kode_perusahaan, no_pelunasan, tanggal) VALUES ('001', @p0, @p1)", "LP" & Customer, #5/20/2003#)
+        Exec("INSERT INTO pelunasan_penjualan_details (kode_perusahaan, no_pelunasan, no_faktur_jual, kode_kategori, kode_customer, total, ndiskon, disc_nominal, bayar) VALUES ('001', @p0, @p1, 'UMUM', @p2, 200000, 0, 0, 200000)", "LP" & Customer, "030415PS" & Customer, Customer)
+        Dim Screen As Proses_Tutup_Saldo_Hutang_Piutang = FromMenu(Of Proses_Tutup_Saldo_Hutang_Piutang)("Akuntansi", "Tutup Saldo Hutang Piutang")
+        Screen.CmbHP.SelectedIndex = 1
+        Screen.TxtTahun.Text = "2003"
+        For Each Month As Integer In New Integer() {4, 5}
+            Screen.CmbBulan.SelectedIndex = Month
+            Assert.Equal(New String() {"Proses tutup stock . . ? ?", "Proses tutup saldo . . ! !"}, Dialogs(Sub() Screen.BtnProses.PerformClick()).ToArray())
+        Next
+        Assert.Equal("350000,0000|1", String.Join("|", Rows("select total, inv from saldo_piutang where kode_customer = '" & Customer & "' and periode = '200305'").Rows(0).ItemArray))
+        Assert.Equal("350000,0000|1", String.Join("|", Rows("select total, inv from saldo_piutang where kode_customer = '" & Customer & "' and periode = '200306'").Rows(0).ItemArray))
+
+        Dim Supplier As String = "S" & NewAccountCode()
+        Exec("INSERT INTO suppliers (kode_perusahaan, kode_supplier, nama) VALUES ('001', @p0, @p1)", Supplier, "PEMASOK " & Supplier)
+        Exec("INSERT INTO saldo_hutang (kode_perusahaan, kode_supplier, Periode, total, inv) VALUES ('001', @p0, '200304', 300000, 1)", Supplier)
+        Exec("INSERT INTO Purchase (kode_perusahaan, no_faktur, tanggal, kode_supplier, gtotal) VALUES ('001', @p0, @p1, @p2, 1000000)", "030501PI" & Supplier, #5/1/2003#, Supplier)
+        Exec("INSERT INTO Pelunasan_Pembelian (Kode_Perusahaan, no_pelunasan, tanggal) VALUES ('001', @p0, @p1)", "LB" & Supplier, #5/20/2003#)
+        Exec("INSERT INTO Pelunasan_Pembelian_Details (kode_perusahaan, no_pelunasan, no_faktur_beli, kode_supplier, total, ndiskon, disc_nominal, bayar) VALUES ('001', @p0, @p1, @p2, 300000, 0, 0, 300000)", "LB" & Supplier, "030415PI" & Supplier, Supplier)
+        Screen.CmbHP.SelectedIndex = 0
+        Screen.CmbBulan.SelectedIndex = 4
+        Dialogs(Sub() Screen.BtnProses.PerformClick())
+        Assert.Equal("1000000,0000|1", String.Join("|", Rows("select total, inv from saldo_hutang where kode_supplier = '" & Supplier & "' and periode = '200305'").Rows(0).ItemArray))
+        Screen.Close()
+    End Sub
+
     ' ---- helpers: prerequisite rows, the journal screen ----
 
     ''' <summary>A six-digit account code no account of company 001 has yet, not ending in 000.</summary>
