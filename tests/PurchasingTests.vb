@@ -295,6 +295,28 @@ Public Class PurchasingTests
     End Sub
 
     ''' <summary>
+    ''' Pengeluaran Dana: an amount typed with a decimal point (1500.50) is stored as 1,500.50.
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentRequestKeepsTheDecimalsOfItsAmount()
+        Dim Request As Pengeluaran_Dana = FromMenu(Of Pengeluaran_Dana)("Pembelian", "Pengeluaran Dana")
+        ExecuteSql("delete from bank_keluar where kode_perusahaan = '001' and kode_account = '110200'")
+        ExecuteSql("insert into bank_keluar (kode_perusahaan, kode_account, inisial) values ('001', '110200', 'BK01')")
+        Request.BtnBersih.PerformClick()
+        Dim Code As String = Request.TxtKdTrans.Text
+        Press(Request.TxtKdTrans, Chr(13))
+        Request.TxtKet.Text = "BIAYA " & Code
+        Request.TxtRek.Text = "BANK A | 123 | PT JASA"
+        Request.CmbDebit.SelectedIndex = Request.CmbDebit.Items.IndexOf("610100 | BIAYA CHARGE EDC")
+        Request.CmbKasBank.SelectedIndex = Request.CmbKasBank.Items.IndexOf("110200 | BANK")
+        Request.TxtJlh.Text = "1500.50"
+        Request.CmbJenis.SelectedIndex = 0
+        Assert.Equal(New String() {"Anda yakin akan simpan?"}, Dialogs(Sub() Request.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(1500.5D, CDec(Scalar("select jumlah from pengeluaran_dana where kode_transaksi = '" & Code & "'")))
+        Request.Close()
+    End Sub
+
+    ''' <summary>
     ''' Daftar Purchase Invoice and Daftar Stock In: a supplier's invoice is found by its supplier
     ''' code, its lots are shown, it is marked checked and unchecked, reprinted, and the unchecked
     ''' list is printed; today's receipt is found, its lines shown and it is reprinted. A search by
