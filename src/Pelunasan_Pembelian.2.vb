@@ -249,7 +249,7 @@ Partial Public Class Pelunasan_Pembelian
     End Sub
 
     Private Sub LHutang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LHutang.DoubleClick
-        If LHutang.Items.Count = 0 Then Exit Sub
+        If LHutang.FocusedItem Is Nothing Then Exit Sub
         TxtNoFaktur.Text = LHutang.FocusedItem.Text
         GHutang.Visible = False
         Call TxtNoFaktur_Leave(LHutang, e)
