@@ -203,6 +203,7 @@ Partial Public Class Purchase_Order
     Private Sub LvSupplier_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvSupplier.DoubleClick
         Dim KdSupplier As String
 
+        If LvSupplier.FocusedItem Is Nothing Then Exit Sub
         KdSupplier = LvSupplier.FocusedItem.Text
         ' Setting the code fires TextChanged, which makes the list visible again. Hiding it must
         ' come after, and the lookup then fills the remaining supplier fields.
@@ -456,6 +457,7 @@ Partial Public Class Purchase_Order
     Private Sub LvBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvBarang.DoubleClick
         Dim KdBarang, SO, Jenis, Merk, Kat, KdModal, KdSup, Stock, HB, HJ As String
 
+        If LvBarang.FocusedItem Is Nothing Then Exit Sub
         KdBarang = LvBarang.FocusedItem.Text
         SO = LvBarang.FocusedItem.SubItems(1).Text
         Jenis = LvBarang.FocusedItem.SubItems(2).Text
