@@ -261,6 +261,7 @@ Partial Public Class Retur_Pembelian
 
     Private Sub LSupplier_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LSupplier.DoubleClick
         Dim KodeSupplier As String
+        If LSupplier.FocusedItem Is Nothing Then Exit Sub
         KodeSupplier = LSupplier.FocusedItem.Text
         TxtKdSupplier.Text = KodeSupplier
         LSupplier.Visible = False
@@ -281,6 +282,7 @@ Partial Public Class Retur_Pembelian
     ''' </summary>
     Private Sub LBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBarang.DoubleClick
         Dim KodeBarang, KdSo, Jenis, Merk, Kategori, Modal, HBeli, Supplier, Stock, NF_Beli As String
+        If LBarang.FocusedItem Is Nothing Then Exit Sub
         KodeBarang = LBarang.FocusedItem.Text
         KdSo = LBarang.FocusedItem.SubItems(1).Text
         Jenis = LBarang.FocusedItem.SubItems(2).Text
