@@ -503,7 +503,8 @@ Public Class PurchasingTests
 
     ''' <summary>
     ''' Rules of paying suppliers: an invoice cannot be paid above what is owed and a return only
-    ''' by its (negative) amount; a payment request marked rejected in Approval ends as status 5.
+    ''' by its (negative) amount; an invoice paid less a discount and offset by the return is
+    ''' journalled in balance; a payment request marked rejected in Approval ends as status 5.
     ''' </summary>
     <Fact>
     Public Sub PaymentsStayWithinTheDebtAndRejectedRequestsEnd()
@@ -522,6 +523,27 @@ Public Class PurchasingTests
         Payment.TxtBayar.Text = "50000"
         Assert.Equal(New String() {"Pembayaran retur harus negatif . . ! !"}, Dialogs(Sub() Press(Payment.TxtBayar, Chr(13))).ToArray())
         Assert.Equal(0, Payment.LFaktur.Items.Count)
+
+        ' The invoice is paid less a fixed discount and offset by the return: the payable is
+        ' debited with payment, discount and return together, and the journal balances.
+        Payment.TxtKeterangan.Text = "BAYAR " & Supplier
+        Payment.TxtKodePP.Text = "PP" & Unique()
+        Payment.TxtNoFaktur.Text = Invoice
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Payment.TxtNominal.Text = "20000"
+        Payment.TxtBayar.Text = "180000"
+        Dialogs(Sub() Press(Payment.TxtBayar, Chr(13)))
+        Payment.TxtNoFaktur.Text = Return_
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Dialogs(Sub() Press(Payment.TxtBayar, Chr(13)))
+        Assert.Equal("130.000", Payment.TxtTHutang.Text)
+        Payment.CmbCB.SelectedIndex = Payment.CmbCB.Items.IndexOf("TUNAI | 110100")
+        Payment.TxtJumlah.Text = "130000"
+        Payment.TxtKet.Text = "KAS"
+        Dialogs(Sub() Press(Payment.TxtKet, Chr(13)), New DialogResult() {DialogResult.No})
+        Dim Number As String = Payment.TxtNoVal.Text
+        Assert.Equal(New String() {"Anda yakin akan simpan data pelunasan ini . . ? ?"}, Dialogs(Sub() Payment.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(New Double() {150000, 150000, 130000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '110100'"))
         Payment.Close()
 
         Dim Code As String = Unique() & "/MSV/" & DateTime.Now.ToString("MM/yy")
