@@ -123,8 +123,9 @@ Public Class PurchasingTests
     ''' supplier to be replaced; the return and its lines are written, stock and the lots'
     ''' remaining quantities go down, the payable is debited against stock in a balanced journal
     ''' and the return is printed; the return is found in Daftar Retur Pembelian and opens there.
-    ''' When the goods come back, the return is marked so and stock and lots go up again. A return
-    ''' whose kind is not chosen is refused first.
+    ''' When the goods come back (one item, then the other, each receipt a document with its header),
+    ''' the return is marked so and stock and lots go up again. A return whose kind is not chosen is
+    ''' refused first.
     ''' </summary>
     <Fact>
     Public Sub ReturnToSupplierGoesBackAndComesBack()
@@ -169,9 +170,16 @@ Public Class PurchasingTests
         Select_(Back.LvRetur, Number)
         Raise(Back.LvRetur, "OnClick", EventArgs.Empty)
         Assert.Equal(New String() {"Pilih terlebih dahulu barang yang diterima . . ! !"}, Dialogs(Sub() Back.BtnSimpan.PerformClick()).ToArray())
+        ' The first item comes back alone, then the other: each receipt is a document of its own.
+        Back.LvDetails.Items.Cast(Of ListViewItem)().First(Function(I) I.SubItems(1).Text = First).Checked = True
+        Dialogs(Sub() Back.BtnSimpan.PerformClick())
+        Assert.Equal("T", Scalar("select kembali from retur_pembelian where no_retur_beli = '" & Number & "'"))
+        Select_(Back.LvRetur, Number)
+        Raise(Back.LvRetur, "OnClick", EventArgs.Empty)
         Back.ChkAll.Checked = True
         Dialogs(Sub() Back.BtnSimpan.PerformClick())
 
+        Assert.Equal(New Integer() {2, 5}, Column(Of Integer)("select sum(b.jumlah) from retur_pembelian_kembali a inner join retur_pembelian_kembali_details b on a.kode_perusahaan = b.kode_perusahaan and a.no_retur_beli = b.no_retur_beli where a.ref_no = '" & Number & "' group by a.no_retur_beli order by 1"))
         Assert.Equal("Y", Scalar("select kembali from retur_pembelian where no_retur_beli = '" & Number & "'"))
         Assert.Equal(7, CInt(Scalar("select sum(jumlah) from retur_pembelian_kembali_details where ref_no = '" & Number & "'")))
         Assert.Equal(New Integer() {3, 5}, Column(Of Integer)("select stock from barang where kode_supplier = '" & Supplier & "' order by kode_barang"))
