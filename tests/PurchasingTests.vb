@@ -512,7 +512,7 @@ Public Class PurchasingTests
     ''' <summary>
     ''' Rules of paying suppliers: an invoice cannot be paid above what is owed and a return only
     ''' by its (negative) amount; an invoice paid less a discount and offset by the return is
-    ''' journalled in balance; a payment request marked rejected in Approval ends as status 5.
+    ''' journalled in balance, and its rest offset by a second return with nothing to pay; a payment request marked rejected in Approval ends as status 5.
     ''' </summary>
     <Fact>
     Public Sub PaymentsStayWithinTheDebtAndRejectedRequestsEnd()
@@ -552,6 +552,22 @@ Public Class PurchasingTests
         Dim Number As String = Payment.TxtNoVal.Text
         Assert.Equal(New String() {"Anda yakin akan simpan data pelunasan ini . . ? ?"}, Dialogs(Sub() Payment.BtnSimpan.PerformClick()).ToArray())
         Assert.Equal(New Double() {150000, 150000, 130000}, Column(Of Double)("select sum(b.debit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' union all select sum(b.kredit) from jurnal a inner join detail_jurnal b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Number & "' and b.kode_account = '110100'"))
+
+        ' The rest of the invoice is settled by a second return of the same amount, with nothing to pay.
+        Dim Second As String = NewReturn(Supplier, 20000)
+        Payment.TxtKeterangan.Text = "POTONG RETUR " & Supplier
+        Payment.TxtKodePP.Text = "PP" & Unique()
+        Payment.TxtNoFaktur.Text = Invoice
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal("20.000", Payment.TxtNilai.Text)
+        Dialogs(Sub() Press(Payment.TxtBayar, Chr(13)))
+        Payment.TxtNoFaktur.Text = Second
+        Raise(Payment.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Dialogs(Sub() Press(Payment.TxtBayar, Chr(13)), New DialogResult() {DialogResult.No})
+        Assert.Equal("0", Payment.TxtTHutang.Text)
+        Assert.Equal(New String() {"Anda yakin akan simpan data pelunasan ini . . ? ?"}, Dialogs(Sub() Payment.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("Y", Scalar("select lunas from purchase where no_faktur = '" & Invoice & "'"))
+        Assert.Equal("Y", Scalar("select flag_pakai from retur_pembelian where no_retur_beli = '" & Second & "'"))
         Payment.Close()
 
         Dim Code As String = Unique() & "/MSV/" & DateTime.Now.ToString("MM/yy")
