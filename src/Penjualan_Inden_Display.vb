@@ -85,7 +85,9 @@ Public Class Penjualan_Inden_Display
                     ' Single quotes are doubled so the typed text stays inside the string literal.
                     SQL = SQL & "AND dbo.Penjualan_Inden_Details." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
                 Case Else
-                    SQL = SQL & "AND dbo.Customers." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
+                    If CmbKolom.Text <> "" Then
+                        SQL = SQL & "AND dbo.Customers." & CmbKolom.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%'"
+                    End If
             End Select
         End If
         ' Sorting by No_Faktur within each date keeps all rows of one invoice adjacent, which the
