@@ -156,6 +156,7 @@ Partial Public Class L_Penjualan
                     Next
                     ' The SQL condition takes the list in parentheses, while the Crystal formula
                     ' below takes it in square brackets.
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "and dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                     CRSF += "and {Penjualan_Details.Kode_Barang} in [" & xBrg & "]"
                 End If
@@ -288,6 +289,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                 End If
 
@@ -440,6 +442,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                 End If
 
@@ -588,6 +591,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                 End If
 
@@ -725,6 +729,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                 End If
 
@@ -866,6 +871,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "AND dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                 End If
 
@@ -1015,6 +1021,7 @@ Partial Public Class L_Penjualan
                             xBrg += ","
                         End If
                     Next
+                    If LBarang1.Items.Count = 0 Then xBrg = "''"
                     SQL += "and dbo.Penjualan_Details.Kode_Barang in (" & xBrg & ")"
                     CRSF += "and {Penjualan_Details.Kode_Barang} in [" & xBrg & "]"
                 End If
