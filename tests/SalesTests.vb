@@ -393,7 +393,7 @@ Public Class SalesTests
         Screen.TxtBayar.Text = "400000"
         Assert.Equal(New String() {"Jumlah bayar anda tidak boleh lebih dari nilai piutang . . ! !"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13))).ToArray())
         Screen.TxtBayar.Text = "200000"
-        Assert.Equal(New String() {"Input faktur lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13)), {DialogResult.No}).ToArray())
+        Assert.Equal(New String() {"Jumlah bayar anda kurang dari nilai piutang, lanjut . . ? ?", "Input faktur lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtBayar, Chr(13)), {DialogResult.Yes, DialogResult.No}).ToArray())
         Screen.CmbCB.SelectedIndex = Screen.CmbCB.FindString("TUNAI")
         Screen.TxtJumlah.Text = "100000"
         Dialogs(Sub() Press(Screen.TxtKet, Chr(13)), {DialogResult.No})
