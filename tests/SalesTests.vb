@@ -42,6 +42,27 @@ Public Class SalesTests
     End Sub
 
     ''' <summary>
+    ''' Faktur Penjualan: a cash discount over the company's limit is refused and set back to 0,
+    ''' and the line total is the whole price again.
+    ''' </summary>
+    <Fact>
+    Public Sub CashDiscountOverTheLimitIsRefusedAndTheLineTotalStaysWhole()
+        Dim Kode As String = "K" & Unique()
+        Dim Lot1 As Integer = Lot(Kode & "A", 5, 100000, 150000)
+        Dim Screen As Penjualan = FromMenu(Of Penjualan)("Penjualan", "Faktur Penjualan")
+
+        Screen.TxtScan.Text = CStr(Lot1)
+        Press(Screen.TxtScan, Chr(13))
+        Screen.TxtJlh.Text = "1"
+        Screen.ChkDisc.Checked = True
+        Assert.Equal("150.000", Screen.TxtTotal.Text)
+        Assert.Equal(New String() {"Diskon tidak boleh lebih dari Rp." & Format(xBatasDiskon, "N0") & "!"}, Dialogs(Sub() Screen.TxtDiscN.Text = CStr(xBatasDiskon + 1000)).ToArray())
+        Assert.Equal("0", Screen.TxtDiscN.Text)
+        Assert.Equal("150.000", Screen.TxtTotal.Text)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Daftar Penjualan: the day's sales list shows the invoice and its lines; a double-click opens
     ''' it in Faktur Penjualan, and Cetak Ulang prints its slip again.
     ''' </summary>
