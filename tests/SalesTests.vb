@@ -194,6 +194,29 @@ Public Class SalesTests
         Screen.Close()
     End Sub
     ''' <summary>
+    ''' A return of two pieces of one item and one of another puts the cost of all three pieces back
+    ''' in stock in its journal (2 x 100.000 + 40.000).
+    ''' </summary>
+    <Fact>
+    Public Sub ReturnOfSeveralPiecesPutsTheCostOfEachPieceBackInStock()
+        Dim Kode As String = "Q" & Unique()
+        Dim Faktur As String = Terjual(Kode, True)
+        Dim Customer As String = CStr(Scalar("select kode_customer from penjualan where no_faktur = '" & Faktur & "'"))
+        Dim Screen As Retur_Penjualan = FromMenu(Of Retur_Penjualan)("Penjualan", "Retur Penjualan")
+
+        Screen.TxtKdCust.Text = Customer
+        Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
+        Screen.TxtKet.Text = "RUSAK"
+        Screen.TxtNoFak.Text = Faktur
+        Kembali(Screen, Kode & "A", "2")
+        Kembali(Screen, Kode & "B")
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        Dim Retur As String = CStr(Scalar("select no_retur_jual from retur_penjualan where no_faktur_jual = '" & Faktur & "'"))
+        Assert.Equal(240000D, Persediaan(Retur))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Pelunasan Penjualan: a credit invoice is collected in full in cash, with or without a
     ''' discount; the invoice is marked paid, the settlement and its payment are posted and the
     ''' journal takes the cash and the discount against the receivable. Deleting a cash sale's
@@ -440,13 +463,13 @@ Public Class SalesTests
 #Region "Helpers"
     ''' <summary>
     ''' One item of the invoice back: its code brings up the invoice's lines, the line is picked,
-    ''' one piece, Enter on the nominal discount adds it.
+    ''' one piece (or Jumlah), Enter on the nominal discount adds it.
     ''' </summary>
-    Private Shared Sub Kembali(ByVal Screen As Retur_Penjualan, ByVal Kode As String)
+    Private Shared Sub Kembali(ByVal Screen As Retur_Penjualan, ByVal Kode As String, Optional ByVal Jumlah As String = "1")
         Screen.TxtKdBarang.Text = Kode
         Screen.LBarang.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Kode).Focused = True
         Raise(Screen.LBarang, "OnDoubleClick", EventArgs.Empty)
-        Screen.TxtJlh.Text = "1"
+        Screen.TxtJlh.Text = Jumlah
         Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
     End Sub
 
@@ -536,6 +559,11 @@ Public Class SalesTests
     End Function
 
     ''' <summary>The journal of Ref is posted and balances at Total on each side.</summary>
+    ''' <summary>The cost put back in stock by a return's journal (its PERSEDIAAN debit).</summary>
+    Private Shared Function Persediaan(ByVal Retur As String) As Decimal
+        Return CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Retur & "' and b.keterangan = 'PERSEDIAAN|" & Retur & "'"))
+    End Function
+
     Private Shared Sub AssertJurnal(ByVal Ref As String, ByVal Total As Decimal)
         Dim Sums As DataTable = Rows("select sum(b.debit) as d, sum(b.kredit) as k from jurnal as a inner join detail_jurnal as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_voucher = b.kode_voucher where a.ref_no = '" & Ref & "'")
         Assert.Equal(Total, CDec(Sums.Rows(0)("d")))
