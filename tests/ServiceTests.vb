@@ -291,6 +291,31 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A drop-off order finished but not yet picked up, with "Nota Hilang" chosen: the order is
+    ''' saved as finished, and the lost-receipt statement is refused with its warning because the
+    ''' order holds no lost-receipt mark until pickup (nota_hilang still empty).
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffFinishedWithoutPickupRefusesTheLostReceiptStatement()
+        Masters()
+        Dim Faktur As String = NewOrder("3", 80000, 0)
+        Dim Screen As Service_Jam_Ditinggal_Selesai = FromMenu(Of Service_Jam_Ditinggal_Selesai)("Service", "Service Ditinggal Selesai")
+        Screen.BtnTampil.PerformClick()
+        PickFromList(Screen.LvService, Faktur)
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.ChkSelesai.Checked = True
+                                                      Screen.CmbHilang.SelectedIndex = 1
+                                                      Screen.TxtPenerima.Text = "adik pemilik"
+                                                      TakePhoto(Faktur & " 1", Screen.BtnAdd)
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.Yes})
+
+        Assert.Equal(New String() {"Simpan data service jam?", "Service ini tidak ada nota hilang atau diwakilkan!"}, Messages.ToArray())
+        Assert.True(IsDBNull(Scalar("select nota_hilang from service_jam where no_faktur = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' A level 3 clerk cancels a quick service: the Otorisasi dialog refuses the supervisor's wrong
     ''' password and stays open, accepts the right one, then the order is flagged cancelled with
     ''' the clerk, time and reason, and the cancellation slip prints.
