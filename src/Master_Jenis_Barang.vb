@@ -200,18 +200,18 @@ Public Class Master_Jenis_Barang
         If ans = vbYes Then
             OpenConn()
 
-            If Ketemu("Merk_Barang", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Kategori_Barang", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Barang", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Adjustment_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Penjualan_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Purchase_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Purchase_Order_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Retur_Pembelian_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Retur_Pembelian_Kembali_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Retur_Penjualan_Details", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Saldo_Stock", TxtKdJenis.Text) Then Exit Sub
-            If Ketemu("Transfer_Stock_Details", TxtKdJenis.Text) Then Exit Sub
+            If Ketemu("Merk_Barang", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Kategori_Barang", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Barang", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Adjustment_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Penjualan_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Purchase_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Purchase_Order_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Pembelian_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Pembelian_Kembali_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Penjualan_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Saldo_Stock", TxtKdJenis.Text) Then CloseConn() : Exit Sub
+            If Ketemu("Transfer_Stock_Details", TxtKdJenis.Text) Then CloseConn() : Exit Sub
 
             Execute("Delete From jenis_barang where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_jenis = '" & TxtKdJenis.Text.Replace("'", "''") & "'")
             CloseConn()
