@@ -289,20 +289,20 @@ Public Class Master_Stock_Owner
             OpenConn()
             ' Deletion runs only when none of the twelve checks finds a row. The first table found
             ' is the one named to the user.
-            If Ketemu("Barang", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Adjustment_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Penjualan_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Purchase_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Purchase_Order_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Retur_Pembelian_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Retur_Pembelian_Kembali_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Retur_Penjualan_Details", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Saldo_Stock", TxtKode.Text) = True Then Exit Sub
+            If Ketemu("Barang", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Adjustment_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Penjualan_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Purchase_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Purchase_Order_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Pembelian_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Pembelian_Kembali_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Retur_Penjualan_Details", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Saldo_Stock", TxtKode.Text) = True Then CloseConn() : Exit Sub
             ' A transfer references a stock owner in three roles, so each column is checked
             ' separately.
-            If Ketemu("Transfer_Stock_Details", "gudang_asal", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Transfer_Stock_Details", "gudang_transit", TxtKode.Text) = True Then Exit Sub
-            If Ketemu("Transfer_Stock_Details", "gudang_tujuan", TxtKode.Text) = True Then Exit Sub
+            If Ketemu("Transfer_Stock_Details", "gudang_asal", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Transfer_Stock_Details", "gudang_transit", TxtKode.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Transfer_Stock_Details", "gudang_tujuan", TxtKode.Text) = True Then CloseConn() : Exit Sub
             ' Scoped by company, so the same code under another company is untouched.
             Execute("Delete From stock_owner where Kode_Perusahaan = '" & KodePerusahaan & "' and kode_stock_owner = '" & SafeSql(TxtKode.Text) & "'", False)
             CloseConn()
