@@ -180,8 +180,8 @@ Public Class Master_Cara_Bayar
         IsiPesan = MessageBox.Show("Anda yakin data ini akan dihapus . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If IsiPesan = vbYes Then
             OpenConn()
-            If Ketemu("Pelunasan_Penjualan_Bayar", TxtCB.Text) = True Then Exit Sub
-            If Ketemu("Pelunasan_Pembelian_Bayar", TxtCB.Text) = True Then Exit Sub
+            If Ketemu("Pelunasan_Penjualan_Bayar", TxtCB.Text) = True Then CloseConn() : Exit Sub
+            If Ketemu("Pelunasan_Pembelian_Bayar", TxtCB.Text) = True Then CloseConn() : Exit Sub
             Execute("Delete From cara_bayar where Kode_Perusahaan = '" & KodePerusahaan & "' and cara_bayar = '" & TxtCB.Text.Replace("'", "''") & "'", False)
             CloseConn()
         Else
