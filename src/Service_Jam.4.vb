@@ -222,9 +222,8 @@ Partial Public Class Service_Jam
         End Using
 
         Dim I As Integer
-        ' Only rows with blacklist = 'T' match. Any other code, blacklisted or not, goes to the
-        ' not-found branch.
-        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "' and blacklist = 'T'"
+        ' A blacklisted customer is found too, so the blacklist warning below can show.
+        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "'"
         Using DR As SqlDataReader = Open(SQL, False)
             If DR.Read Then
                 TxtKdCust.Text = DR("kode_customer")
