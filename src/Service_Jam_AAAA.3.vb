@@ -172,7 +172,7 @@ Partial Public Class Service_Jam_AAAA
             End If
         End Using
 
-        SQL = "select * from customers where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "' and blacklist = 'T'"
+        SQL = "select * from customers where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "'"
 
         Using Rs As SqlDataReader = Open(SQL, False)
 
