@@ -252,7 +252,7 @@ Loop2:
             End If
         End Using
 
-        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "' and blacklist = 'T'"
+        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "'"
         Using MyView As SqlDataReader = Open(SQL, False)
             If MyView.Read = True Then
                 TxtKdCust.Text = MyView.Item("kode_customer")
