@@ -24,7 +24,7 @@ Partial Public Class Service_Jam_Ditinggal
             If DR_interfacing.Read = True Then customer_umum = DR_interfacing("customer_umum")
         End Using
 
-        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "' and blacklist = 'T'"
+        SQL = "select * from customers where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & Replace(TxtKdCust.Text, "'", "''") & "'"
         Using DR As SqlDataReader = Open(SQL, False)
             If DR.Read = True Then
                 TxtKdCust.Text = DR.Item("kode_customer")
