@@ -28,7 +28,7 @@ Partial Public Class Adjustment_Stock
                     ' Limits the printed records to this company and this adjustment number.
                     .RecordSelectionFormula = CRSF
                     .SummaryInfo.ReportTitle = ""
-                    CRV.Text = CRV.Text & " | Faktur Adjustment"
+                    If Not CRV.Text.EndsWith(" | Faktur Adjustment") Then CRV.Text = CRV.Text & " | Faktur Adjustment"
                     CRV.CrystalReportViewer1.ReportSource = rptDoc
                     CRV.CrystalReportViewer1.DisplayGroupTree = False
                     CRV.Refresh()
