@@ -171,7 +171,7 @@ Partial Module General_Module
                 Rpt1.SummaryInfo.ReportTitle = ""
 
                 With Print_Form2
-                    .Text += " | Kartu Garansi"
+                    If Not .Text.EndsWith(" | Kartu Garansi") Then .Text += " | Kartu Garansi"
                     .CrystalReportViewer1.ReportSource = Rpt1
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
