@@ -243,7 +243,7 @@ Partial Module General_Module
                     Else
                         myReport.SummaryInfo.ReportTitle = "Pengambilan Barang Service"
                     End If
-                    .Text = .Text & " | Tanda Terima Barang"
+                    If Not .Text.EndsWith(" | Tanda Terima Barang") Then .Text = .Text & " | Tanda Terima Barang"
                     .CrystalReportViewer1.ReportSource = myReport
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
@@ -289,7 +289,7 @@ Partial Module General_Module
 
                     myReport.RecordSelectionFormula = CRSF
                     myReport.SummaryInfo.ReportTitle = "Pengambilan Barang Service (Klaim Garansi)"
-                    .Text = .Text & " | Tanda Terima Barang"
+                    If Not .Text.EndsWith(" | Tanda Terima Barang") Then .Text = .Text & " | Tanda Terima Barang"
                     .CrystalReportViewer1.ReportSource = myReport
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
@@ -363,7 +363,7 @@ Partial Module General_Module
                         ' The title is blank so this statement carries no report title.
                         myReport.SummaryInfo.ReportTitle = ""
                         'Lewat Cristal
-                        .Text = .Text & " | Surat Pernyataan"
+                        If Not .Text.EndsWith(" | Surat Pernyataan") Then .Text = .Text & " | Surat Pernyataan"
                         .CrystalReportViewer1.ReportSource = myReport
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
