@@ -143,7 +143,7 @@ Partial Module General_Module
                     Report.RecordSelectionFormula = CRSF
                     Report.SummaryInfo.ReportTitle = ""
                     With Print_Form2
-                        .Text = .Text & " | Kartu Garansi"
+                        If Not .Text.EndsWith(" | Kartu Garansi") Then .Text = .Text & " | Kartu Garansi"
                         .CrystalReportViewer1.ReportSource = Report
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
