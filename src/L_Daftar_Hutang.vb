@@ -338,7 +338,7 @@ Public Class L_Daftar_Hutang
                             crParameterFieldDefinition.ApplyCurrentValues(crParameterValues)
                         End If
 
-                        .Text = .Text & " | Laporan Daftar Hutang | " & CmbJenis.Text
+                        If Not .Text.EndsWith(" | Laporan Daftar Hutang | " & CmbJenis.Text) Then .Text = .Text & " | Laporan Daftar Hutang | " & CmbJenis.Text
                         .CrystalReportViewer1.ReportSource = LPrint
                         ' This hides the viewer's group tree panel.
                         .CrystalReportViewer1.DisplayGroupTree = False
@@ -506,7 +506,7 @@ Public Class L_Daftar_Hutang
                             crParameterFieldDefinition.ApplyCurrentValues(crParameterValues)
                         End If
 
-                        .Text = .Text & " | Laporan Daftar Hutang | " & CmbJenis.Text
+                        If Not .Text.EndsWith(" | Laporan Daftar Hutang | " & CmbJenis.Text) Then .Text = .Text & " | Laporan Daftar Hutang | " & CmbJenis.Text
                         .CrystalReportViewer1.ReportSource = LPrint
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
