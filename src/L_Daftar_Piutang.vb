@@ -327,7 +327,7 @@ Public Class L_Daftar_Piutang
                             Info = Info & "Status Tanggal : " & Format(Tgl1.Value, "dd MMM yyyy")
                         End If
                         rpt.SummaryInfo.ReportTitle = Info
-                        .Text = .Text & " | Laporan Daftar Piutang | " & CmbJenis.Text
+                        If Not .Text.EndsWith(" | Laporan Daftar Piutang | " & CmbJenis.Text) Then .Text = .Text & " | Laporan Daftar Piutang | " & CmbJenis.Text
                         .CrystalReportViewer1.ReportSource = rpt
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
@@ -475,7 +475,7 @@ Public Class L_Daftar_Piutang
                             Info = Info & "Status Tanggal : " & Format(Tgl1.Value, "dd MMM yyyy")
                         End If
                         rpt.SummaryInfo.ReportTitle = Info
-                        .Text = .Text & " | Laporan Daftar Piutang | " & CmbJenis.Text
+                        If Not .Text.EndsWith(" | Laporan Daftar Piutang | " & CmbJenis.Text) Then .Text = .Text & " | Laporan Daftar Piutang | " & CmbJenis.Text
                         .CrystalReportViewer1.ReportSource = rpt
                         .CrystalReportViewer1.DisplayGroupTree = False
                         .Refresh()
