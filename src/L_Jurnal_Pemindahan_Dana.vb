@@ -257,7 +257,7 @@ Public Class L_Jurnal_Pemindahan_Dana
                     'menampilkan parameter dari q crystal report
                     rptDoc.SummaryInfo.ReportTitle = "SO : " & CmbSO.Text & " | " & CmbTgl.Text & " : " & Format(Tgl1.Value, "dd-MM-yyyy") & " s/d " & Format(Tgl2.Value, "dd-MM-yyyy") & " | Acc : " & CmbAcc.Text
 
-                    .Text = .Text & " | Laporan Jurnal Pemindahan Dana"
+                    If Not .Text.EndsWith(" | Laporan Jurnal Pemindahan Dana") Then .Text = .Text & " | Laporan Jurnal Pemindahan Dana"
                     .CrystalReportViewer1.ReportSource = rptDoc
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
