@@ -207,7 +207,7 @@ Partial Public Class L_Pelunasan_Pembelian
                     ' When no filter is chosen, the title shows GABUNGAN for payment method and
                     ' user.
                     cr.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    Pr.Text += " | Laporan Pelunasan Pembelian Rekap "
+                    If Not Pr.Text.EndsWith(" | Laporan Pelunasan Pembelian Rekap ") Then Pr.Text += " | Laporan Pelunasan Pembelian Rekap "
                     Pr.CrystalReportViewer1.ReportSource = cr : Pr.CrystalReportViewer1.DisplayGroupTree = False
                     Pr.Refresh() : Pr.Show()
                 End If
@@ -277,7 +277,7 @@ Partial Public Class L_Pelunasan_Pembelian
                     cr.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     cr.RecordSelectionFormula = "{Laporan_Pelunasan_Pembelian_Rekap.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Laporan_Pelunasan_Pembelian_Rekap.UserID} = '" & UserID & "'"
                     cr.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    Pr.Text += " | Laporan Pelunasan Pembelian Detail "
+                    If Not Pr.Text.EndsWith(" | Laporan Pelunasan Pembelian Detail ") Then Pr.Text += " | Laporan Pelunasan Pembelian Detail "
                     Pr.CrystalReportViewer1.ReportSource = cr : Pr.CrystalReportViewer1.DisplayGroupTree = False
                     Pr.Refresh() : Pr.Show()
                 End If
@@ -346,7 +346,7 @@ Partial Public Class L_Pelunasan_Pembelian
                     ' first render already uses the full selection.
                     cr.RecordSelectionFormula = CRSF
                     cr.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    Pr.Text += " | Laporan Rekap Pelunasan Pembelian Per Supplier "
+                    If Not Pr.Text.EndsWith(" | Laporan Rekap Pelunasan Pembelian Per Supplier ") Then Pr.Text += " | Laporan Rekap Pelunasan Pembelian Per Supplier "
                     Pr.CrystalReportViewer1.ReportSource = cr : Pr.CrystalReportViewer1.DisplayGroupTree = False
                     Pr.Refresh() : Pr.Show()
                 End If
