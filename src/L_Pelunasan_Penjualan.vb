@@ -321,7 +321,7 @@ Public Class L_Pelunasan_Penjualan
                     ' The title repeats the chosen filters, showing GABUNGAN where no filter was
                     ' applied.
                     LP.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cabang : " & CmbSO.Text & " | Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Rekap "
+                    If Not ReportViewer.Text.EndsWith(" | " & "Laporan Pelunasan Penjualan Rekap ") Then ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Rekap "
                     ReportViewer.CrystalReportViewer1.ReportSource = LP
                     ReportViewer.CrystalReportViewer1.DisplayGroupTree = False
                     ReportViewer.Refresh()
@@ -443,7 +443,7 @@ Public Class L_Pelunasan_Penjualan
 
                     LP.RecordSelectionFormula = "{Laporan_Pelunasan_Penjualan_Rekap.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Laporan_Pelunasan_Penjualan_Rekap.UserID} = '" & UserID & "'"
                     LP.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cabang : " & CmbSO.Text & " | Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Rekap "
+                    If Not ReportViewer.Text.EndsWith(" | " & "Laporan Pelunasan Penjualan Rekap ") Then ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Rekap "
                     ReportViewer.CrystalReportViewer1.ReportSource = LP
                     ReportViewer.CrystalReportViewer1.DisplayGroupTree = False
                     ReportViewer.Refresh()
@@ -543,7 +543,7 @@ Public Class L_Pelunasan_Penjualan
 
                     LP.RecordSelectionFormula = "{Laporan_Pelunasan_Penjualan_Rekap.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Laporan_Pelunasan_Penjualan_Rekap.UserID} = '" & UserID & "'"
                     LP.SummaryInfo.ReportTitle = "Periode : " & Format(Tgl1.Value, "dd MMM yyyy") & " s/d " & Format(Tgl2.Value, "dd MMM yyyy") & vbCr & "Cabang : " & CmbSO.Text & " | Cara Bayar : " & CmbCB.Text & " | User ID : " & CmbUser.Text
-                    ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Detail "
+                    If Not ReportViewer.Text.EndsWith(" | " & "Laporan Pelunasan Penjualan Detail ") Then ReportViewer.Text = ReportViewer.Text & " | " & "Laporan Pelunasan Penjualan Detail "
                     ReportViewer.CrystalReportViewer1.ReportSource = LP
                     ReportViewer.CrystalReportViewer1.DisplayGroupTree = False
                     ReportViewer.Refresh()
