@@ -28,7 +28,7 @@ Partial Public Class Pelunasan_Pembelian
                 ' The Terbilang value must be applied before the report is handed to the viewer.
                 crParameterFieldDefinition.ApplyCurrentValues(crParameterValues)
 
-                .Text &= " | Rencana Pelunasan Hutang"
+                If Not .Text.EndsWith(" | Rencana Pelunasan Hutang") Then .Text &= " | Rencana Pelunasan Hutang"
                 .CrystalReportViewer1.ReportSource = Report
                 .CrystalReportViewer1.DisplayGroupTree = False
                 .Refresh()
