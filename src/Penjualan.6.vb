@@ -282,7 +282,7 @@ Partial Public Class Penjualan
                     CRSF = CRSF & "and {Penjualan_Details.Kode_Jenis} = 'BT'"
                     Cr.RecordSelectionFormula = CRSF
                     Cr.SummaryInfo.ReportTitle = ""
-                    .Text = .Text & " | Garansi Baterai"
+                    If Not .Text.EndsWith(" | Garansi Baterai") Then .Text = .Text & " | Garansi Baterai"
                     .CrystalReportViewer1.ReportSource = Cr
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
