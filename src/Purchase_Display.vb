@@ -282,7 +282,7 @@ Public Class Purchase_Display
                     param.ApplyCurrentValues(Vals)
 
                     RPT.SummaryInfo.ReportTitle = ""
-                    .Text = .Text & " | " & "Purchase Invoice"
+                    If Not .Text.EndsWith(" | " & "Purchase Invoice") Then .Text = .Text & " | " & "Purchase Invoice"
                     .CrystalReportViewer1.ReportSource = RPT
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
