@@ -156,7 +156,7 @@ Partial Public Class Purchase_Order
                     CRSF = "{Purchase_Order.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Purchase_Order.No_faktur} = '" & TxtNoFaktur.Text & "'"
                     CR.RecordSelectionFormula = CRSF
                     CR.SummaryInfo.ReportTitle = ""
-                    .Text = .Text & " | Faktur Purchase Order"
+                    If Not .Text.EndsWith(" | Faktur Purchase Order") Then .Text = .Text & " | Faktur Purchase Order"
                     .CrystalReportViewer1.ReportSource = CR
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
