@@ -434,7 +434,7 @@ Public Class Purchase_Order_Otorisasi
                 crParameterValues.Add(crParameterDiscreteValue)
                 crParameterFieldDefinition.ApplyCurrentValues(crParameterValues)
                 rpt.SummaryInfo.ReportTitle = ""
-                .Text = .Text & " | Purchase Invoice"
+                If Not .Text.EndsWith(" | Purchase Invoice") Then .Text = .Text & " | Purchase Invoice"
                 .CrystalReportViewer1.ReportSource = rpt
                 .CrystalReportViewer1.DisplayGroupTree = False
                 .Refresh()
