@@ -628,7 +628,7 @@ Public Class Purchase_Preorder
                 CRSF = "{Purchase_PreOrder.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Purchase_PreOrder.No_faktur} = '" & Replace(TxtNoFaktur.Text, "'", "''") & "'"
                 MyReport.RecordSelectionFormula = CRSF
                 MyReport.SummaryInfo.ReportTitle = ""
-                .Text = .Text & " | Faktur Purchase Preorder"
+                If Not .Text.EndsWith(" | Faktur Purchase Preorder") Then .Text = .Text & " | Faktur Purchase Preorder"
                 .CrystalReportViewer1.ReportSource = MyReport
                 .CrystalReportViewer1.DisplayGroupTree = False
                 .Refresh()
