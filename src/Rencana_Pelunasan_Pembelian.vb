@@ -459,7 +459,7 @@ Public Class Rencana_Pelunasan_Pembelian
                     DSy.Value = SayRupiah(CStr(ChangeDotToNothing(TxtGTotal.Text)), True)
                     ParamValues.Add(DSy)
                     ParamField.ApplyCurrentValues(ParamValues)
-                    .Text = .Text & " | Rencana Pelunasan Hutang"
+                    If Not .Text.EndsWith(" | Rencana Pelunasan Hutang") Then .Text = .Text & " | Rencana Pelunasan Hutang"
                     .CrystalReportViewer1.ReportSource = Report
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
