@@ -36,7 +36,7 @@ Partial Public Class Retur_Pembelian
                 CRSF = "{Retur_Pembelian.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Retur_Pembelian.No_Retur_Beli} = '" & TxtNoFaktur.Text.Replace("'", "''") & "'"
                 Rpt.RecordSelectionFormula = CRSF
                 Rpt.SummaryInfo.ReportTitle = ""
-                FrmPrint.Text = FrmPrint.Text & " | Faktur Retur Pembelian"
+                If Not FrmPrint.Text.EndsWith(" | Faktur Retur Pembelian") Then FrmPrint.Text = FrmPrint.Text & " | Faktur Retur Pembelian"
                 FrmPrint.CrystalReportViewer1.ReportSource = Rpt
                 FrmPrint.CrystalReportViewer1.DisplayGroupTree = False
                 FrmPrint.Refresh()
