@@ -64,7 +64,7 @@ Partial Public Class Service_Jam
                     Field.ApplyCurrentValues(parameters)
 
                     'FUNGSI PENCETAKAN FAKTUR
-                    .Text &= " | Faktur Service Jam"
+                    If Not .Text.EndsWith(" | Faktur Service Jam") Then .Text &= " | Faktur Service Jam"
 
                     .CrystalReportViewer1.ReportSource = _Report
                     .CrystalReportViewer1.DisplayGroupTree = False
