@@ -211,7 +211,7 @@ Partial Public Class Service_Jam
                 CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & No_Faktur & "'"
                 CR.RecordSelectionFormula = CRSF
                 CR.SummaryInfo.ReportTitle = FL_Name
-                PFM.Text = PFM.Text & " | Faktur Service Jam"
+                If Not PFM.Text.EndsWith(" | Faktur Service Jam") Then PFM.Text = PFM.Text & " | Faktur Service Jam"
                 PFM.CrystalReportViewer1.ReportSource = CR
                 PFM.CrystalReportViewer1.DisplayGroupTree = False
                 PFM.Refresh()
