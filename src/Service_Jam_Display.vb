@@ -545,7 +545,7 @@ Public Class Service_Jam_Display
                     pdI = F("No_Bayar") : pdIV = pdI.CurrentValues
                     V = New CrystalDecisions.Shared.ParameterDiscreteValue : V.Value = Jenis : pdIV.Add(V) : pdI.ApplyCurrentValues(pdIV)
 
-                    .Text &= " | Faktur Service Jam"
+                    If Not .Text.EndsWith(" | Faktur Service Jam") Then .Text &= " | Faktur Service Jam"
                     .CrystalReportViewer1.ReportSource = Pel
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh() : .Show()
