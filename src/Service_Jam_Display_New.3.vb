@@ -74,7 +74,7 @@ Partial Public Class Service_Jam_Display_New
                     ppv.Add(PV)
                     ParamField.ApplyCurrentValues(ppv)
 
-                    .Text &= " | Faktur Service Jam"
+                    If Not .Text.EndsWith(" | Faktur Service Jam") Then .Text &= " | Faktur Service Jam"
                     .CrystalReportViewer1.ReportSource = rptdoc
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
