@@ -87,7 +87,7 @@ Partial Public Class Service_Jam_Selesai
                     crParameterValues.Add(crParameterDiscreteValue)
                     crParameterFieldLocation.ApplyCurrentValues(crParameterValues)
 
-                    .Text = .Text & " | Faktur Service Jam"
+                    If Not .Text.EndsWith(" | Faktur Service Jam") Then .Text = .Text & " | Faktur Service Jam"
                     .CrystalReportViewer1.ReportSource = Report
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
@@ -154,7 +154,7 @@ Partial Public Class Service_Jam_Selesai
                 Report.SummaryInfo.ReportTitle = ""
 
                 With Print_Form1
-                    .Text = .Text & " | Kartu Garansi Service"
+                    If Not .Text.EndsWith(" | Kartu Garansi Service") Then .Text = .Text & " | Kartu Garansi Service"
                     .CrystalReportViewer1.ReportSource = Report
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
@@ -271,7 +271,7 @@ Partial Public Class Service_Jam_Selesai
                 Report.SummaryInfo.ReportTitle = ""
 
                 With Print_Form2
-                    .Text = .Text & " | Kartu Garansi Baterai"
+                    If Not .Text.EndsWith(" | Kartu Garansi Baterai") Then .Text = .Text & " | Kartu Garansi Baterai"
                     .CrystalReportViewer1.ReportSource = Report
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
