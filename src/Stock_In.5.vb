@@ -25,7 +25,7 @@ Partial Public Class Stock_In
             CRSF = "{Stock_In.Kode_Perusahaan} = '" & Replace(KodePerusahaan, "'", "''") & "' and {Stock_In.No_faktur} = '" & Replace(TxtNoFaktur.Text, "'", "''") & "'"
             Report.RecordSelectionFormula = CRSF
             Report.SummaryInfo.ReportTitle = ""
-            CR.Text &= " | Faktur Stock In"
+            If Not CR.Text.EndsWith(" | Faktur Stock In") Then CR.Text &= " | Faktur Stock In"
             CR.CrystalReportViewer1.ReportSource = Report
             CR.CrystalReportViewer1.DisplayGroupTree = False
             CR.Refresh()
