@@ -161,7 +161,7 @@ Public Class Stock_In_Display
                     CRSF = "{Stock_In.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Stock_In.No_faktur} = '" & Nomor_Faktur & "'"
                     Rpt.RecordSelectionFormula = CRSF
                     Rpt.SummaryInfo.ReportTitle = ""
-                    .Text &= " | Stock In Invoice"
+                    If Not .Text.EndsWith(" | Stock In Invoice") Then .Text &= " | Stock In Invoice"
                     .CrystalReportViewer1.ReportSource = Rpt
                     .CrystalReportViewer1.DisplayGroupTree = False
                     .Refresh()
