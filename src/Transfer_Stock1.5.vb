@@ -22,7 +22,7 @@ Partial Public Class Transfer_Stock1
 
                     report.SummaryInfo.ReportTitle = ""
 
-                    .Text &= " | Faktur Transfer Stock"
+                    If Not .Text.EndsWith(" | Faktur Transfer Stock") Then .Text &= " | Faktur Transfer Stock"
 
                     .CrystalReportViewer1.ReportSource = report
                     .CrystalReportViewer1.DisplayGroupTree = False
