@@ -218,7 +218,7 @@ Public Class Transfer_Stock_Display
                 CRSF = "{Transfer_Stock.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Transfer_Stock.No_faktur} = '" & LTs.FocusedItem.Text & "'"
                 rptDocument.RecordSelectionFormula = CRSF
                 rptDocument.SummaryInfo.ReportTitle = ""
-                .Text &= " | Faktur Transfer Stock"
+                If Not .Text.EndsWith(" | Faktur Transfer Stock") Then .Text &= " | Faktur Transfer Stock"
                 .CrystalReportViewer1.ReportSource = rptDocument
                 .CrystalReportViewer1.DisplayGroupTree = False
                 .Refresh()
