@@ -186,6 +186,7 @@ Partial Public Class Adjustment_Stock
         Dim HJ As String
         Dim Stock As String
         Dim TI As String
+        If LBarang1.FocusedItem Is Nothing Then Exit Sub
         ' LBarang1 carries the purchase date at column 5. LBarang2 has the invoice number there
         ' and the date at column 6.
         NamaBarang = LBarang1.FocusedItem.Text
@@ -217,6 +218,7 @@ Partial Public Class Adjustment_Stock
         Dim NFP As String
         Dim Stock As String
         Dim TI As String
+        If LBarang2.FocusedItem Is Nothing Then Exit Sub
         NamaBarang = LBarang2.FocusedItem.Text
         KodeBarang = LBarang2.FocusedItem.SubItems(1).Text
         Stock = LBarang2.FocusedItem.SubItems(2).Text
