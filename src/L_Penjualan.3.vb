@@ -252,6 +252,7 @@ Partial Public Class L_Penjualan
     End Sub
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         ' Column 0 holds the code and column 1 the name. Picking the GABUNGAN row puts GABUNGAN in
         ' both boxes.
         Dim Cd As String = LCustomer.FocusedItem.Text
