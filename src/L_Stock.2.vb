@@ -6,6 +6,7 @@ Partial Public Class L_Stock
 
     Private Sub LBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBarang.DoubleClick
         Dim St, Nm, KM As String
+        If LBarang.FocusedItem Is Nothing Then Exit Sub
         ' Reads the focused row by position: the item text goes to TxtKdBarang, sub-item 1 to
         ' TxtKS, sub-item 2 to TxtKM. Reordering the list's columns changes what lands in each
         ' box.
