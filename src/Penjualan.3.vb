@@ -88,6 +88,7 @@ Partial Public Class Penjualan
         Dim Nama, Isi As String
         Dim xGalo() As String
 
+        If LBarang.FocusedItem Is Nothing Then Exit Sub
         ' The key is rebuilt with XXX in the kode_modal slot. Split indexes are 0-4 codes, 5 XXX,
         ' 6 supplier, 7 remaining quantity, 8 price and 9 invoice number.
         Nama = LBarang.FocusedItem.Text & "|" & LBarang.FocusedItem.SubItems(1).Text & "|" & LBarang.FocusedItem.SubItems(2).Text & "|" & LBarang.FocusedItem.SubItems(3).Text & "|" & LBarang.FocusedItem.SubItems(4).Text & "|XXX|" & LBarang.FocusedItem.SubItems(6).Text & "|" & LBarang.FocusedItem.SubItems(7).Text & "|" & LBarang.FocusedItem.SubItems(8).Text & "|" & LBarang.FocusedItem.SubItems(9).Text
