@@ -265,6 +265,7 @@ Partial Public Class Penjualan
     End Sub
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         TxtKdCust.Text = LCustomer.FocusedItem.SubItems(1).Text
         LCustomer.Visible = False
         TxtKdCust_Leave(LCustomer, e)
