@@ -108,6 +108,7 @@ Partial Public Class Penjualan_Inden
         Dim kode As String
         ' Column 1 of the customer list is kode_customer. FocusedItem is also what the Enter key
         ' path relies on.
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         kode = LCustomer.FocusedItem.SubItems(1).Text
         TxtKdCust.Text = kode
         LCustomer.Visible = False
@@ -253,6 +254,7 @@ Partial Public Class Penjualan_Inden
     Private Sub LBarang_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBarang.DoubleClick
         Dim nama_barang, kunci As String
 
+        If LBarang.FocusedItem Is Nothing Then Exit Sub
         ' The fields are joined with "|" so the split below can read them back by position. The
         ' "XXX" placeholder at position 5 keeps stock at 7, price at 8 and purchase invoice number
         ' at 9.
