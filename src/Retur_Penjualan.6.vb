@@ -307,6 +307,7 @@ Partial Public Class Retur_Penjualan
     End Function
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         Dim Kode As String = LCustomer.FocusedItem.Text
         TxtKdCust.Text = Kode
         LCustomer.Visible = False
