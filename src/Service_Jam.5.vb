@@ -43,6 +43,7 @@ Partial Public Class Service_Jam
     End Sub
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         ' Subitem 1 is kode_customer, matching the column order filled in TxtNamaCust_TextChanged.
         Dim ss As String = LCustomer.FocusedItem.SubItems(1).Text
         TxtKdCust.Text = ss
