@@ -229,6 +229,7 @@ Partial Public Class Service_Jam_AAAA
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
 
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         Dim K As String = LCustomer.FocusedItem.Text
         TxtKdCust.Text = K
         LCustomer.Visible = False
