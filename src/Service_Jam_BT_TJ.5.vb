@@ -309,6 +309,7 @@ Partial Public Class Service_Jam_BT_TJ
 
     Private Sub LBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBarang.DoubleClick
         Dim HasilSR As String
+        If LBarang.FocusedItem Is Nothing Then Exit Sub
         HasilSR = LBarang.FocusedItem.Text + "|" + LBarang.FocusedItem.SubItems(1).Text + "|" + _
                   LBarang.FocusedItem.SubItems(2).Text + "|" + LBarang.FocusedItem.SubItems(3).Text + "|" + _
                   LBarang.FocusedItem.SubItems(4).Text + "|XXX|" + LBarang.FocusedItem.SubItems(6).Text + "|" + _
