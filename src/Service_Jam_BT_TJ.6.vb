@@ -273,6 +273,7 @@ Partial Public Class Service_Jam_BT_TJ
         CloseConn()
     End Sub
     Private Sub LvKet_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LvKet.DoubleClick
+        If LvKet.FocusedItem Is Nothing Then Exit Sub
         Dim Ket As String = LvKet.FocusedItem.Text
         ' This turns the N0-formatted price from the list back into plain digits for the fee box.
         Dim Harga As String = ChangeDotToNothing(LvKet.FocusedItem.SubItems(1).Text)
