@@ -99,6 +99,7 @@ Partial Public Class Service_Jam_Ditinggal
     End Sub
 
     Private Sub LCustomer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LCustomer.DoubleClick
+        If LCustomer.FocusedItem Is Nothing Then Exit Sub
         TxtKdCust.Text = LCustomer.FocusedItem.Text
         LCustomer.Visible = False
         TxtKdCust_Leave(LCustomer, e)
