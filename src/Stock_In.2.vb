@@ -204,6 +204,7 @@ Partial Public Class Stock_In
     Private Sub LvSupplier_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvSupplier.DoubleClick
         ' Needs a focused row. The code is read before setting TxtKdSupplier.Text, because that
         ' fires TextChanged, which clears and refills this list.
+        If LvSupplier.FocusedItem Is Nothing Then Exit Sub
         Dim kode As String = LvSupplier.FocusedItem.Text
         TxtKdSupplier.Text = kode
         ' Hide the list after the text assignment that re-showed it, and before the lookup. That
@@ -333,6 +334,7 @@ Partial Public Class Stock_In
     End Sub
 
     Private Sub LvBarang_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LvBarang.DoubleClick
+        If LvBarang.FocusedItem Is Nothing Then Exit Sub
         ' Read every value before TxtKdBarang.Text is set. That assignment fires TextChanged,
         ' which clears and refills LvBarang, so FocusedItem no longer refers to the chosen row
         ' afterwards.
