@@ -512,7 +512,8 @@ Public Class PurchasingTests
     ''' <summary>
     ''' Rules of paying suppliers: an invoice cannot be paid above what is owed and a return only
     ''' by its (negative) amount; an invoice paid less a discount and offset by the return is
-    ''' journalled in balance, and its rest offset by a second return with nothing to pay; a payment request marked rejected in Approval ends as status 5.
+    ''' journalled in balance, and its rest offset by a second return with nothing to pay; a payment
+    ''' request marked rejected in Approval ends as status 5.
     ''' </summary>
     <Fact>
     Public Sub PaymentsStayWithinTheDebtAndRejectedRequestsEnd()
