@@ -168,7 +168,8 @@ Partial Public Class Service_Jam_BT_TJ
             Next
             If xItemStockMinus <> "" Then
                 MessageBox.Show("Stock tidak mencukupi untuk item : " & vbCr & xItemStockMinus, "Perhatian")
-                CloseConn()
+                Cmd.Transaction.Rollback()
+                CloseTrans()
                 Exit Sub
             End If
 
@@ -344,6 +345,7 @@ Partial Public Class Service_Jam_BT_TJ
                         Else
                             MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Cmd.Transaction.Rollback()
+                            CloseTrans()
                             Exit Sub
                         End If
                     End With
@@ -449,7 +451,8 @@ Partial Public Class Service_Jam_BT_TJ
             Next
             If xItemStockMinus <> "" Then
                 MessageBox.Show("Stock tidak mencukupi untuk item : " & vbCr & xItemStockMinus, "Perhatian")
-                CloseConn()
+                Cmd.Transaction.Rollback()
+                CloseTrans()
                 Exit Sub
             End If
 
@@ -464,6 +467,8 @@ Partial Public Class Service_Jam_BT_TJ
             SetParameter("@keterangan", TxtKet.Text.Trim.ToUpper)
             ExecuteTrans(SQL)
 
+            SQL = "Delete from Service_Jam_Details_Ket where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            ExecuteTrans(SQL)
             SQL = "Delete from Service_Jam_Details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
             ExecuteTrans(SQL)
             For i As Integer = 0 To LvJam.Items.Count - 1
@@ -586,6 +591,7 @@ Partial Public Class Service_Jam_BT_TJ
                         Else
                             MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Cmd.Transaction.Rollback()
+                            CloseTrans()
                             Exit Sub
                         End If
                     End With
@@ -623,8 +629,6 @@ Partial Public Class Service_Jam_BT_TJ
                         End If
                     End With
                 Next
-                Dim xDo As String = "Del *.jpg"
-                Shell("cmd.exe /c " & xDo, AppWinStyle.Hide)
             Catch ex As Exception
                 Cmd.Transaction.Rollback()
                 CloseTrans()
@@ -707,6 +711,8 @@ Partial Public Class Service_Jam_BT_TJ
 
         Cmd.Transaction.Commit()
         CloseTrans()
+        Dim xDo As String = "Del """ & Application.StartupPath & "\*.jpg"""
+        Shell("cmd.exe /c " & xDo, AppWinStyle.Hide)
 
         If LblID.Text.Trim <> "" Then
             Dim _yakinCetak As String = MessageBox.Show("Cetak foto dari aplikasi mobile?", "Perhatian", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
