@@ -126,10 +126,10 @@ Partial Public Class Service_Jam_BT_TJ
 
         SQL &= "ISNULL(("
 
-        ' The identitas column takes kode_barang from the service detail with the same urutan.
+        ' The identitas column takes kode_barang from the service detail of the same invoice with the same urutan.
         ' ISNULL turns no match into an empty string.
         SQL &= "select kode_barang from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and "
-        SQL &= "urutan = service_jam_barang.urutan"
+        SQL &= "no_faktur = service_jam_barang.no_faktur and urutan = service_jam_barang.urutan"
 
         SQL &= "),'') as identitas "
 
