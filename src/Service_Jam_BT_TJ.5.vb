@@ -59,6 +59,10 @@ Partial Public Class Service_Jam_BT_TJ
             End If
         End Using
         CloseConn()
+        If NoPelunasan <> "" Then
+            MessageBox.Show("Faktur ini sudah ada pelunasan no " & NoPelunasan & ", tidak bisa dihapus!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
 
         Try
             OpenConnTrans()
@@ -212,7 +216,7 @@ Partial Public Class Service_Jam_BT_TJ
                         rs.Close()
                         CloseConn()
                         TxtNamaBarang.Text = ""
-                        TxtKdBarang.Text = ""
+                        TxtKodeBarang.Text = ""
                         TxtStockBarang.Text = "0"
                         TxtHJualBarang.Text = "0"
                         TxtUrut.Text = ""
