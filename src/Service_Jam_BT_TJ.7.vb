@@ -93,6 +93,7 @@ Partial Public Class Service_Jam_BT_TJ
         TxtKdCust.Text = LvHeader.FocusedItem.SubItems(9).Text.Trim.ToUpper
 
         LvJam.Items.Clear()
+        CmbId.Items.Clear()
 
         Dim TBayar As Double = 0
         ' Items come from LvDetail, not the database, so this copies whatever the last click on a
