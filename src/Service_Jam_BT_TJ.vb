@@ -80,9 +80,9 @@ Partial Public Class Service_Jam_BT_TJ
                 CmbKCust.Items.Add(Dr("kode_kategori"))
             Loop
         End Using
-        ' Index 1 needs at least two customer categories. With fewer rows, setting it throws
-        ' ArgumentOutOfRangeException.
-        CmbKCust.SelectedIndex = 1
+        ' Index 1 is chosen when there are at least two customer categories. With fewer rows, the
+        ' last available index (or none) is chosen instead.
+        CmbKCust.SelectedIndex = Math.Min(1, CmbKCust.Items.Count - 1)
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
@@ -254,7 +254,7 @@ Partial Public Class Service_Jam_BT_TJ
 
         ' Relies on CmbKCust still holding the categories loaded by KoSoNg. This reset does not
         ' reload them.
-        CmbKCust.SelectedIndex = 1
+        CmbKCust.SelectedIndex = Math.Min(1, CmbKCust.Items.Count - 1)
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
@@ -575,6 +575,8 @@ Partial Public Class Service_Jam_BT_TJ
                 If Val(TxtBiayaService.Text) < Dr("harga_minimum") Then
                     MessageBox.Show("Biaya service tidak boleh kurang dari biaya minimum!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     TxtBiayaService.Focus()
+                    Dr.Close()
+                    CloseConn()
                     Exit Sub
                 End If
             End If
