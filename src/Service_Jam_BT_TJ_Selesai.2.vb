@@ -190,6 +190,8 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
 
         OpenConn()
         LvJam.Items.Clear()
+        ChkAmbil.Checked = False
+        TglAmbil.Value = GetServerDate()
         SQL = "select * from service_jam_details where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_faktur = '" & Replace(TxtNoFaktur.Text, "'", "''") & "'"
         Using RDR = Open(SQL, False)
             Do While RDR.Read
@@ -225,7 +227,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
         SQL = "select *,"
         SQL &= "ISNULL(("
         SQL &= "select kode_barang from service_jam_details where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and "
-        SQL &= "urutan = service_jam_barang.urutan"
+        SQL &= "no_faktur = service_jam_barang.no_faktur and urutan = service_jam_barang.urutan"
         SQL &= "),'') as identitas "
         SQL &= "from service_jam_barang where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and "
         SQL &= "no_faktur = '" & Replace(TxtNoFaktur.Text, "'", "''") & "'"
