@@ -212,7 +212,9 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
                     ' disposed here.
                     Dim ms As New MemoryStream(Img)
                     Dim bmap As New Bitmap(ms)
+                    Dim oldImg As Image = Preview.Image
                     Preview.Image = bmap
+                    If oldImg IsNot Nothing AndAlso oldImg IsNot bmap_oke AndAlso oldImg IsNot Preview.ErrorImage AndAlso oldImg IsNot Preview.InitialImage Then oldImg.Dispose()
                 Else
                     If File.Exists(Application.StartupPath + "\" + LvFoto.FocusedItem.Text + ".jpg") = True Then
                         Preview.ImageLocation = Application.StartupPath + "\" + LvFoto.FocusedItem.Text + ".jpg"
