@@ -460,7 +460,7 @@ Loop2:
             SQL = SQL & "Set kode_stock_owner = '" & xKodeSO & "', kode_kategori = '" & Replace(CmbKCust.Text, "'", "''") & "',"
             SQL = SQL & "kode_customer = '" & Replace(TxtKdCust.Text.Trim.ToUpper, "'", "''") & "',"
             SQL = SQL & "kode_teknisi = '" & Replace(CmbTeknisi.Text, "'", "''") & "',"
-            SQL = SQL & "keterangan = '',grand_total = '" & ChangeDotToNothing(TxtTotal.Text) & "',"
+            SQL = SQL & "keterangan = '" & Replace(Mid(MyKet, 1, Len(MyKet) - 2), "'", "''") & "',grand_total = '" & ChangeDotToNothing(TxtTotal.Text) & "',"
             ' Each update counts one more SPK print on top of the stored value, treating null as
             ' 0.
             SQL = SQL & "dp = '0',cetak_spk = isnull(cetak_spk,0) + 1, userid_spk = '" & UserID & "',"
@@ -776,7 +776,7 @@ Loop2:
             If MyView.Read = True Then
                 TxtKet.Text = MyView.Item("keterangan")
                 TxtHarga.Text = MyView.Item("harga")
-                BtnSimpan.Focus()
+                TxtHarga.Focus()
             Else
                 MessageBox.Show("Keterangan tidak ditemukan . . ! !", Judul)
                 TxtKet.Text = ""
