@@ -314,7 +314,7 @@ Public Class Service_Jam_Cepat_Selesai
             X = Format(TglAmbil.Value, "yyMMdd") & "VS" & General_Class.Get_Last_Number2("pelunasan_penjualan", "no_pelunasan", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_pelunasan,8)", Format(TglAmbil.Value, "yyMMdd") & "VS")
             SQL = "Insert Into Pelunasan_Penjualan (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input)"
             SQL = SQL & "values('" & KodePerusahaan & "','" & X & "','" & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") _
-                & "','SERVICE JAM CEPAT " & TxtNoFaktur.Text.ToUpper.Replace("'", "''") & "','" & UserID & "','" & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "')"
+                & "','SERVICE JAM CEPAT " & TxtNoFaktur.Text.ToUpper.Replace("'", "''") & "','" & UserID & "','" & Format(Today, "yyyy-MM-dd HH:mm:ss") & "')"
             Call ExecuteTrans(SQL, False, -1, "")
             SQL = "Insert Into Pelunasan_Penjualan_Details(Kode_Perusahaan,no_pelunasan,no_faktur_jual,tgl_faktur_jual,"
             SQL = SQL & "kode_kategori,kode_customer,nama,total,pdiskon,ndiskon,disc_nominal,sisa,bayar,urutan,flag_ppn)"
@@ -480,6 +480,14 @@ C:
         SQL = "Update Service_Jam_Details Set tgl_selesai = NULL, userid_tgl_selesai = NULL, tgl_ambil = NULL, userid_tgl_ambil = NULL "
         SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text.Replace("'", "''") & "'"
         Call ExecuteTrans(SQL, False, -1, "")
+        If X <> "" Then
+            SQL = "Delete from pelunasan_penjualan_bayar where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & X.Replace("'", "''") & "'"
+            Call ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan_details where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & X.Replace("'", "''") & "'"
+            Call ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & X.Replace("'", "''") & "'"
+            Call ExecuteTrans(SQL, False, -1, "")
+        End If
         Cmd.Transaction.Commit()
         Call CloseTrans()
         Call KOSONG()
