@@ -235,6 +235,11 @@ Public Class Service_Jam_Display
                 Exit Sub
             End If
         End If
+        If ChkParam.Checked And CmbParam.SelectedIndex = -1 Then
+            MessageBox.Show("Parameter pencarian harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            CmbParam.Focus()
+            Exit Sub
+        End If
 
         OpenConn()
 
