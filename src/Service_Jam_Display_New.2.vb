@@ -180,17 +180,12 @@ Partial Public Class Service_Jam_Display_New
         'END PELUNASAN
 
         'KLAIM GARANSI
-        Dim sBarang As String = ""
         LvKlaim.Items.Clear()
         SQL = "Select no_klaim_garansi,tanggal,kondisi,permintaan "
         SQL = SQL & "from service_jam_klaim_garansi "
         SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_faktur = '" & Replace(LService.FocusedItem.Text, "'", "''") & "'"
         Using DR As SqlClient.SqlDataReader = Open(SQL, False)
             Do While DR.Read
-                ' After the loop this holds the claim number from the last row read. The claim
-                ' parts and claim work lists below are both filtered by this one value.
-                sBarang = DR.Item("no_klaim_garansi")
-
                 Lv = LvKlaim.Items.Add(DR.Item("no_klaim_garansi"))
                 Lv.SubItems.Add(Format(DR.Item("tanggal"), "dd-MM-yyyy"))
                 Lv.SubItems.Add(DR.Item("kondisi"))
@@ -202,7 +197,8 @@ Partial Public Class Service_Jam_Display_New
         LvBarang.Items.Clear()
         SQL = "Select no_klaim_garansi,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,kode_barang,jumlah "
         SQL = SQL & "from service_jam_klaim_barang "
-        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_klaim_garansi = '" & Replace(sBarang, "'", "''") & "'"
+        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_klaim_garansi in (select no_klaim_garansi from service_jam_klaim_garansi "
+        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_faktur = '" & Replace(LService.FocusedItem.Text, "'", "''") & "')"
         Using DR As SqlClient.SqlDataReader = Open(SQL, False)
             Do While DR.Read
                 Lv = LvBarang.Items.Add(DR.Item("no_klaim_garansi"))
@@ -219,7 +215,8 @@ Partial Public Class Service_Jam_Display_New
         LvJasa.Items.Clear()
         SQL = "Select no_klaim_garansi,kode_jasa,kode_jenis,jumlah "
         SQL = SQL & "from service_jam_klaim_jasa "
-        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_klaim_garansi = '" & Replace(sBarang, "'", "''") & "'"
+        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_klaim_garansi in (select no_klaim_garansi from service_jam_klaim_garansi "
+        SQL = SQL & "where kode_perusahaan = '" & Replace(KodePerusahaan, "'", "''") & "' and no_faktur = '" & Replace(LService.FocusedItem.Text, "'", "''") & "')"
         Using DR As SqlClient.SqlDataReader = Open(SQL, False)
             Do While DR.Read
                 Lv = LvJasa.Items.Add(DR.Item("no_klaim_garansi"))
