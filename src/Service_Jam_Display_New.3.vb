@@ -11,7 +11,7 @@ Partial Public Class Service_Jam_Display_New
     ''' and no message appears.
     ''' </summary>
     Private Sub Cetak_Faktur(ByVal NoFaktur As String, ByVal Jenis As String)
-        Dim rptdoc As New Service_Jam_Kwitansi, NoPelunasan As String = ""
+        Dim rptdoc As Service_Jam_Kwitansi = Nothing, NoPelunasan As String = ""
         Dim ParamFields As CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinitions
         Dim ParamField As CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinition
         Dim ppv As CrystalDecisions.Shared.ParameterValues
@@ -47,11 +47,12 @@ Partial Public Class Service_Jam_Display_New
                 End If
 
                 With Print_Form
+                    rptdoc = New Service_Jam_Kwitansi
                     rptdoc.SetDataSource(DS) ' ganti nama sesuai tabel
 
                     'SQL server
                     rptdoc.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
-                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & NoFaktur & "'" ' ganti nama faktur jual
+                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan.Replace("'", "''") & "' and {Service_Jam.No_faktur} = '" & NoFaktur.Replace("'", "''") & "'" ' ganti nama faktur jual
 
                     rptdoc.RecordSelectionFormula = CRSF
                     rptdoc.SummaryInfo.ReportTitle = ""
@@ -452,6 +453,7 @@ Partial Public Class Service_Jam_Display_New
 
                 ' Salin file ke lokasi baru dan timpa jika sudah ada (True)
                 File.Copy(sourceFilePath, destinationFilePath, True)
+                File.SetLastWriteTime(destinationFilePath, DateTime.Now)
 
                 MessageBox.Show($"File berhasil disimpan dengan nama: {newFileName}", "Informasi", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
@@ -493,7 +495,7 @@ Partial Public Class Service_Jam_Display_New
 
             If foundFiles.Length > 0 Then
                 ' File ditemukan, buka dengan program default Windows
-                Dim fileToOpen As String = foundFiles(0) ' Ambil file pertama yang cocok
+                Dim fileToOpen As String = foundFiles.OrderByDescending(Function(f) File.GetLastWriteTime(f)).First() ' Ambil file terbaru yang cocok
                 Process.Start(fileToOpen)
             Else
                 ' File tidak ditemukan
