@@ -204,6 +204,10 @@ Partial Public Class Service_Jam_Display_New
                 Tgl1.Value = Now.Date : Tgl2.Value = Now.Date : Exit Sub
             End If
         End If
+        If ChkParam.Checked = True And CmbParam.SelectedIndex = -1 Then
+            MessageBox.Show("Parameter pencarian harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            CmbParam.Focus() : Exit Sub
+        End If
 
         OpenConn()
         ' Joining the details table gives one row per detail line. Distinct collapses them back to
@@ -215,8 +219,9 @@ Partial Public Class Service_Jam_Display_New
         SQL = SQL & "a.kode_customer = b.kode_customer "
         SQL = SQL & "inner join service_jam_details as c on a.kode_perusahaan = c.kode_perusahaan and a.no_faktur = c.no_faktur "
 
-        ' Index 0 adds no stock-owner condition, only the company filter.
-        If CmbSO.SelectedIndex = 0 Then
+        ' Index 0 (GABUNGAN) adds no stock-owner condition, only the company filter. Level 3 users
+        ' have no GABUNGAN entry, so their index 0 is their own owner code.
+        If CmbSO.SelectedIndex = 0 And UserLevel <> "3" Then
             SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' "
         Else
             ' Quotes are doubled, so ab'c becomes ab''c and stays inside the string literal.
