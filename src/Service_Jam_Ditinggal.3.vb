@@ -362,8 +362,8 @@ Partial Public Class Service_Jam_Ditinggal
             Loop
         End Using
 
-        ' Index 1 requires at least two customer categories; with fewer this assignment throws.
-        CmbKCust.SelectedIndex = 1
+        ' Index 1 requires at least two customer categories; with fewer no category is selected.
+        If CmbKCust.Items.Count > 1 Then CmbKCust.SelectedIndex = 1 Else CmbKCust.SelectedIndex = -1
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
@@ -488,7 +488,7 @@ Partial Public Class Service_Jam_Ditinggal
         LvDetail.Columns(0).Width = 250
         LvDetail.Columns(1).Width = 100
 
-        CmbKCust.SelectedIndex = 1
+        If CmbKCust.Items.Count > 1 Then CmbKCust.SelectedIndex = 1 Else CmbKCust.SelectedIndex = -1
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
