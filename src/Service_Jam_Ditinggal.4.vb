@@ -92,7 +92,7 @@ Partial Public Class Service_Jam_Ditinggal
             Using Dr As SqlClient.SqlDataReader = Open(SQL)
                 If Dr.Read Then
                     MessageBox.Show("Faktur service ini sudah dibayar, tidak bisa update!", "Perhatian", _
-                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Call CloseConn() : Exit Sub
                 End If
             End Using
             Call CloseConn()
@@ -102,7 +102,7 @@ Partial Public Class Service_Jam_Ditinggal
         xKeterangan = ""
         For i As Integer = 0 To LKetBesar.Items.Count - 1
             If xKeterangan <> "" Then xKeterangan = xKeterangan & ", "
-            xKeterangan = xKeterangan & LKetBesar.Items(i).Text.Trim
+            xKeterangan = xKeterangan & LKetBesar.Items(i).Text.Trim.Replace("'", "''")
         Next
 
         'AUTO NOMBER FAKTUR PENJUALAN
@@ -175,7 +175,7 @@ Partial Public Class Service_Jam_Ditinggal
                             SQL = "insert into customers (kode_perusahaan,kode_kategori,kode_customer,nama,alamat,kota,tgl_lahir,hp,email,"
                             SQL = SQL & "limit_kredit,lama_jt,kode_account_piutang,blacklist,tgl_input)"
                             SQL = SQL & "Values('" & KodePerusahaan & "','" & CmbKCust.Text & "','" & TxtKdCust.Text.Trim.ToUpper & "','"
-                            SQL = SQL & TxtNamaCust.Text.Trim.ToUpper & "','','',NULL,'" & TxtHP.Text.Trim & "','','9999999999','365','"
+                            SQL = SQL & TxtNamaCust.Text.Trim.ToUpper.Replace("'", "''") & "','','',NULL,'" & TxtHP.Text.Trim.Replace("'", "''") & "','','9999999999','365','"
                             SQL = SQL & KCustomerUmum & "','T','" & Format(xdate, "yyyy-MM-dd") & "')"
                             ExecuteTrans(SQL)
 
@@ -248,7 +248,7 @@ Partial Public Class Service_Jam_Ditinggal
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
                 SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','" & zn & "','"
-                SQL = SQL & LKetBesar.Items(a).Text & "','" & ChangeDotToNothing(LKetBesar.Items(a).SubItems(1).Text) & "')"
+                SQL = SQL & LKetBesar.Items(a).Text.Replace("'", "''") & "','" & ChangeDotToNothing(LKetBesar.Items(a).SubItems(1).Text) & "')"
                 ExecuteTrans(SQL)
             Next
         Else
@@ -369,7 +369,7 @@ Partial Public Class Service_Jam_Ditinggal
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
                 SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','" & xNo & "','"
-                SQL = SQL & LKetBesar.Items(a).Text & "','" & ChangeDotToNothing(LKetBesar.Items(a).SubItems(1).Text) & "')"
+                SQL = SQL & LKetBesar.Items(a).Text.Replace("'", "''") & "','" & ChangeDotToNothing(LKetBesar.Items(a).SubItems(1).Text) & "')"
                 ExecuteTrans(SQL)
             Next
         End If
@@ -392,7 +392,7 @@ Partial Public Class Service_Jam_Ditinggal
                             If .Rows.Count = 0 Then
                                 fs = New FileStream(Application.StartupPath & "\" & LvFoto.Items(Size).Text & ".jpg", FileMode.Open, FileAccess.Read)
                                 FileSize = CType(fs.Length, UInt32)
-                                ReDim rawData(FileSize)
+                                ReDim rawData(FileSize - 1)
                                 fs.Read(rawData, 0, FileSize)
                                 fs.Close()
 
@@ -405,10 +405,6 @@ Partial Public Class Service_Jam_Ditinggal
                         End With
                     End Using
                 Next
-
-                '-- DELETE FILE JPG DI FOLDER
-                xDel = "Del *.jpg"
-                Shell("cmd.exe /c " & xDel, vbHide)
             Catch Ex As Exception
                 Cmd.Transaction.Rollback()
                 Call CloseTrans()
@@ -548,6 +544,12 @@ Partial Public Class Service_Jam_Ditinggal
         '================== END CEK ANTI SELISIH
         Cmd.Transaction.Commit()
         Call CloseTrans()
+
+        '-- DELETE FILE JPG DI FOLDER
+        If LvFoto.Items.Count <> 0 Then
+            xDel = "Del """ & Application.StartupPath & "\*.jpg"""
+            Shell("cmd.exe /c " & xDel, vbHide)
+        End If
 
         '*****************
         '* CETAK GAMBAR 
