@@ -125,6 +125,7 @@ Partial Public Class Service_Jam_Ditinggal
         Finally
             If Dr3 IsNot Nothing Then Dr3.Dispose()
         End Try
+        Call HitungAll()
 
         '-----------------------------------------------------------
         Call OpenConn()
