@@ -81,6 +81,7 @@ Partial Public Class Service_Jam_Ditinggal
             If TxtKet.Text.Trim.ToUpper = LKetBesar.Items(i).Text Then
                 MessageBox.Show("Keterangan sudah anda masukkan . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 TxtKet.Focus()
+                CloseConn()
                 Exit Sub
             End If
         Next
@@ -95,6 +96,7 @@ Partial Public Class Service_Jam_Ditinggal
                 If Val(TxtHarga.Text) < Rs("harga_minimum") Then
                     MessageBox.Show("Biaya service tidak boleh kurang dari harga minimum!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     TxtHarga.Focus()
+                    CloseConn()
                     Exit Sub
                 End If
             End If
