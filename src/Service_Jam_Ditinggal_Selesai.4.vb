@@ -77,7 +77,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
             ' The column order here (amount, charge, account, percent, group, trace) is read by
             ' index in IsiListview and in the loop above, so reordering breaks both.
             Lv = LCB.Items.Add(xSplit(0).Trim)
-            Lv.SubItems.Add(Format(Val(TxtCBJlh.Text), "N0")) 'Jumlah
+            Lv.SubItems.Add(Format(Val(ChangeDotToNothing(TxtCBJlh.Text)), "N0")) 'Jumlah
             Lv.SubItems.Add(Format(Val(ChangeCommaToDot(TxtCharge.Text)), "N2")) 'Charge
             Lv.SubItems.Add(xSplit(1).Trim) 'Account
             Lv.SubItems.Add(xSplit(2).Trim) 'Persen Charge
