@@ -224,6 +224,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
                     Else
                         MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Cmd.Transaction.Rollback()
+                        CloseTrans()
                         Exit Sub
                     End If
                 End With
@@ -280,7 +281,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
                             If .Rows.Count = 0 Then
                                 fs = New System.IO.FileStream(Application.StartupPath & "\" & LvFoto.Items.Item(i).Text & ".jpg", IO.FileMode.Open, IO.FileAccess.Read)
                                 FileSize = fs.Length
-                                ReDim rawData(FileSize)
+                                ReDim rawData(FileSize - 1)
                                 fs.Read(rawData, 0, FileSize)
                                 fs.Close()
                                 SQL = "Insert Into Service_Jam_Foto(kode_perusahaan,no_faktur,no_urut_foto,foto) "
@@ -291,8 +292,6 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
                         End With
                     End Using
                 Next
-                Dim xPerintah As String : xPerintah = "Del *.jpg"
-                Shell("cmd.exe /c " & xPerintah, AppWinStyle.Hide, False, -1)
             Catch ex As Exception
                 Cmd.Transaction.Rollback()
                 CloseTrans()
@@ -376,6 +375,8 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
         Next
         Cmd.Transaction.Commit()
         CloseTrans()
+        Dim xPerintah As String : xPerintah = "Del *.jpg"
+        Shell("cmd.exe /c " & xPerintah, AppWinStyle.Hide, False, -1)
         If LCB.Items.Count <> 0 Then
             If PelunasanService = True Then
                 If FlagPO Then
