@@ -335,6 +335,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
                     TxtKodeBarang.Text = xSplit(4).Trim
                     TxtStockBarang.Text = xSplit(7).Trim
                     TxtUrut.Text = TxtScanBarang.Text
+                    TxtHJual.Text = Format(rs.Item("hj"), "N0")
 
                     LBarang.Visible = False
                     ' The item is rejected after loading, so every field filled above is cleared
@@ -347,6 +348,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
                         TxtKodeBarang.Text = ""
                         TxtStockBarang.Text = "0"
                         TxtUrut.Text = ""
+                        TxtHJual.Text = "0"
                         TxtScanBarang.Text = ""
                         Exit Sub
                     End If
