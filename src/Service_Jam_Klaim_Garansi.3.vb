@@ -82,6 +82,11 @@ Partial Public Class Service_Jam_Klaim_Garansi
             Exit Sub
         End If
 
+        If LvService.FocusedItem Is Nothing OrElse LvDetails.FocusedItem Is Nothing OrElse LvDetailsBarang.FocusedItem Is Nothing Then
+            MessageBox.Show("Pilih data service, detail dan barang terlebih dahulu!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         OpenConn()
         SQL = "select a.no_klaim_garansi,c.kode_jenis "
         SQL = SQL & "from service_jam_klaim_garansi as a inner join service_jam_klaim_details as b on a.kode_perusahaan = b.kode_perusahaan and "
@@ -103,6 +108,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
                     MessageBox.Show("Nomor faktur service sudah pernah dipakai!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     TglGaransi.Value = Now.Date
                     TxtSeri.Text = ""
+                    CloseConn()
                     Exit Sub
                 End If
             End If
@@ -250,6 +256,10 @@ Partial Public Class Service_Jam_Klaim_Garansi
                             ' rows already written for earlier parts.
                             MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Cmd.Transaction.Rollback()
+                            If Not CmdHosting Is Nothing Then
+                                CmdHosting.Transaction.Rollback()
+                            End If
+                            CloseTrans()
                             Exit Sub
                         End If
                     End With
