@@ -61,12 +61,12 @@ Partial Public Class Service_Jam_Klaim_Garansi
                     TxtNoFaktur.Text = RD!no_faktur
                     TxtTgl.Text = RD!tanggal
                     TxtCustomer.Text = RD!nama & " | " & RD!kode_customer
-                    TxtKet.Text = RD!keterangan
+                    TxtKet.Text = General_Class.CekNULL(RD!keterangan)
                     TxtTeknisi.Text = RD!kode_teknisi
 
                     CmbTeknisi.Text = RD!kode_teknisi_klaim
-                    TxtKondisiKlaim.Text = RD!kondisi_klaim
-                    TxtPermintaanKlaim.Text = RD!permintaan_klaim
+                    TxtKondisiKlaim.Text = General_Class.CekNULL(RD!kondisi_klaim)
+                    TxtPermintaanKlaim.Text = General_Class.CekNULL(RD!permintaan_klaim)
 
                     BtnSimpan.Enabled = False
                     BtnHapus.Enabled = True
@@ -142,8 +142,8 @@ Partial Public Class Service_Jam_Klaim_Garansi
                 Do While RD.Read
                     Lv = LvKlaim.Items.Add(RD!no_klaim_garansi)
                     Lv.SubItems.Add(Format(RD!tanggal, "yyyy-MM-dd"))
-                    Lv.SubItems.Add(RD!Kondisi)
-                    Lv.SubItems.Add(RD!permintaan)
+                    Lv.SubItems.Add(General_Class.CekNULL(RD!Kondisi))
+                    Lv.SubItems.Add(General_Class.CekNULL(RD!permintaan))
                 Loop
             End Using
 
