@@ -263,26 +263,29 @@ Partial Public Class Service_Jam_Klaim_Garansi
     Private Sub LvKlaim_Click(sender As Object, e As EventArgs) Handles LvKlaim.Click
         If LvKlaim.Items.Count = 0 Then Exit Sub
         OpenConn()
-        LvKlaimDetails.Items.Clear()
-        ' Rows are not filtered on Batal, so the items of a cancelled claim are listed as well.
-        SQL = "Select * from service_jam_klaim_barang " & _
-              "where kode_perusahaan = '" & KodePerusahaan & "' and " & _
-              "no_klaim_garansi = '" & SqlText(LvKlaim.FocusedItem.Text) & "'"
-        Using rs As SqlDataReader = Open(SQL, False)
-            Do While rs.Read
-                Lv = LvKlaimDetails.Items.Add(rs!kode_stock_owner)
-                Lv.SubItems.Add(rs!kode_jenis)
-                Lv.SubItems.Add(rs!kode_merk)
-                Lv.SubItems.Add(rs!kode_kategori)
-                Lv.SubItems.Add(rs!kode_barang)
-                Lv.SubItems.Add(Format(rs!jumlah, "N0"))
-                Lv.SubItems.Add(Format(rs!harga, "N0"))
-                ' Line total is jumlah times harga minus the nominal discount. For example, 2 ×
-                ' 150,000 − 20,000 = 280,000.
-                Lv.SubItems.Add(Format(((rs!jumlah * rs!harga) - rs!diskon_nominal), "N0"))
-            Loop
-        End Using
-        CloseConn()
+        Try
+            LvKlaimDetails.Items.Clear()
+            ' Rows are not filtered on Batal, so the items of a cancelled claim are listed as well.
+            SQL = "Select * from service_jam_klaim_barang " & _
+                  "where kode_perusahaan = '" & KodePerusahaan & "' and " & _
+                  "no_klaim_garansi = '" & SqlText(LvKlaim.FocusedItem.Text) & "'"
+            Using rs As SqlDataReader = Open(SQL, False)
+                Do While rs.Read
+                    Lv = LvKlaimDetails.Items.Add(rs!kode_stock_owner)
+                    Lv.SubItems.Add(rs!kode_jenis)
+                    Lv.SubItems.Add(rs!kode_merk)
+                    Lv.SubItems.Add(rs!kode_kategori)
+                    Lv.SubItems.Add(rs!kode_barang)
+                    Lv.SubItems.Add(Format(rs!jumlah, "N0"))
+                    Lv.SubItems.Add(Format(rs!harga, "N0"))
+                    ' Line total is jumlah times harga minus the nominal discount. For example, 2 ×
+                    ' 150,000 − 20,000 = 280,000.
+                    Lv.SubItems.Add(Format(((rs!jumlah * rs!harga) - rs!diskon_nominal), "N0"))
+                Loop
+            End Using
+        Finally
+            CloseConn()
+        End Try
     End Sub
 
     Private Sub CmbTeknisi_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbTeknisi.KeyPress
