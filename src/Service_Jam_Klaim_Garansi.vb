@@ -87,7 +87,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
         SQL = "select a.*,b.nama "
         SQL += "from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_customer = b.kode_customer "
         SQL += "inner join service_jam_details as c on a.kode_perusahaan = c.kode_perusahaan and a.no_faktur = c.no_faktur "
-        SQL += "inner join service_jam_barang as d on c.urutan = d.urutan "
+        SQL += "inner join service_jam_barang as d on c.kode_perusahaan = d.kode_perusahaan and c.no_faktur = d.no_faktur and c.urutan = d.urutan "
         SQL += "where a.kode_perusahaan = '" & KodePerusahaan & "' and "
         ' Lists only orders that were picked up, have a warranty date on a part, and are not
         ' cancelled.
@@ -222,9 +222,9 @@ Partial Public Class Service_Jam_Klaim_Garansi
         End If
         Dim Tgl As Date = GetServerDate()
         ' The server date is used, not the local clock. The comparison is strict, so the warranty
-        ' still counts on its last day unless the server date carries a time of day. CDate needs a
-        ' date here, but a null tgl_garansi shows as an empty string.
-        If Tgl > CDate(LvDetailsBarang.FocusedItem.SubItems(10).Text) Then
+        ' still counts on its last day unless the server date carries a time of day. A null
+        ' tgl_garansi shows as an empty string and is treated as having no warranty.
+        If LvDetailsBarang.FocusedItem.SubItems(10).Text.Length = 0 OrElse Tgl > CDate(LvDetailsBarang.FocusedItem.SubItems(10).Text) Then
             MessageBox.Show("Garansi sudah lewat!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
