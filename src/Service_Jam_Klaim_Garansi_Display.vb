@@ -153,16 +153,14 @@ Public Class Service_Jam_Klaim_Garansi_Display
         End If
         Call OpenConn()
         LvService.Items.Clear()
-        ' Each claim appears once for every Klaim_Details row times every Klaim_Barang row it has.
-        ' Because of the inner joins, a claim with no rows in either table is not listed.
+        ' Each claim appears once for every Klaim_Details row it has.
+        ' Because of the inner join on Klaim_Details, a claim with no rows in that table is not listed.
         SQL = "SELECT dbo.Service_Jam_Klaim_Garansi.No_Klaim_Garansi, dbo.Service_Jam_Klaim_Garansi.Tanggal, dbo.Service_Jam_Klaim_Garansi.No_Faktur, "
         SQL += "dbo.Service_Jam_Klaim_Details.Kondisi, dbo.Service_Jam_Klaim_Details.Permintaan, "
         SQL += "dbo.Service_Jam_Klaim_Garansi.UserID, dbo.Customers.Kode_Customer, dbo.Customers.Nama "
         SQL += "FROM dbo.Service_Jam_Klaim_Details "
         SQL += "INNER JOIN dbo.Service_Jam_Klaim_Garansi ON dbo.Service_Jam_Klaim_Details.Kode_Perusahaan = dbo.Service_Jam_Klaim_Garansi.Kode_Perusahaan AND "
         SQL += "dbo.Service_Jam_Klaim_Details.No_Klaim_Garansi = dbo.Service_Jam_Klaim_Garansi.No_Klaim_Garansi "
-        SQL += "INNER JOIN dbo.Service_Jam_Klaim_Barang ON dbo.Service_Jam_Klaim_Garansi.Kode_Perusahaan = dbo.Service_Jam_Klaim_Barang.Kode_Perusahaan AND "
-        SQL += "dbo.Service_Jam_Klaim_Garansi.No_Klaim_Garansi = dbo.Service_Jam_Klaim_Barang.No_Klaim_Garansi "
         SQL += "INNER JOIN dbo.Customers ON dbo.Service_Jam_Klaim_Garansi.Kode_Perusahaan = dbo.Customers.Kode_Perusahaan AND "
         SQL += "dbo.Service_Jam_Klaim_Garansi.Kode_Kategori = dbo.Customers.Kode_Kategori And dbo.Service_Jam_Klaim_Garansi.Kode_Customer = dbo.Customers.Kode_Customer "
         ' Only rows of the current company with a NULL Batal are returned.
