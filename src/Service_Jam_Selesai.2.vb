@@ -62,15 +62,17 @@ Partial Public Class Service_Jam_Selesai
         SQL = "Select a.*,b.nama,b.kode_account_piutang,b.alamat,b.kota,b.tgl_lahir,b.hp "
         SQL += "from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and "
         SQL += "a.kode_kategori = b.kode_kategori and a.kode_customer = b.kode_customer "
-        ' Cancelled invoices (batal set) are not found. The header fields then keep their old
-        ' values, but the lists below are still cleared and reloaded for the typed number.
+        ' Cancelled invoices (batal set) are not found. The screen is then reset and nothing
+        ' else is loaded for the typed number.
         SQL += "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.no_faktur = '" & EscapeSql(TxtNoFaktur.Text) & "' " _
         & "and batal is NULL"
 
         Dim i As Integer
+        Dim found As Boolean = False
         dr = Open(SQL, False)
         Try
             If dr.Read Then
+                found = True
                 ' The stored number replaces the typed text, and every later query reads it from
                 ' TxtNoFaktur.
                 TxtNoFaktur.Text = dr.Item("no_faktur")
@@ -132,6 +134,12 @@ Partial Public Class Service_Jam_Selesai
         Finally
             If Not dr Is Nothing Then dr.Dispose()
         End Try
+
+        If Not found Then
+            CloseConn()
+            Kosong()
+            Exit Sub
+        End If
 
         'tampilin brg jual
         OpenConn()
