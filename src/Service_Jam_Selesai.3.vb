@@ -72,6 +72,8 @@ Partial Public Class Service_Jam_Selesai
         Dim Tgl As Date = GetServerDate()
 
         OpenConnTrans()
+        Dim Tersimpan As Boolean = False
+        Try
         Cmd.Transaction = Cn.BeginTransaction
         SelesaiSJ = "'" & Format(TglSelesai.Value, "yyyy-MM-dd") & "'"
         AmbilSJ = "'" & Format(TglAmbil.Value, "yyyy-MM-dd") & "'"
@@ -105,7 +107,7 @@ Partial Public Class Service_Jam_Selesai
                     If .Rows.Count = 0 Then
                         fs = New FileStream(Application.StartupPath & "\" & LvFoto.Items(i).Text & ".jpg", FileMode.Open, FileAccess.Read)
                         FileSize = fs.Length
-                        ReDim rawData(FileSize)
+                        ReDim rawData(CInt(FileSize) - 1)
                         fs.Read(rawData, 0, FileSize)
                         fs.Close()
 
@@ -121,7 +123,7 @@ Partial Public Class Service_Jam_Selesai
             End Using
         Next
 
-        Dim cmdhps As String = "Del *.jpg"
+        Dim cmdhps As String = "Del """ & Application.StartupPath & "\*.jpg"""
         Shell("cmd.exe /c " & cmdhps, AppWinStyle.Hide, False, -1)
 
         If ChkAmbil.Checked = True And Lunas = True Then
@@ -202,6 +204,7 @@ Partial Public Class Service_Jam_Selesai
             End If
         End If
         Cmd.Transaction.Commit()
+        Tersimpan = True
 
         If ChkAmbil.Checked = True Then
             Cetak_Faktur()
@@ -210,6 +213,12 @@ Partial Public Class Service_Jam_Selesai
         End If
 
         CloseTrans()
+        Catch ex As Exception
+            If Not Tersimpan AndAlso Cmd.Transaction IsNot Nothing AndAlso Cmd.Transaction.Connection IsNot Nothing Then Cmd.Transaction.Rollback()
+            CloseTrans()
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        End Try
 
         Kosong()
         LService.Focus()
