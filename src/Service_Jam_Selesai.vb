@@ -386,6 +386,7 @@ Partial Public Class Service_Jam_Selesai
             CmbParam.Focus()
             Exit Sub
         End If
+        Try
         OpenConn()
         SQL = "select a.no_faktur,a.tanggal,a.kode_customer,b.nama,a.kode_jenis,a.kode_merk,a.kode_barang,a.kondisi,a.permintaan,a.tgl_selesai "
         SQL = SQL & "from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_customer = b.kode_customer "
@@ -424,6 +425,10 @@ Partial Public Class Service_Jam_Selesai
             End While
         End Using
         CloseConn()
+        Catch ex As Exception
+            CloseConn()
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Sub ChkTgl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkTgl.CheckedChanged
