@@ -48,6 +48,7 @@ Partial Public Class Stock_In
             KodeVoucher = GetLastNumber(Format(TglFaktur.Value, "yyyyMM"), "JE01", KodePerusahaan)
         Else
             If Grant_Oto("UPDATE DATA STOCK IN", True) = False Then
+                CloseConn()
                 Exit Sub
             End If
         End If
@@ -61,8 +62,8 @@ Partial Public Class Stock_In
             If BtnSimpan.Text = "&Simpan" Then
                 SQL = "Insert Into Stock_In (Kode_perusahaan,no_faktur,tanggal,kode_supplier,keterangan,userid)"
                 SQL &= "values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.ToUpper & "','" & _
-                            Format(TglFaktur.Value, "yyyy-MM-dd") & "','" & TxtKdSupplier.Text.ToUpper & "','" & _
-                            TxtKet.Text.Trim.ToUpper & "','" & _
+                            Format(TglFaktur.Value, "yyyy-MM-dd") & "','" & SqlText(TxtKdSupplier.Text.ToUpper) & "','" & _
+                            SqlText(TxtKet.Text.Trim.ToUpper) & "','" & _
                             UserID & "')"
                 ExecuteTrans(SQL)
 
@@ -134,7 +135,10 @@ Partial Public Class Stock_In
                         If RdBrg("ss") <> RdBrg("jlh") Then
                             MessageBox.Show("Stock hasil stock in sudah dipakai," & ControlChars.Cr & _
                                             "update tidak dapat dilakukan..!!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            CloseConn()
+                            RdBrg.Close()
+                            Cmd.Transaction.Rollback()
+                            If CmdHosting IsNot Nothing Then CmdHosting.Transaction.Rollback()
+                            CloseTrans()
                             Exit Sub
                         End If
                     End If
@@ -165,7 +169,7 @@ Partial Public Class Stock_In
                 ExecuteTrans("delete from purchase where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'")
 
 
-                SQL = "Update stock_in set kode_supplier = '" & TxtKdSup.Text & "',keterangan = '" & TxtKet.Text.Trim.ToUpper & "',"
+                SQL = "Update stock_in set kode_supplier = '" & SqlText(TxtKdSupplier.Text.ToUpper) & "',keterangan = '" & SqlText(TxtKet.Text.Trim.ToUpper) & "',"
                 SQL &= "userid = '" & UserID & "' "
                 SQL &= "where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
                 ExecuteTrans(SQL)
@@ -307,6 +311,7 @@ Partial Public Class Stock_In
             CloseTrans()
             WriteLog("[!!!] " & sender.ToString & " " & ex.Message)
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Kosong()
         TxtKdSupplier.Focus()
