@@ -61,7 +61,7 @@ Public Class Stock_In_Display
         ' The start date is taken from 00:00:00 and the end date up to 23:59:59, so picking the
         ' same day in both pickers lists that whole day.
         SQL &= "a.tanggal between '" & Format(Tgl1.Value, "yyyy-MM-dd 00:00:00") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd 23:59:59") & "' "
-        If ChkFilter.Checked Then
+        If ChkFilter.Checked AndAlso CmbKolom.Items.Contains(CmbKolom.Text) Then
             ' The filter checks the detail columns, so an invoice is listed if any of its line
             ' items matches. Quotes in the typed value are doubled so the value stays inside the
             ' LIKE literal.
@@ -158,7 +158,7 @@ Public Class Stock_In_Display
                     ' The data set above holds only the invoice number. The logon details let the
                     ' report read the database itself.
                     Rpt.SetDatabaseLogon(General_Module.CUserId, General_Module.CPassword, General_Module.CServer, General_Module.CDatabase)
-                    CRSF = "{Stock_In.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Stock_In.No_faktur} = '" & Nomor_Faktur & "'"
+                    CRSF = "{Stock_In.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Stock_In.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "'"
                     Rpt.RecordSelectionFormula = CRSF
                     Rpt.SummaryInfo.ReportTitle = ""
                     If Not .Text.EndsWith(" | Stock In Invoice") Then .Text &= " | Stock In Invoice"
