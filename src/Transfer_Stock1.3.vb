@@ -266,6 +266,7 @@ Partial Public Class Transfer_Stock1
                 xSplit(6).Trim = xSplit2(6).Trim Then
                 MessageBox.Show("Barang sudah anda masukkan . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TxtKdBarang.Focus()
+                CloseConn()
                 Exit Sub
             End If
 
@@ -307,6 +308,7 @@ Partial Public Class Transfer_Stock1
 
     Private Sub HitungAll()
         If L1.Items.Count = 0 Then
+            TxtTotJlh.Text = "0"
             Exit Sub
         End If
         Dim JmlItem As Integer = 0
@@ -332,6 +334,7 @@ Partial Public Class Transfer_Stock1
         TxtHBeli.Text = ChangeDotToNothing(L1.FocusedItem.SubItems.Item(5).Text)
         TxtNFP.Text = L1.FocusedItem.SubItems.Item(6).Text
         TxtUrut.Text = L1.FocusedItem.SubItems.Item(7).Text
+        TxtTglBeli.Text = L1.FocusedItem.SubItems.Item(8).Text
         L1.FocusedItem.Remove()
         LBarang.Visible = False
         HitungAll()
