@@ -225,6 +225,7 @@ Partial Public Class Transfer_Stock1
                             Else
                                 MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Cmd.Transaction.Rollback()
+                                CloseTrans()
                                 Exit Sub
                             End If
                         End With
@@ -479,6 +480,7 @@ Partial Public Class Transfer_Stock1
                                         Else
                                             MessageBox.Show("Stock tidak ditemukan . . ! !", "Transaksi dibatalkan . . ! !", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                             Cmd.Transaction.Rollback()
+                                            CloseTrans()
                                             Exit Sub
                                         End If
                                     End With
@@ -674,6 +676,7 @@ Partial Public Class Transfer_Stock1
             WriteLog("[!!!] " & sender.ToString & _
                                   " " & ex.Message & " | " & SQL)
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Call Kosong()
