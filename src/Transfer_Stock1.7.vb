@@ -10,9 +10,7 @@ Partial Public Class Transfer_Stock1
         If CmbAsal.Text = CmbTransit.Text Then
             MessageBox.Show("Gudang asal dan transit tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbAsal.SelectedIndex = -1
-        End If
-
-        If CmbAsal.Text = CmbTujuan.Text Then
+        ElseIf CmbAsal.Text = CmbTujuan.Text Then
             MessageBox.Show("Gudang asal dan tujuan tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbAsal.SelectedIndex = -1
         End If
@@ -32,8 +30,7 @@ Partial Public Class Transfer_Stock1
         If CmbTransit.Text = CmbAsal.Text Then
             MessageBox.Show("Gudang transit dan asal tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbTransit.SelectedIndex = -1
-        End If
-        If CmbTransit.Text = CmbTujuan.Text Then
+        ElseIf CmbTransit.Text = CmbTujuan.Text Then
             MessageBox.Show("Gudang transit dan tujuan tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbTransit.SelectedIndex = -1
         End If
@@ -44,8 +41,7 @@ Partial Public Class Transfer_Stock1
         If CmbTujuan.Text = CmbAsal.Text Then
             MessageBox.Show("Gudang tujuan dan asal tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbTujuan.SelectedIndex = -1
-        End If
-        If CmbTujuan.Text = CmbTransit.Text Then
+        ElseIf CmbTujuan.Text = CmbTransit.Text Then
             MessageBox.Show("Gudang tujuan dan transit tidak boleh sama . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CmbTujuan.SelectedIndex = -1
         End If
