@@ -7,6 +7,7 @@ Public Class Update_Data
     ''' invoice undoes every invoice handled before it in this run.
     ''' </summary>
     Private Sub BtnJual_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnJual.Click
+        BtnJual.Enabled = False
         Try
             Dim xVoucher As String = ""
             Dim iCek As Integer
@@ -114,13 +115,13 @@ Public Class Update_Data
                             SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                             SQL += "Values ('" & KodePerusahaan & "','" & SqlText(xVoucher) & "','" & SqlText(KHPP) & "','"
                             SQL += "HPP : " & SqlText(.Rows(iCek)("no_faktur"))
-                            SQL += "','" & hpp & "',0,1)"
+                            SQL += "','" & ChangeCommaToDot(hpp) & "',0,1)"
                             ExecuteTrans(SQL)
 
                             SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber)"
                             SQL += "Values ('" & KodePerusahaan & "','" & SqlText(xVoucher) & "','" & SqlText(KPersediaan) & "','"
                             SQL += "PERSEDIAAN : " & SqlText(.Rows(iCek)("no_faktur"))
-                            SQL += "',0,'" & hpp & "',1)"
+                            SQL += "',0,'" & ChangeCommaToDot(hpp) & "',1)"
                             ExecuteTrans(SQL)
 
                             ' Runs only after all four kinds of lines are written, so the whole
@@ -156,6 +157,8 @@ Public Class Update_Data
             ' running when the error occurred.
             WriteLog("[!!!] " & sender.ToString() & " " & ex.Message & " | " & SQL)
             MessageBox.Show(ex.Message)
+        Finally
+            BtnJual.Enabled = True
         End Try
     End Sub
 
