@@ -98,7 +98,7 @@ Public Class Users_Settings
 
         Call OpenConn()
 
-        SQL = "Select * from users_settings where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text) & "'"
+        SQL = "Select * from users_settings where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text.Trim) & "'"
 
         Using ds As DataSet = Binding(SQL, False)
             With ds.Tables("MyTable")
@@ -106,9 +106,9 @@ Public Class Users_Settings
                 ' otherwise a new one is inserted.
                 If .Rows.Count <> 0 Then 'Update
                     SQL = "Update users_settings set kode_proyek = '" & SqlText(CmbProyek.Text) & "',kode_stock_owner = '" & SqlText(CmbSO.Text) & "',"
-                    SQL &= "printer_thermal = '" & SqlText(TxtPThermal.Text) & "',printer_garansi = '" & SqlText(TxtPGaransi.Text) & "',"
-                    SQL &= "printer_laporan = '" & SqlText(TxtPLaporan.Text) & "' "
-                    SQL &= "where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text) & "'"
+                    SQL &= "printer_thermal = '" & SqlText(TxtPThermal.Text.Trim.ToUpper) & "',printer_garansi = '" & SqlText(TxtPGaransi.Text.Trim.ToUpper) & "',"
+                    SQL &= "printer_laporan = '" & SqlText(TxtPLaporan.Text.Trim.ToUpper) & "' "
+                    SQL &= "where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text.Trim) & "'"
                 Else 'Insert
                     SQL = "Insert Into users_settings (kode_perusahaan,userid,kode_proyek,kode_stock_owner,printer_thermal,printer_garansi,printer_laporan) "
                     SQL &= "values('" & KodePerusahaan & "','" & SqlText(TxtUserID.Text.Trim.ToUpper) & "','" & SqlText(CmbProyek.Text) & "','" & SqlText(CmbSO.Text) & "','"
@@ -152,7 +152,7 @@ Public Class Users_Settings
 
         Call OpenConn()
 
-        SQL = "Select * from users_settings where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text) & "'"
+        SQL = "Select * from users_settings where kode_perusahaan = '" & KodePerusahaan & "' and userid = '" & SqlText(TxtUserID.Text.Trim) & "'"
         Using dr As SqlDataReader = Open(SQL, False)
             If dr.Read Then
                 CmbProyek.Text = General_Class.CekNULL(dr.Item("kode_proyek"))
