@@ -461,14 +461,10 @@ Public Class Service_Jam_Display
         TxtTotal.Text = Format(TotNilai, "N0")
 
         'Menampilkan Klaim Garansi & Barang
-        Dim NoKlaim As String = ""
         LvKlaim.Items.Clear()
         SQL = "Select * from service_jam_klaim_garansi where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & SqlText(LService.FocusedItem.Text) & "'"
         Using MyData As SqlDataReader = Open(SQL, False)
             Do While MyData.Read
-                ' NoKlaim keeps only the last claim read. The parts and labour tabs below
-                ' therefore show the rows of that one claim, even when the order has several.
-                NoKlaim = MyData("no_klaim_garansi")
                 Lv = LvKlaim.Items.Add(MyData("no_klaim_garansi"))
                 Lv.SubItems.Add(Format(MyData("tanggal"), "dd-MM-yyyy"))
                 Lv.SubItems.Add(MyData("kondisi"))
@@ -476,7 +472,8 @@ Public Class Service_Jam_Display
             Loop
         End Using
         LvBarang.Items.Clear()
-        SQL = "Select * from service_jam_klaim_barang where kode_perusahaan = '" & KodePerusahaan & "' and no_klaim_garansi = '" & SqlText(NoKlaim) & "'"
+        SQL = "Select * from service_jam_klaim_barang where kode_perusahaan = '" & KodePerusahaan & "' and no_klaim_garansi in (select no_klaim_garansi from service_jam_klaim_garansi "
+        SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & SqlText(LService.FocusedItem.Text) & "')"
         Using MyData As SqlDataReader = Open(SQL, False)
             Do While MyData.Read
                 Lv = LvBarang.Items.Add(MyData("no_klaim_garansi"))
@@ -490,7 +487,8 @@ Public Class Service_Jam_Display
 
         'Menampilkan Klaim Garansi & Jasa
         LvJasa.Items.Clear()
-        SQL = "Select * from service_jam_klaim_jasa where kode_perusahaan = '" & KodePerusahaan & "' and no_klaim_garansi = '" & SqlText(NoKlaim) & "'"
+        SQL = "Select * from service_jam_klaim_jasa where kode_perusahaan = '" & KodePerusahaan & "' and no_klaim_garansi in (select no_klaim_garansi from service_jam_klaim_garansi "
+        SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & SqlText(LService.FocusedItem.Text) & "')"
         Using MyData As SqlDataReader = Open(SQL, False)
             Do While MyData.Read
                 Lv = LvJasa.Items.Add(MyData("no_klaim_garansi"))
