@@ -505,7 +505,7 @@ Public Class Service_Jam_Display
     ''' "2" for the settlement, and it also goes to the report as No_Bayar.
     ''' </summary>
     Private Sub Cetak_Faktur(ByVal NoFaktur As String, ByVal Jenis As String)
-        Dim Pel As New Service_Jam_Kwitansi
+        Dim Pel As Service_Jam_Kwitansi
         Dim NoPelunasan As String = ""
 
         SQL = "Select top 1 a.no_pelunasan "
@@ -531,10 +531,11 @@ Public Class Service_Jam_Display
                     CloseConn() : Exit Sub
                 End If
                 With Print_Form
+                    Pel = New Service_Jam_Kwitansi
                     Pel.SetDataSource(MyTable)
                     Pel.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     ' The selection formula limits the report to this company and this invoice.
-                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & NoFaktur & "'"
+                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & SqlText(NoFaktur) & "'"
                     Pel.RecordSelectionFormula = CRSF
                     Pel.SummaryInfo.ReportTitle = ""
                     Dim F As CrystalDecisions.CrystalReports.Engine.ParameterFieldDefinitions = Pel.DataDefinition.ParameterFields
