@@ -385,7 +385,8 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
-    ''' Browsing orders (Daftar Service): the search by customer name lists the finished order and
+    ''' Browsing orders (Daftar Service): a search with the parameter ticked again but no field chosen
+    ''' asks for the field; the search by customer name lists the finished order and
     ''' picking it shows its watch, part, labour and payments; then each reprint kind of its menu
     ''' reaches the printer or its viewer (DP and settlement receipts for customer and merchant,
     ''' work order, statement, warranty card, parts slip, pickup receipt), each counted on the order.
@@ -400,6 +401,9 @@ Public Class ServiceTests
         Dim Customer As String = CustomerName(Faktur)
         Dim Screen As Service_Jam_Display_New = FromMenu(Of Service_Jam_Display_New)("Service", "Daftar Service")
         Screen.ChkParam.Checked = True
+        Screen.ChkParam.Checked = False
+        Screen.ChkParam.Checked = True
+        Assert.Equal(New String() {"Parameter pencarian harus diisi!"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
         Screen.CmbParam.SelectedIndex = 1
         Screen.TxtValue.Text = Customer
         Screen.BtnCari.PerformClick()
@@ -470,6 +474,35 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A level 3 user's order list (Daftar Service) holds only the orders of the user's own branch:
+    ''' an order of this branch is found by its number, one of another branch is not.
+    ''' </summary>
+    <Fact>
+    Public Sub LevelThreeListsOnlyItsOwnBranchOrders()
+        Masters()
+        Dim Own As String = FinishedOrder()
+        Dim Other As String = FinishedOrder()
+        ExecuteSql("update service_jam set kode_stock_owner = 'CBG' where no_faktur = @f", New SqlParameter("@f", Other))
+        Dim Clerk As String = NewUser("3")
+        Try
+            Login(Clerk, "rahasia")
+            Dim Screen As Service_Jam_Display_New = FromMenu(Of Service_Jam_Display_New)("Service", "Daftar Service")
+            Dim Found As New List(Of String)
+            For Each Faktur As String In New String() {Own, Other}
+                Screen.ChkParam.Checked = True
+                Screen.CmbParam.SelectedIndex = 0
+                Screen.TxtValue.Text = Faktur
+                Screen.BtnCari.PerformClick()
+                Found.AddRange(Screen.LService.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+            Next
+            Assert.Equal(New String() {Own}, Found.ToArray())
+            Screen.Close()
+        Finally
+            Login()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A warranty claim: the picked-up order is found by its number, its watch and its battery
     ''' (still under warranty) are chosen, a new battery is taken from a lot; saving without a
     ''' technician is refused; then the claim, its watch and part are written, the order counts
@@ -521,8 +554,9 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
-    ''' Claim list (Daftar Klaim Garansi): the claim is found by its service number, and the
-    ''' coupon and the parts slip are reprinted, each counted on the claim's shared reprint counter.
+    ''' Claim list (Daftar Klaim Garansi): the claim is found by its service number, listed once though
+    ''' it has two parts, and the coupon and the parts slip are reprinted, each counted on the claim's
+    ''' shared reprint counter.
     ''' </summary>
     <Fact>
     Public Sub ClaimListReprintsCouponAndPartsSlip()
@@ -537,14 +571,17 @@ Public Class ServiceTests
         ExecuteSql("insert into service_jam_klaim_details (kode_perusahaan, no_klaim_garansi, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, kondisi, permintaan, no_urut) " &
                    "select '001', @k, no_faktur, kode_stock_owner, kode_jenis, kode_merk, kode_barang, warna_dial, jenis_tali, warna_tali, 'SOAK', 'GANTI', urutan from service_jam_details where no_faktur = @f",
                    New SqlParameter("@k", Klaim), New SqlParameter("@f", Faktur))
-        ExecuteSql("insert into service_jam_klaim_barang (kode_perusahaan, no_klaim_garansi, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut_pembelian, jumlah, harga, harga_beli, diskon_nominal, nf_pembelian, tgl_garansi) " &
-                   "values ('001', @k, 'PST', 'BT', 'CASIO', 'UMUM', @b, 'KM', 'SUP', '1', 1, 15000, 10000, 0, 'PI', dateadd(mm, 24, getdate()))",
-                   New SqlParameter("@k", Klaim), New SqlParameter("@b", "BK-" & Klaim))
+        For Each Part As String In New String() {"BK-", "BL-"}
+            ExecuteSql("insert into service_jam_klaim_barang (kode_perusahaan, no_klaim_garansi, kode_stock_owner, kode_jenis, kode_merk, kode_kategori, kode_barang, kode_modal, kode_supplier, urut_pembelian, jumlah, harga, harga_beli, diskon_nominal, nf_pembelian, tgl_garansi) " &
+                       "values ('001', @k, 'PST', 'BT', 'CASIO', 'UMUM', @b, 'KM', 'SUP', '1', 1, 15000, 10000, 0, 'PI', dateadd(mm, 24, getdate()))",
+                       New SqlParameter("@k", Klaim), New SqlParameter("@b", Part & Klaim))
+        Next
         Dim Screen As Service_Jam_Klaim_Garansi_Display = FromMenu(Of Service_Jam_Klaim_Garansi_Display)("Service", "Daftar Klaim Garansi")
         Screen.ChkLain.Checked = True
         Screen.CmbParam.SelectedIndex = 0
         Screen.TxtValue.Text = Faktur
         Screen.BtnCari.PerformClick()
+        Assert.Equal(New String() {Klaim}, Screen.LvService.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
         PickRow(Screen.LvService, Klaim)
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
@@ -800,7 +837,8 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
-    ''' The older order list (Daftar Service Jam): the order is found by customer name, picking it
+    ''' The older order list (Daftar Service Jam): a search with the parameter ticked again but no
+    ''' field chosen asks for the field; the order is found by customer name, picking it
     ''' shows its part and both payments, and the DP and settlement receipts are reprinted
     ''' (Service_Jam_Kwitansi with the payment's settlement number and payment number).
     ''' </summary>
@@ -812,6 +850,9 @@ Public Class ServiceTests
         OlderShape(Faktur)
         Dim Screen As Service_Jam_Display = FromMenu(Of Service_Jam_Display)("Service", "Daftar Service Jam")
         Screen.ChkParam.Checked = True
+        Screen.ChkParam.Checked = False
+        Screen.ChkParam.Checked = True
+        Assert.Equal(New String() {"Parameter pencarian harus diisi!"}, Dialogs(Sub() Screen.BtnCari.PerformClick()).ToArray())
         Screen.CmbParam.SelectedItem = "Nama"
         Screen.TxtValue.Text = CustomerName(Faktur)
         Screen.BtnCari.PerformClick()
