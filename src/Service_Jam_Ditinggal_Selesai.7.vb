@@ -197,6 +197,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
             If (xSplit(0).Trim = xSplit2(0).Trim) And (xSplit(1).Trim = xSplit2(1).Trim) And (xSplit(2).Trim = xSplit2(2).Trim) And (xSplit(3).Trim = xSplit2(3).Trim) And (xSplit(4).Trim = xSplit2(4).Trim) And (xSplit3(5).Trim = xSplit4(5).Trim) And (xSplit(6).Trim = xSplit2(6).Trim) Then
                 MessageBox.Show("Kode barang sudah anda masukkan . . ! !", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 TxtKodeBarang.Focus()
+                CloseConn()
                 Exit Sub
             End If
         Next
@@ -208,6 +209,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
         ' example, 40.000 - 15.000 = 25.000 is rejected even when the quantity is 3.
         If FormatHitung(TxtHJualBarang.Text) - FormatHitung(TxtDiskonBarang.Text) < 30000 Then
             MessageBox.Show("Harga jual setelah diskon tidak boleh kurang dari Rp 30.000!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            CloseConn()
             Exit Sub
         End If
         xSplit = TxtNamaBarang.Text.Split("|")
