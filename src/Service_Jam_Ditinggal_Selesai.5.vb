@@ -375,7 +375,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
         Next
         Cmd.Transaction.Commit()
         CloseTrans()
-        Dim xPerintah As String : xPerintah = "Del *.jpg"
+        Dim xPerintah As String : xPerintah = "Del """ & Application.StartupPath & "\*.jpg"""
         Shell("cmd.exe /c " & xPerintah, AppWinStyle.Hide, False, -1)
         If LCB.Items.Count <> 0 Then
             If PelunasanService = True Then
