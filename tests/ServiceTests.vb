@@ -244,11 +244,64 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A drop-off intake for a new customer whose name holds an apostrophe, with a typed service
+    ''' line holding one too: the customer, the order's description and its line are saved as typed.
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffIntakeSavesNameAndServiceLineWithApostrophe()
+        Masters()
+        Dim Name As String = "MA'RUF " & Unique()
+        Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
+        Screen.RBNew.Checked = True
+        Screen.CmbKCust.SelectedItem = "UMUM"
+        Screen.TxtNamaCust.Text = Name
+        Screen.TxtHP.Text = "0814" & Unique()
+        Screen.CmbTeknisi.SelectedItem = "TEK1"
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.CmbJenis.SelectedItem = "JAM"
+                                                      Screen.CmbMerk.SelectedItem = "CASIO"
+                                                      Screen.TxtKdBarang.Text = "D" & Unique()
+                                                      Press(Screen.TxtPermintaan, Chr(13))
+                                                      Screen.TxtKet.Text = "AMBIL HARI JUM'AT"
+                                                      Screen.TxtHarga.Text = "50000"
+                                                      Press(Screen.TxtHarga, Chr(13))
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub, New DialogResult() {DialogResult.No})
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Dim Order As DataRow = OrderOf(Name.Replace("'", "''"))
+        Assert.Equal("AMBIL HARI JUM'AT", Order("keterangan"))
+        Assert.Equal("AMBIL HARI JUM'AT", Scalar("select keterangan from service_jam_details_ket where no_faktur = '" & CStr(Order("no_faktur")) & "'"))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Updating a saved drop-off order: leaving the invoice number loads it with its total (the sum
+    ''' of its service lines), and the update keeps that total.
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffUpdateKeepsTheOrderTotal()
+        Masters()
+        Grant("UPDATE DATA SERVICE JAM")
+        Dim Faktur As String = NewOrder("3", 80000, 0)
+        Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal("80.000", Screen.TxtNilai.Text)
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Finishing a general service: the open orders are shown, a part is taken from its lot with a
     ''' 3-month warranty, the rest is paid in cash with pickup; saving before the photo is refused,
     ''' then the order is closed (step 3), the part (3-month warranty) leaves the lot and the stock, the
-    ''' labour is the rest of the total, the settlement is booked, both receipts and the parts slip
-    ''' print, and the pickup receipt (Service_Jam_TT) reaches the viewer.
+    ''' labour is the rest of the total, the settlement is booked, the photo is stored as taken (it
+    ''' ends as a JPEG does), both receipts and the parts slip print, and the pickup receipt
+    ''' (Service_Jam_TT) reaches the viewer.
     ''' </summary>
     <Fact>
     Public Sub DropOffFinishTakesPartsPaymentAndPrintsReceipts()
@@ -284,6 +337,8 @@ Public Class ServiceTests
         Assert.Equal(30000D, CDec(Scalar("select harga from service_jam_jasa where no_faktur = '" & Faktur & "'")))
         Assert.Equal(80000D, CDec(Scalar("select b.total from pelunasan_penjualan_details as a inner join pelunasan_penjualan_bayar as b on a.no_pelunasan = b.no_pelunasan where a.no_faktur_jual = '" & Faktur & "'")))
         Assert.Equal(1, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "'").Rows.Count)
+        Dim Foto As Byte() = CType(Scalar("select foto from service_jam_foto where no_faktur = '" & Faktur & "'"), Byte())
+        Assert.Equal(CByte(&HD9), Foto(Foto.Length - 1))
         Dim Customer As String = CustomerName(Faktur)
         PrintedText(Before, Customer & "[\s\S]*Merchant Copy")
         Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_TT)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
