@@ -40,7 +40,8 @@ Partial Public Class Stock_In
                             If oCmd("ss") <> oCmd("jlh") Then
                                 MessageBox.Show("Stock hasil adjust masuk sudah dipakai," & vbCr & _
                                                 "update adjustment tidak dapat dilakukan..!!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                                CloseConn()
+                                oCmd.Close()
+                                CloseTrans()
                                 Exit Sub
                             End If
                         End If
