@@ -17,7 +17,7 @@ Partial Public Class Transfer_Stock1
                     report.SetDataSource(ds)
                     report.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
-                    CRSF = "{Transfer_Stock.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Transfer_Stock.No_faktur} = '" & TxtNoFaktur.Text & "'"
+                    CRSF = "{Transfer_Stock.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Transfer_Stock.No_faktur} = '" & TxtNoFaktur.Text.Replace("'", "''") & "'"
                     report.RecordSelectionFormula = CRSF
 
                     report.SummaryInfo.ReportTitle = ""
