@@ -215,7 +215,7 @@ Public Class Transfer_Stock_Display
                 rptDocument.SetDataSource(MyTable)
                 rptDocument.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                 ' This formula limits the report to the current company and the focused invoice.
-                CRSF = "{Transfer_Stock.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Transfer_Stock.No_faktur} = '" & LTs.FocusedItem.Text & "'"
+                CRSF = "{Transfer_Stock.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Transfer_Stock.No_faktur} = '" & LTs.FocusedItem.Text.Replace("'", "''") & "'"
                 rptDocument.RecordSelectionFormula = CRSF
                 rptDocument.SummaryInfo.ReportTitle = ""
                 If Not .Text.EndsWith(" | Faktur Transfer Stock") Then .Text &= " | Faktur Transfer Stock"
