@@ -119,6 +119,7 @@ Partial Public Class Transfer_Stock1
                         End If
                         TxtNFP.Text = xSplit(9).Trim
                         TxtUrut.Text = TxtScan.Text
+                        TxtTglBeli.Text = If(IsDBNull(!tgl_beli), "", Format(!tgl_beli, "yyyy-MM-dd HH:mm:ss"))
 
                         TxtJlh.Focus()
 
