@@ -327,8 +327,8 @@ Public Class PurchasingTests
     ''' <summary>
     ''' Daftar Purchase Invoice and Daftar Stock In: a supplier's invoice is found by its supplier
     ''' code, its lots are shown, it is marked checked and unchecked, reprinted, and the unchecked
-    ''' list is printed; today's receipt is found, its lines shown and it is reprinted. A search by
-    ''' column without a column is refused first.
+    ''' list is printed; today's receipt is found (a ticked filter with no column is left out),
+    ''' its lines shown and it is reprinted. A search by column without a column is refused first.
     ''' </summary>
     <Fact>
     Public Sub PurchasesAndReceiptsAreBrowsedAndReprinted()
@@ -369,6 +369,7 @@ Public Class PurchasingTests
         Purchases.Close()
 
         Dim Receipts As Stock_In_Display = FromMenu(Of Stock_In_Display)("Pembelian", "Daftar Stock In")
+        Receipts.ChkFilter.Checked = True
         Receipts.BtnCari.PerformClick()
         Select_(Receipts.LvPI, Receipt)
         Raise(Receipts.LvPI, "OnClick", EventArgs.Empty)

@@ -67,6 +67,7 @@ Public Class StockTests
         Dim ItemA As String = NewItem("CBG", 3, 100000)
         Dim ItemB As String = NewItem("CBG", 2, 40000)
         Dim LotB As String = CStr(Scalar("select urut from purchase_details where kode_barang = '" & ItemB & "'"))
+        ExecuteSql("update purchase_details set tgl_beli = '2020-01-02 03:04:05' where urut = " & LotB)
         Dim Screen As Transfer_Stock1 = FromMenu(Of Transfer_Stock1)("Stock", "Transfer Stock")
         Screen.CmbAsal.SelectedIndex = Screen.CmbAsal.Items.IndexOf("CBG")
         Screen.CmbTujuan.SelectedIndex = Screen.CmbTujuan.Items.IndexOf("PST")
@@ -95,6 +96,7 @@ Public Class StockTests
         Assert.Equal("1 0", Scalar("select sisa from purchase_details where kode_barang = '" & ItemA & "' and kode_stock_owner = 'CBG'") & " " & Scalar("select sisa from purchase_details where urut = " & LotB))
         Assert.Equal("2 2", String.Join(" ", Rows("select jumlah, sisa from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'TRANSIT' and kode_barang = '" & ItemA & "'").Rows(0).ItemArray))
         Assert.Equal("0 0 2", String.Join(" ", Rows("select jumlah, sisa, jlh_ts from purchase_details where no_faktur = '" & Faktur & "' and kode_stock_owner = 'PST' and kode_barang = '" & ItemA & "'").Rows(0).ItemArray))
+        Assert.Equal(#1/2/2020 3:04:05 AM#, CDate(Scalar("select tgl_beli from transfer_stock_details where no_faktur = '" & Faktur & "' and kode_barang = '" & ItemB & "'")))
         Dim Report As Object = Viewer().CrystalReportViewer1.ReportSource
         Assert.Equal("Transfer_Stock_Faktur", Report.GetType().Name)
         Assert.Contains("{Transfer_Stock.No_faktur} = '" & Faktur & "'", CStr(Report.RecordSelectionFormula))
@@ -135,6 +137,12 @@ Public Class StockTests
         Assert.Equal(Faktur, Edit.TxtNoFaktur.Text)
         Assert.Equal(Item, Edit.L1.Items(0).SubItems(1).Text)
         Assert.Equal("&Update", Edit.BtnSimpan.Text)
+        Grant("UPDATE DATA TRANSFER STOCK")
+        Pick(Edit.L1, 0)
+        Dialogs(Sub() Press(Edit.TxtJlh, ChrW(13)), {DialogResult.No})
+        Dialogs(Sub() Edit.BtnSimpan.PerformClick())
+        Assert.Equal(Format(CDate(Scalar("select tgl_beli from purchase_details where kode_barang = '" & Item & "' and kode_stock_owner = 'CBG'")), "yyyy-MM-dd HH:mm:ss"),
+                     Format(CDate(Scalar("select tgl_beli from transfer_stock_details where no_faktur = '" & Faktur & "'")), "yyyy-MM-dd HH:mm:ss"))
         Edit.Close()
         Screen.Close()
     End Sub
