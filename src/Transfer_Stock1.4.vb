@@ -51,6 +51,7 @@ Partial Public Class Transfer_Stock1
 
         If BtnSimpan.Text.ToUpper = "&UPDATE" Then
             If Not Grant_Oto("UPDATE DATA TRANSFER STOCK", True) Then
+                CloseConn()
                 Exit Sub
             End If
         End If
