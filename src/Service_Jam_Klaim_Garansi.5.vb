@@ -235,6 +235,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
         TxtKodeBarang.Text = LvBarang.FocusedItem.SubItems(1).Text
         TxtJlhBarang.Text = ChangeDotToNothing(LvBarang.FocusedItem.SubItems(2).Text)
         TxtUrut.Text = LvBarang.FocusedItem.SubItems(3).Text
+        TxtHJual.Text = LvBarang.FocusedItem.SubItems(4).Text
         ' Column 3 fills both the sequence box and the scan box.
         TxtScanBarang.Text = LvBarang.FocusedItem.SubItems(3).Text
         ' The row is taken out of the list while it is being edited, so it has to be added again
