@@ -116,7 +116,7 @@ Partial Public Class Service_Jam_Klaim_Garansi
                     ' TxtCustomer exactly as shown.
                     Lv.SubItems.Add(dr.Item("nama") & " | " & dr.Item("kode_customer") & " | " & dr.Item("kode_kategori"))
                     Lv.SubItems.Add(dr.Item("kode_teknisi"))
-                    Lv.SubItems.Add(dr.Item("keterangan"))
+                    Lv.SubItems.Add(General_Class.CekNULL(dr.Item("keterangan")))
                     Lv.SubItems.Add(Format(dr.Item("grand_total"), "N0"))
                     Lv.SubItems.Add(Format(dr.Item("dp"), "N0"))
                     Select Case dr.Item("jenis_service")
@@ -292,8 +292,8 @@ Partial Public Class Service_Jam_Klaim_Garansi
             Do While dr.Read
                 Lv = LvKlaim.Items.Add(dr.Item("no_klaim_garansi"))
                 Lv.SubItems.Add(Format(dr.Item("tanggal"), "yyyy-MM-dd"))
-                Lv.SubItems.Add(dr.Item("kondisi"))
-                Lv.SubItems.Add(dr.Item("permintaan"))
+                Lv.SubItems.Add(General_Class.CekNULL(dr.Item("kondisi")))
+                Lv.SubItems.Add(General_Class.CekNULL(dr.Item("permintaan")))
             Loop
         End Using
 
