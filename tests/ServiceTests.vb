@@ -609,6 +609,46 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A claim part scanned by its lot number is charged the lot's selling price, also after the
+    ''' row is taken back for editing (double click) and added again.
+    ''' </summary>
+    <Fact>
+    Public Sub WarrantyClaimChargesAScannedPartItsLotPrice()
+        Masters()
+        Dim Faktur As String = FinishedOrder()
+        Dim Battery As String = "BS" & Unique()
+        Dim Lot As Integer = NewLot("BT", Battery, 2, 10000, 35000)
+        Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
+        Screen.ChkLain.Checked = True
+        Screen.CmbParam.SelectedIndex = 0
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LvService, Faktur)
+        PickRow(Screen.LvDetails, "PST")
+        PickRow(Screen.LvDetailsBarang, "PST")
+        Dim Klaim As String = Screen.TxtNoKlaim.Text
+        Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.TxtScanBarang.Text = CStr(Lot)
+                                                      Press(Screen.TxtScanBarang, Chr(13))
+                                                      Screen.TxtJlhBarang.Text = "1"
+                                                      Press(Screen.TxtJlhBarang, Chr(13))
+                                                      DoubleClick(Screen.LvBarang, Screen.LvBarang.Items(0))
+                                                      Press(Screen.TxtJlhBarang, Chr(13))
+                                                      Screen.CmbTeknisi.SelectedItem = "TEK1"
+                                                      Screen.TxtKondisiKlaim.Text = "baterai soak"
+                                                      Screen.TxtPermintaanKlaim.Text = "ganti baterai"
+                                                      Screen.CmbGCB.SelectedItem = "KLAIM"
+                                                      Screen.CmbCB.SelectedIndex = 0
+                                                      Screen.BtnSimpan.PerformClick()
+                                                  End Sub)
+
+        Assert.Equal(New String() {"Input data item lain . . ? ?", "Input data item lain . . ? ?", "Simpan data klaim service jam?"}, Messages.ToArray())
+        Assert.Equal(35000D, CDec(Scalar("select harga from service_jam_klaim_barang where no_klaim_garansi = '" & Klaim & "'")))
+        Assert.Equal(35000D, CDec(Scalar("select total from pelunasan_penjualan_details where no_faktur_jual = '" & Klaim & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Claim list (Daftar Klaim Garansi): the claim is found by its service number, listed once though
     ''' it has two parts, and the coupon and the parts slip are reprinted, each counted on the claim's
     ''' shared reprint counter.
