@@ -123,9 +123,6 @@ Partial Public Class Service_Jam_Selesai
             End Using
         Next
 
-        Dim cmdhps As String = "Del """ & Application.StartupPath & "\*.jpg"""
-        Shell("cmd.exe /c " & cmdhps, AppWinStyle.Hide, False, -1)
-
         If ChkAmbil.Checked = True And Lunas = True Then
             Dim NoPelunasan As String
             Dim NoVoucher As String
@@ -205,6 +202,9 @@ Partial Public Class Service_Jam_Selesai
         End If
         Cmd.Transaction.Commit()
         Tersimpan = True
+
+        Dim cmdhps As String = "Del """ & Application.StartupPath & "\*.jpg"""
+        Shell("cmd.exe /c " & cmdhps, AppWinStyle.Hide, False, -1)
 
         If ChkAmbil.Checked = True Then
             Cetak_Faktur()
