@@ -435,9 +435,9 @@ Partial Public Class Service_Jam_AAAA
                         End With
                     End Using
                 Next
-                DelF = "Del *.jpg"
-                ' This runs before Commit and deletes every .jpg in the current working directory.
-                ' Shell returns without waiting for cmd to finish.
+                DelF = "Del """ & Application.StartupPath & "\*.jpg"""
+                ' This runs before Commit and deletes every .jpg in the program folder. Shell
+                ' returns without waiting for cmd to finish.
                 Shell("cmd.exe /c " & DelF, vbHide)
             Catch ex As Exception
                 ' Rolling back here also discards the order, settlement and journal rows written
