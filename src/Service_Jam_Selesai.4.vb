@@ -113,7 +113,7 @@ Partial Public Class Service_Jam_Selesai
 
         fs = New FileStream(jpegPath, FileMode.Open, FileAccess.Read)
         FileSize = fs.Length
-        ReDim rawData(FileSize)
+        ReDim rawData(CInt(FileSize) - 1)
         fs.Read(rawData, 0, FileSize)
         fs.Close()
 
@@ -231,7 +231,7 @@ Partial Public Class Service_Jam_Selesai
 
         fs = New FileStream(jpegPath, FileMode.Open, FileAccess.Read)
         FileSize = fs.Length
-        ReDim rawData(FileSize)
+        ReDim rawData(CInt(FileSize) - 1)
         fs.Read(rawData, 0, FileSize)
         fs.Close()
 
