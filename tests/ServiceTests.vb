@@ -36,7 +36,8 @@ Public Class ServiceTests
     ''' <summary>
     ''' Quick service intake: a new customer, a technician, the request and two service lines from
     ''' the description list; saving first without a request is refused, then the order, its
-    ''' detail and lines and the customer are written with the total of the lines.
+    ''' detail and lines and the customer are written with the total of the lines; updating the
+    ''' order keeps its description.
     ''' </summary>
     <Fact>
     Public Sub QuickServiceIntakeSavesOrderLinesAndNewCustomer()
@@ -65,6 +66,12 @@ Public Class ServiceTests
         Assert.Equal("CEPAT SELESAI", Scalar("select permintaan from service_jam_details where no_faktur = '" & CStr(Order("no_faktur")) & "'"))
         Assert.Equal(2, Rows("select * from service_jam_details_ket where no_faktur = '" & CStr(Order("no_faktur")) & "'").Rows.Count)
         Assert.StartsWith("U", CStr(Order("kode_customer")))
+
+        Grant("UPDATE DATA SERVICE JAM")
+        Screen.TxtNoFaktur.Text = CStr(Order("no_faktur"))
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("GANTI BATERAI, POLES KACA", OrderOf(Name)("keterangan"))
         Screen.Close()
     End Sub
 
@@ -72,7 +79,7 @@ Public Class ServiceTests
     ''' Finishing a quick service: the open order is picked from the list, saving without a payment
     ''' is refused, then a cash payment of the whole total with pickup closes the order (step 2,
     ''' finish and pickup dates), books the settlement and prints the customer and merchant
-    ''' receipts on the PDF queue.
+    ''' receipts on the PDF queue; cancelling it then takes the settlement back out (step 1).
     ''' </summary>
     <Fact>
     Public Sub QuickServiceFinishTakesPaymentAndPrintsReceipts()
@@ -97,6 +104,12 @@ Public Class ServiceTests
         Dim Customer As String = CustomerName(Faktur)
         Assert.Contains("KWITANSI PELUNASAN SERVICE", PrintedText(Before, Customer & "[\s\S]*CONTACT US"))
         Assert.Contains("TUNAI", PrintedText(Before, Customer & "[\s\S]*Merchant Copy"))
+
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Batalkan data service jam?"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Assert.Equal(1, CInt(Scalar("select step_ke from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
         Screen.Close()
     End Sub
 
