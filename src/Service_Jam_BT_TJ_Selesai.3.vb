@@ -385,6 +385,16 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
         SQL = SQL + "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
         ExecuteTrans(SQL, False, -1, "")
 
+        If NoPel <> "" Then
+            SetParam("@no_pelunasan", NoPel)
+            SQL = "Delete from pelunasan_penjualan_bayar where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = @no_pelunasan"
+            ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan_details where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = @no_pelunasan"
+            ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = @no_pelunasan"
+            ExecuteTrans(SQL, False, -1, "")
+        End If
+
         Cmd.Transaction.Commit()
         Call CloseTrans()
         Call KoSoNg()
