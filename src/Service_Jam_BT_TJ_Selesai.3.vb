@@ -285,7 +285,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
                                 'cara baca foto dari file
                                 fs = New FileStream(Application.StartupPath & "\" & LvFoto.Items(i).Text & ".jpg", IO.FileMode.Open, IO.FileAccess.Read)
                                 FileSize = fs.Length
-                                rawData = New Byte(FileSize) {}
+                                rawData = New Byte(CInt(FileSize) - 1) {}
                                 fs.Read(rawData, 0, FileSize)
                                 fs.Close()
 
