@@ -297,7 +297,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
                         End With
                     End Using
                 Next
-                xSimpan = "Del *.jpg"
+                xSimpan = "Del """ & Application.StartupPath & "\*.jpg"""
                 Shell("cmd.exe /c " & xSimpan, AppWinStyle.Hide, False, -1)
             Catch ex As Exception
                 Cmd.Transaction.Rollback()
