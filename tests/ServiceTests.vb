@@ -117,7 +117,7 @@ Public Class ServiceTests
     ''' Battery/strap intake: a new customer, the service description picked from its list, a
     ''' watch, a battery from a lot for that watch and its photo; saving before the photo is
     ''' refused, then the order, watch, part (taken from the lot and the stock), labour (the rest of
-    ''' the total) and photo are written.
+    ''' the total) and photo are written; updating it keeps one note per watch and the stock.
     ''' </summary>
     <Fact>
     Public Sub BatteryStrapIntakeTakesPartFromLotAndSavesPhoto()
@@ -164,6 +164,14 @@ Public Class ServiceTests
         Assert.Equal(2, CInt(Scalar("select sisa from purchase_details where urut = " & Lot)))
         Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Battery & "'")))
         Assert.Equal(1, Rows("select no_urut_foto from service_jam_foto where no_faktur = '" & Faktur & "'").Rows.Count)
+        Grant("UPDATE DATA SERVICE JAM")
+        Screen.TxtNoFaktur.Text = Faktur
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub()
+                                                                          Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+                                                                          Screen.BtnSimpan.PerformClick()
+                                                                      End Sub).ToArray())
+        Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Battery & "'")))
         Screen.Close()
     End Sub
 
@@ -171,7 +179,8 @@ Public Class ServiceTests
     ''' Finishing a battery/strap service picked up by someone else: saving without a payment is
     ''' refused; then the cash payment with pickup and "nota hilang" closes the order with the
     ''' receiver, books the settlement, prints both receipts, hands the battery warranty card (one
-    ''' QR card per battery) and the statement for the lost receipt to the report viewers.
+    ''' QR card per battery) and the statement for the lost receipt to the report viewers. Cancelling
+    ''' the finish takes the order back to step 1 and its settlement away.
     ''' </summary>
     <Fact>
     Public Sub BatteryStrapFinishPrintsReceiptsWarrantyCardAndStatement()
@@ -206,6 +215,11 @@ Public Class ServiceTests
         Assert.Equal(1, CInt(Scalar("select count(*) from cetak_qr_baterai where no_faktur = '" & Faktur & "' and kode_barang = 'BT-SR626'")))
         Dim Statement As Service_Jam_Surat_Pernyataan = Assert.IsType(Of Service_Jam_Surat_Pernyataan)(IxsaDex.My.MyProject.Forms.Print_Form1.CrystalReportViewer1.ReportSource)
         Assert.Contains(Faktur, Statement.RecordSelectionFormula)
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Batalkan data service jam?"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Assert.Equal(1, CInt(Scalar("select step_ke from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
         Screen.Close()
     End Sub
 
