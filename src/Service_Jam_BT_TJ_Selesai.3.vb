@@ -235,7 +235,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
             SQL = "Insert Into Pelunasan_Penjualan (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input)"
             SQL = SQL + "values('" & KodePerusahaan & "','" & Urut & "','"
             SQL = SQL + Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',@keterangan,'" & UserID & "','"
-            SQL = SQL + Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "')"
+            SQL = SQL + Format(GetDate, "yyyy-MM-dd HH:mm:ss") & "')"
             ExecuteTrans(SQL, False, -1, "")
 
             SQL = "Insert Into Pelunasan_Penjualan_Details(Kode_Perusahaan,no_pelunasan,no_faktur_jual,tgl_faktur_jual,"
