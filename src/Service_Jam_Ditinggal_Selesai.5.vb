@@ -243,7 +243,7 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
                 SQL = "Insert Into Pelunasan_Penjualan (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input)"
                 SQL = SQL & "values('" & KodePerusahaan & "','" & No_SO & "','"
                 SQL = SQL & Format$(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "','PELUNASAN SERVICE UMUM " & xNoFaktur.ToUpper & "','" & UserID & "','"
-                SQL = SQL & Format$(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "')"
+                SQL = SQL & Format$(ServerTgl, "yyyy-MM-dd HH:mm:ss") & "')"
                 ExecuteTrans(SQL, False, -1, "")
                 SQL = "Insert Into Pelunasan_Penjualan_Details(Kode_Perusahaan,no_pelunasan,no_faktur_jual,tgl_faktur_jual,"
                 SQL = SQL & "kode_kategori,kode_customer,nama,total,pdiskon,ndiskon,disc_nominal,sisa,bayar,urutan,flag_ppn)"
