@@ -288,6 +288,15 @@ Partial Public Class Service_Jam_Ditinggal_Selesai
             End If
         Next
 
+        If NoPel <> "" Then
+            SQL = "Delete from pelunasan_penjualan_bayar where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & SqlLiteral(NoPel) & "'"
+            ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan_details where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & SqlLiteral(NoPel) & "'"
+            ExecuteTrans(SQL, False, -1, "")
+            SQL = "Delete from pelunasan_penjualan where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & SqlLiteral(NoPel) & "'"
+            ExecuteTrans(SQL, False, -1, "")
+        End If
+
         Cmd.Transaction.Commit()
         CloseTrans()
 
