@@ -328,7 +328,7 @@ Public Class ServiceTests
     ''' then the order is closed (step 3), the part (3-month warranty) leaves the lot and the stock, the
     ''' labour is the rest of the total, the settlement is booked, the photo is stored as taken (it
     ''' ends as a JPEG does), both receipts and the parts slip print, and the pickup receipt
-    ''' (Service_Jam_TT) reaches the viewer.
+    ''' (Service_Jam_TT) reaches the viewer; cancelling the finish takes its settlement away.
     ''' </summary>
     <Fact>
     Public Sub DropOffFinishTakesPartsPaymentAndPrintsReceipts()
@@ -369,6 +369,10 @@ Public Class ServiceTests
         Dim Customer As String = CustomerName(Faktur)
         PrintedText(Before, Customer & "[\s\S]*Merchant Copy")
         Assert.Contains(Faktur, Assert.IsType(Of Service_Jam_TT)(IxsaDex.My.MyProject.Forms.Print_Form.CrystalReportViewer1.ReportSource).RecordSelectionFormula)
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Assert.Equal(New String() {"Batalkan data service jam?"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
         Screen.Close()
     End Sub
 
