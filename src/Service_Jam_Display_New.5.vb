@@ -20,7 +20,9 @@ Partial Public Class Service_Jam_Display_New
             SQL = SQL & "no_faktur = '" & Replace(xSplit(0).Trim, "'", "''") & "' and no_urut_foto = '" & Replace(xSplit(1).Trim, "'", "''") & "'"
             Using DR As SqlDataReader = Open(SQL, False)
                 If DR.Read Then
+                    Dim oldImg As Image = Preview.Image
                     Preview.Image = New Bitmap(New System.IO.MemoryStream(CType(DR("foto"), Byte())))
+                    If oldImg IsNot Nothing AndAlso oldImg IsNot Preview.ErrorImage AndAlso oldImg IsNot Preview.InitialImage Then oldImg.Dispose()
                 Else
                     Preview.Image = Nothing
                 End If
