@@ -129,7 +129,9 @@ Public Class Service_Jam_Display_New_Foto_Dialog
             SQL &= "no_faktur = '" & Replace(xSplit(0).Trim, "'", "''") & "' and no_urut_foto = '" & Replace(xSplit(1).Trim, "'", "''") & "'"
             Using DR As SqlDataReader = Open(SQL, False)
                 If DR.Read Then
+                    Dim oldImg As Image = Preview.Image
                     Preview.Image = New Bitmap(New MemoryStream(CType(DR("foto"), Byte())))
+                    If oldImg IsNot Nothing AndAlso oldImg IsNot bmap_oke AndAlso oldImg IsNot Preview.ErrorImage AndAlso oldImg IsNot Preview.InitialImage Then oldImg.Dispose()
                 ElseIf File.Exists(Application.StartupPath & "\" & LvFoto.FocusedItem.Text & ".jpg") Then
                     Preview.ImageLocation = Application.StartupPath & "\" & LvFoto.FocusedItem.Text & ".jpg"
                 Else
