@@ -40,8 +40,8 @@ Partial Module General_Module
                         ' pre-order flag), so the report shows only the invoice that was checked
                         ' above.
                         CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                        "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "' "
-                        CRSF = CRSF & "and {service_jam.pre_order} = '" & Flag_PO & "'"
+                        "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "' "
+                        CRSF = CRSF & "and {service_jam.pre_order} = '" & Replace(Flag_PO, "'", "''") & "'"
 
                         myReport.RecordSelectionFormula = CRSF
                         myReport.SummaryInfo.ReportTitle = Judul_TT
@@ -125,7 +125,7 @@ Partial Module General_Module
                         myReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                         CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                        "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "' "
+                        "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "' "
 
                         myReport.RecordSelectionFormula = CRSF
                         myReport.SummaryInfo.ReportTitle = Judul_TT
@@ -179,8 +179,8 @@ Partial Module General_Module
                         myReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                         CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                        "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "' "
-                        CRSF = CRSF & "and {service_jam.pre_order} = '" & Flag_PO & "'"
+                        "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "' "
+                        CRSF = CRSF & "and {service_jam.pre_order} = '" & Replace(Flag_PO, "'", "''") & "'"
 
                         myReport.RecordSelectionFormula = CRSF
                         myReport.SummaryInfo.ReportTitle = Judul_TT
@@ -234,7 +234,7 @@ Partial Module General_Module
                     myReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                     CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                    "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "'"
+                    "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "'"
 
                     myReport.RecordSelectionFormula = CRSF
                     'judul tanda terima khusus preorder agar beda judulnya
@@ -285,7 +285,7 @@ Partial Module General_Module
                     myReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                     CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                    "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "'"
+                    "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "'"
 
                     myReport.RecordSelectionFormula = CRSF
                     myReport.SummaryInfo.ReportTitle = "Pengambilan Barang Service (Klaim Garansi)"
@@ -329,7 +329,7 @@ Partial Module General_Module
                         myReport.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
 
                         CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and " & _
-                        "{Service_Jam.No_faktur} = '" & Nomor_Faktur & "'"
+                        "{Service_Jam.No_faktur} = '" & Replace(Nomor_Faktur, "'", "''") & "'"
 
                         myReport.RecordSelectionFormula = CRSF
 
