@@ -197,9 +197,7 @@ Partial Public Class Penjualan
             FS = New IO.FileStream(strpathQR, FileMode.Open, FileAccess.Read)
             FileSize = FS.Length
 
-            ' The bound is an upper index, so the array holds FileSize + 1 bytes. The last byte
-            ' stays zero and is stored as well.
-            ReDim rawData(FileSize)
+            ReDim rawData(FileSize - 1)
             FS.Read(rawData, 0, FileSize)
             FS.Close()
 
@@ -233,7 +231,7 @@ Partial Public Class Penjualan
                     CR.SetDataSource(CTable)
                     CR.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     ' Only lines whose item has a non-zero Garansi appear on the label.
-                    CR.RecordSelectionFormula = "{Penjualan.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Penjualan.No_faktur} = '" & No_Faktur & "' and {Barang.Garansi} <> 0"
+                    CR.RecordSelectionFormula = "{Penjualan.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Penjualan.No_faktur} = '" & SqlStr(No_Faktur) & "' and {Barang.Garansi} <> 0"
 
                     Dim defaultPrinterName As String
                     Dim objPrintDocument As New PrintDocument()
@@ -278,7 +276,7 @@ Partial Public Class Penjualan
                 With Print_Form
                     Cr.SetDataSource(Data)
                     Cr.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
-                    CRSF = "{Penjualan_Details.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Penjualan_Details.No_faktur} = '" & TxtNoFaktur.Text & "'"
+                    CRSF = "{Penjualan_Details.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Penjualan_Details.No_faktur} = '" & SqlStr(TxtNoFaktur.Text) & "'"
                     CRSF = CRSF & "and {Penjualan_Details.Kode_Jenis} = 'BT'"
                     Cr.RecordSelectionFormula = CRSF
                     Cr.SummaryInfo.ReportTitle = ""
