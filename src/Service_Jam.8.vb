@@ -38,7 +38,7 @@ Partial Public Class Service_Jam
                     _Report.SetDataSource(MyTable)
                     _Report.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
                     ' The record selection limits the report to this company and this invoice.
-                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & Nomor_Faktur & "'"
+                    CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & SqlText(Nomor_Faktur) & "'"
                     _Report.RecordSelectionFormula = CRSF
                     _Report.SummaryInfo.ReportTitle = ""
                     Dim parameters As CrystalDecisions.Shared.ParameterValues
