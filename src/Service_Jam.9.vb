@@ -69,7 +69,7 @@ Partial Public Class Service_Jam
             ' Column order is name, amount (N0), charge (N2), segment 1, segment 2, group.
             ' LCB_DoubleClick reads columns 1, 2 and 5, so keep both in step.
             Lv = LCB.Items.Add(xSplit(0).Trim)
-            Lv.SubItems.Add(Format(Val(TxtCBJlh.Text), "N0"))
+            Lv.SubItems.Add(Format(Val(ChangeDotToNothing(TxtCBJlh.Text)), "N0"))
             Lv.SubItems.Add(Format(Val(ChangeCommaToDot(TxtCharge.Text)), "N2"))
             Lv.SubItems.Add(xSplit(1).Trim)
             Lv.SubItems.Add(xSplit(2).Trim)
@@ -208,7 +208,7 @@ Partial Public Class Service_Jam
                 PFM = Print_Form1
                 CR.SetDataSource(myDs)
                 CR.SetDatabaseLogon(CUserId, CPassword, CServer, CDatabase)
-                CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & No_Faktur & "'"
+                CRSF = "{Service_Jam.Kode_Perusahaan} = '" & KodePerusahaan & "' and {Service_Jam.No_faktur} = '" & SqlText(No_Faktur) & "'"
                 CR.RecordSelectionFormula = CRSF
                 CR.SummaryInfo.ReportTitle = FL_Name
                 If Not PFM.Text.EndsWith(" | Faktur Service Jam") Then PFM.Text = PFM.Text & " | Faktur Service Jam"
