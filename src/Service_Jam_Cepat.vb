@@ -56,9 +56,7 @@ Public Class Service_Jam_Cepat
                 CmbKCust.Items.Add(TBL1.Item("kode_kategori"))
             Loop
         End Using
-        ' Picks the second category by default; at least two categories must be loaded or this
-        ' assignment throws.
-        CmbKCust.SelectedIndex = 1
+        If CmbKCust.Items.Count > 1 Then CmbKCust.SelectedIndex = 1 Else CmbKCust.SelectedIndex = -1
 
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
@@ -114,7 +112,7 @@ Public Class Service_Jam_Cepat
         LvDetail.Columns(0).Width = 250
         LvDetail.Columns(1).Width = 100
 
-        CmbKCust.SelectedIndex = 1
+        If CmbKCust.Items.Count > 1 Then CmbKCust.SelectedIndex = 1 Else CmbKCust.SelectedIndex = -1
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
