@@ -74,9 +74,7 @@ Partial Public Class Service_Jam_AAAA
                 CmbKCust.Items.Add(read.Item("kode_kategori"))
             End While
         End Using
-        ' Preselects the second category, so kategori_customer must return at least two rows for
-        ' this company. Otherwise setting index 1 throws.
-        CmbKCust.SelectedIndex = 1
+        If CmbKCust.Items.Count > 1 Then CmbKCust.SelectedIndex = 1 Else CmbKCust.SelectedIndex = -1
         TxtKdCust.Text = ""
         TxtNamaCust.Text = ""
         TxtHP.Text = ""
@@ -589,7 +587,7 @@ Partial Public Class Service_Jam_AAAA
             Lv = LCB.Items.Add(xSplit(0).Trim)
             ' The amount is stored formatted as N0 and is always read back through
             ' ChangeDotToNothing before any arithmetic.
-            Lv.SubItems.Add(Format(Val(TxtCBJlh.Text), "N0"))
+            Lv.SubItems.Add(Format(Val(ChangeDotToNothing(TxtCBJlh.Text)), "N0"))
             Lv.SubItems.Add(Format(Val(ChangeCommaToDot(TxtCharge.Text)), "N2"))
             Lv.SubItems.Add(xSplit(1).Trim)
             Lv.SubItems.Add(xSplit(2).Trim)
