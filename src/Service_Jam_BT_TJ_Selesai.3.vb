@@ -102,7 +102,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
 
             xSplit = CmbCB.Text.Split("|")
             Lv = LCB.Items.Add(xSplit(0).Trim)
-            Lv.SubItems.Add(Format(Val(TxtCBJlh.Text), "N0"))
+            Lv.SubItems.Add(Format(Val(ChangeDotToNothing(TxtCBJlh.Text)), "N0"))
             Lv.SubItems.Add(Format(Val(ChangeCommaToDot(TxtCharge.Text)), "N2"))
             Lv.SubItems.Add(xSplit(1).Trim)
             Lv.SubItems.Add(xSplit(2).Trim)
