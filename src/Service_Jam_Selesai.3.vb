@@ -74,145 +74,145 @@ Partial Public Class Service_Jam_Selesai
         OpenConnTrans()
         Dim Tersimpan As Boolean = False
         Try
-        Cmd.Transaction = Cn.BeginTransaction
-        SelesaiSJ = "'" & Format(TglSelesai.Value, "yyyy-MM-dd") & "'"
-        AmbilSJ = "'" & Format(TglAmbil.Value, "yyyy-MM-dd") & "'"
-        If ChkSelesai.Checked = False Then
-            SelesaiSJ = "NULL"
-        End If
-        If ChkAmbil.Checked = False Then
-            AmbilSJ = "NULL"
-        End If
-        SQL = "Update Service_Jam Set tgl_selesai = " & SelesaiSJ & _
-              ",userid_tgl_selesai = '" & UserID & "' "
-        If ChkAmbil.Checked = True Then
-            SQL = SQL & ",tgl_ambil = " & AmbilSJ & _
-                  ",userid_tgl_ambil = '" & UserID & "' "
-        End If
-        SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
-        SetParam("@no_faktur", TxtNoFaktur.Text)
-        SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
-        ExecuteTrans(SQL, False, -1, "")
-
-        For i = 0 To LvFoto.Items.Count - 1
-            xSplit = LvFoto.Items(i).Text.Split(" ")
-
-            SQL = "Select * From Service_Jam_Foto "
-            SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
-            SQL = SQL & "no_urut_foto = '" & xSplit(1).Trim & "'"
+            Cmd.Transaction = Cn.BeginTransaction
+            SelesaiSJ = "'" & Format(TglSelesai.Value, "yyyy-MM-dd") & "'"
+            AmbilSJ = "'" & Format(TglAmbil.Value, "yyyy-MM-dd") & "'"
+            If ChkSelesai.Checked = False Then
+                SelesaiSJ = "NULL"
+            End If
+            If ChkAmbil.Checked = False Then
+                AmbilSJ = "NULL"
+            End If
+            SQL = "Update Service_Jam Set tgl_selesai = " & SelesaiSJ & _
+                  ",userid_tgl_selesai = '" & UserID & "' "
+            If ChkAmbil.Checked = True Then
+                SQL = SQL & ",tgl_ambil = " & AmbilSJ & _
+                      ",userid_tgl_ambil = '" & UserID & "' "
+            End If
+            SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             SetParam("@no_faktur", TxtNoFaktur.Text)
             SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
-            Using DataS As DataSet = BindingTrans(SQL, False)
-                With DataS.Tables("MyTable")
-                    If .Rows.Count = 0 Then
-                        fs = New FileStream(Application.StartupPath & "\" & LvFoto.Items(i).Text & ".jpg", FileMode.Open, FileAccess.Read)
-                        FileSize = fs.Length
-                        ReDim rawData(CInt(FileSize) - 1)
-                        fs.Read(rawData, 0, FileSize)
-                        fs.Close()
+            ExecuteTrans(SQL, False, -1, "")
 
-                        SQL = "Insert Into Service_Jam_Foto(kode_perusahaan,no_faktur,no_urut_foto,foto) "
-                        SQL = SQL & "Values('" & KodePerusahaan & "',@no_faktur_upper," & xSplit(1).Trim & _
-                              ",@foto" & xSplit(1).Trim & ")"
+            For i = 0 To LvFoto.Items.Count - 1
+                xSplit = LvFoto.Items(i).Text.Split(" ")
 
-                        Cmd.Parameters.Add("@foto" & xSplit(1).Trim, SqlDbType.Image).Value = rawData
+                SQL = "Select * From Service_Jam_Foto "
+                SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
+                SQL = SQL & "no_urut_foto = '" & xSplit(1).Trim & "'"
+                SetParam("@no_faktur", TxtNoFaktur.Text)
+                SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
+                Using DataS As DataSet = BindingTrans(SQL, False)
+                    With DataS.Tables("MyTable")
+                        If .Rows.Count = 0 Then
+                            fs = New FileStream(Application.StartupPath & "\" & LvFoto.Items(i).Text & ".jpg", FileMode.Open, FileAccess.Read)
+                            FileSize = fs.Length
+                            ReDim rawData(CInt(FileSize) - 1)
+                            fs.Read(rawData, 0, FileSize)
+                            fs.Close()
 
+                            SQL = "Insert Into Service_Jam_Foto(kode_perusahaan,no_faktur,no_urut_foto,foto) "
+                            SQL = SQL & "Values('" & KodePerusahaan & "',@no_faktur_upper," & xSplit(1).Trim & _
+                                  ",@foto" & xSplit(1).Trim & ")"
+
+                            Cmd.Parameters.Add("@foto" & xSplit(1).Trim, SqlDbType.Image).Value = rawData
+
+                            ExecuteTrans(SQL, False, -1, "")
+                        End If
+                    End With
+                End Using
+            Next
+
+            If ChkAmbil.Checked = True And Lunas = True Then
+                Dim NoPelunasan As String
+                Dim NoVoucher As String
+
+                NoPelunasan = ""
+                NoVoucher = ""
+
+                NoPelunasan = Format(TglAmbil.Value, "yyMMdd") & "VS" & General_Class.Get_Last_Number2("pelunasan_penjualan", "no_pelunasan", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_pelunasan,8)", Format(TglAmbil.Value, "yyMMdd") & "VS")
+                SQL = "Insert Into Pelunasan_Penjualan (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input)"
+                SQL = SQL & "values('" & KodePerusahaan & "','" & NoPelunasan & "','"
+                SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',@keterangan_pelunasan,'" & UserID & "','"
+                SQL = SQL & Format(Tgl, "yyyy-MM-dd HH:mm:ss") & "')"
+                SetParam("@keterangan_pelunasan", "SERVICE JAM " & TxtNoFaktur.Text.ToUpper)
+                ExecuteTrans(SQL, False, -1, "")
+
+                SQL = "Insert Into Pelunasan_Penjualan_Details(Kode_Perusahaan,no_pelunasan,no_faktur_jual,tgl_faktur_jual,"
+                SQL = SQL & "kode_kategori,kode_customer,nama,total,pdiskon,ndiskon,disc_nominal,sisa,bayar,urutan,flag_ppn)"
+                SQL = SQL & "Values('" & KodePerusahaan & "','" & NoPelunasan & "',@no_faktur_upper,'"
+                SQL = SQL & Format(TglFaktur.Value, "yyyy-MM-dd") & "',@kode_kategori,"
+                SQL = SQL & "@kode_customer,@nama,'"
+                SQL = SQL & ChangeDotToNothing(TxtTSisa.Text) & " " & "','" & "0" & "','" & "0" & "','" & "0" & "','0','"
+                SQL = SQL & ChangeDotToNothing(TxtTSisa.Text) & "','" & "2" & "','" & "T" & "')"
+                SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
+                SetParam("@kode_kategori", CmbKCust.Text)
+                SetParam("@kode_customer", TxtKdCust.Text.Trim.ToUpper)
+                SetParam("@nama", TxtNamaCust.Text.Trim.ToUpper)
+                ExecuteTrans(SQL, False, -1, "")
+
+                For n = 0 To LCB.Items.Count - 1
+                    If LCB.Items(n).SubItems(6).Text = "2" Then
+                        SQL = "Insert Into pelunasan_Penjualan_Bayar (kode_perusahaan,no_pelunasan,no_bayar,tanggal,"
+                        SQL = SQL & "cara_bayar,total,persen_charge,charge,keterangan,kode_account,kode_stock_owner)"
+                        SQL = SQL & "Values('" & KodePerusahaan & "','" & NoPelunasan & "','" & "2" & "','"
+                        SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "','"
+                        SQL = SQL & LCB.Items(n).Text & "','" & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "','"
+                        SQL = SQL & ChangeCommaToDot(LCB.Items(n).SubItems(4).Text) & "','"
+                        SQL = SQL & ChangeCommaToDot(ChangeDotToNothing1(LCB.Items(n).SubItems(2).Text)) & "',"
+                        SQL = SQL & "@keterangan_bayar,'" & LCB.Items(n).SubItems(3).Text & "','" & xKodeSO & "')"
+                        SetParam("@keterangan_bayar", "AMBIL SERVICE" & " : " & TxtNoFaktur.Text.ToUpper)
                         ExecuteTrans(SQL, False, -1, "")
                     End If
-                End With
-            End Using
-        Next
+                Next
 
-        If ChkAmbil.Checked = True And Lunas = True Then
-            Dim NoPelunasan As String
-            Dim NoVoucher As String
-
-            NoPelunasan = ""
-            NoVoucher = ""
-
-            NoPelunasan = Format(TglAmbil.Value, "yyMMdd") & "VS" & General_Class.Get_Last_Number2("pelunasan_penjualan", "no_pelunasan", 3, "Kode_perusahaan", KodePerusahaan, "And", "Left(no_pelunasan,8)", Format(TglAmbil.Value, "yyMMdd") & "VS")
-            SQL = "Insert Into Pelunasan_Penjualan (kode_perusahaan,no_pelunasan,tanggal,keterangan,user_validasi,tgl_input)"
-            SQL = SQL & "values('" & KodePerusahaan & "','" & NoPelunasan & "','"
-            SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',@keterangan_pelunasan,'" & UserID & "','"
-            SQL = SQL & Format(Tgl, "yyyy-MM-dd HH:mm:ss") & "')"
-            SetParam("@keterangan_pelunasan", "SERVICE JAM " & TxtNoFaktur.Text.ToUpper)
-            ExecuteTrans(SQL, False, -1, "")
-
-            SQL = "Insert Into Pelunasan_Penjualan_Details(Kode_Perusahaan,no_pelunasan,no_faktur_jual,tgl_faktur_jual,"
-            SQL = SQL & "kode_kategori,kode_customer,nama,total,pdiskon,ndiskon,disc_nominal,sisa,bayar,urutan,flag_ppn)"
-            SQL = SQL & "Values('" & KodePerusahaan & "','" & NoPelunasan & "',@no_faktur_upper,'"
-            SQL = SQL & Format(TglFaktur.Value, "yyyy-MM-dd") & "',@kode_kategori,"
-            SQL = SQL & "@kode_customer,@nama,'"
-            SQL = SQL & ChangeDotToNothing(TxtTSisa.Text) & " " & "','" & "0" & "','" & "0" & "','" & "0" & "','0','"
-            SQL = SQL & ChangeDotToNothing(TxtTSisa.Text) & "','" & "2" & "','" & "T" & "')"
-            SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
-            SetParam("@kode_kategori", CmbKCust.Text)
-            SetParam("@kode_customer", TxtKdCust.Text.Trim.ToUpper)
-            SetParam("@nama", TxtNamaCust.Text.Trim.ToUpper)
-            ExecuteTrans(SQL, False, -1, "")
-
-            For n = 0 To LCB.Items.Count - 1
-                If LCB.Items(n).SubItems(6).Text = "2" Then
-                    SQL = "Insert Into pelunasan_Penjualan_Bayar (kode_perusahaan,no_pelunasan,no_bayar,tanggal,"
-                    SQL = SQL & "cara_bayar,total,persen_charge,charge,keterangan,kode_account,kode_stock_owner)"
-                    SQL = SQL & "Values('" & KodePerusahaan & "','" & NoPelunasan & "','" & "2" & "','"
-                    SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "','"
-                    SQL = SQL & LCB.Items(n).Text & "','" & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "','"
-                    SQL = SQL & ChangeCommaToDot(LCB.Items(n).SubItems(4).Text) & "','"
-                    SQL = SQL & ChangeCommaToDot(ChangeDotToNothing1(LCB.Items(n).SubItems(2).Text)) & "',"
-                    SQL = SQL & "@keterangan_bayar,'" & LCB.Items(n).SubItems(3).Text & "','" & xKodeSO & "')"
-                    SetParam("@keterangan_bayar", "AMBIL SERVICE" & " : " & TxtNoFaktur.Text.ToUpper)
-                    ExecuteTrans(SQL, False, -1, "")
-                End If
-            Next
-
-            NoVoucher = GetLastNumber(Format(TglAmbil.Value, "yyyyMM"), "JE01", KodePerusahaan)
-            SQL = "Insert Into Jurnal (kode_perusahaan,kode_voucher,tanggal,keterangan,userid,Ref_No,kode_proyek)"
-            SQL = SQL & "Values('" & KodePerusahaan & "','" & NoVoucher & "','"
-            SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',@keterangan_jurnal,'"
-            SQL = SQL & UserID & "',@no_faktur_upper,'" & xProyek & "')"
-            SetParam("@keterangan_jurnal", "SERVICE JAM : " & TxtNoFaktur.Text.Trim.ToUpper)
-            SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
-            ExecuteTrans(SQL, False, -1, "")
-
-            Dim TotalD As Double = 0
-            Dim TeksB As String = "PELUNASAN"
-
-            For n = 0 To LCB.Items.Count - 1
-                If LCB.Items(n).SubItems(6).Text = "2" Then
-                    SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
-                    SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "','" & LCB.Items(n).SubItems(3).Text & "',"
-                    SQL = SQL & "@keterangan_detail,'"
-                    SQL = SQL & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "',0,1,'Y')"
-                    SetParam("@keterangan_detail", TeksB & " " & LCB.Items(n).Text & " : " & TxtNoFaktur.Text.Trim.ToUpper)
-                    ExecuteTrans(SQL, False, -1, "")
-                    TotalD = TotalD + ChangeDotToNothing(LCB.Items(n).SubItems(1).Text)
-                End If
-            Next
-
-            If TotalD <> 0 Then
-                SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
-                SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "',@kode_account,"
-                SQL = SQL & "@keterangan_piutang,0,'"
-                SQL = SQL & TotalD & "',1,'Y')"
-                SetParam("@kode_account", TxtAcc.Text)
-                SetParam("@keterangan_piutang", "PIUTANG : " & TxtNamaCust.Text.Trim.ToUpper & " | " & TxtNoFaktur.Text)
+                NoVoucher = GetLastNumber(Format(TglAmbil.Value, "yyyyMM"), "JE01", KodePerusahaan)
+                SQL = "Insert Into Jurnal (kode_perusahaan,kode_voucher,tanggal,keterangan,userid,Ref_No,kode_proyek)"
+                SQL = SQL & "Values('" & KodePerusahaan & "','" & NoVoucher & "','"
+                SQL = SQL & Format(TglAmbil.Value, "yyyy-MM-dd HH:mm:ss") & "',@keterangan_jurnal,'"
+                SQL = SQL & UserID & "',@no_faktur_upper,'" & xProyek & "')"
+                SetParam("@keterangan_jurnal", "SERVICE JAM : " & TxtNoFaktur.Text.Trim.ToUpper)
+                SetParam("@no_faktur_upper", TxtNoFaktur.Text.Trim.ToUpper)
                 ExecuteTrans(SQL, False, -1, "")
+
+                Dim TotalD As Double = 0
+                Dim TeksB As String = "PELUNASAN"
+
+                For n = 0 To LCB.Items.Count - 1
+                    If LCB.Items(n).SubItems(6).Text = "2" Then
+                        SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
+                        SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "','" & LCB.Items(n).SubItems(3).Text & "',"
+                        SQL = SQL & "@keterangan_detail,'"
+                        SQL = SQL & ChangeDotToNothing(LCB.Items(n).SubItems(1).Text) & "',0,1,'Y')"
+                        SetParam("@keterangan_detail", TeksB & " " & LCB.Items(n).Text & " : " & TxtNoFaktur.Text.Trim.ToUpper)
+                        ExecuteTrans(SQL, False, -1, "")
+                        TotalD = TotalD + ChangeDotToNothing(LCB.Items(n).SubItems(1).Text)
+                    End If
+                Next
+
+                If TotalD <> 0 Then
+                    SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
+                    SQL = SQL & "Values ('" & KodePerusahaan & "','" & NoVoucher & "',@kode_account,"
+                    SQL = SQL & "@keterangan_piutang,0,'"
+                    SQL = SQL & TotalD & "',1,'Y')"
+                    SetParam("@kode_account", TxtAcc.Text)
+                    SetParam("@keterangan_piutang", "PIUTANG : " & TxtNamaCust.Text.Trim.ToUpper & " | " & TxtNoFaktur.Text)
+                    ExecuteTrans(SQL, False, -1, "")
+                End If
             End If
-        End If
-        Cmd.Transaction.Commit()
-        Tersimpan = True
+            Cmd.Transaction.Commit()
+            Tersimpan = True
 
-        Dim cmdhps As String = "Del """ & Application.StartupPath & "\*.jpg"""
-        Shell("cmd.exe /c " & cmdhps, AppWinStyle.Hide, False, -1)
+            Dim cmdhps As String = "Del """ & Application.StartupPath & "\*.jpg"""
+            Shell("cmd.exe /c " & cmdhps, AppWinStyle.Hide, False, -1)
 
-        If ChkAmbil.Checked = True Then
-            Cetak_Faktur()
-            Cetak_Kartu_Garansi_Mesin()
-            Cetak_Kartu_Garansi_Baterai()
-        End If
+            If ChkAmbil.Checked = True Then
+                Cetak_Faktur()
+                Cetak_Kartu_Garansi_Mesin()
+                Cetak_Kartu_Garansi_Baterai()
+            End If
 
-        CloseTrans()
+            CloseTrans()
         Catch ex As Exception
             If Not Tersimpan AndAlso Cmd.Transaction IsNot Nothing AndAlso Cmd.Transaction.Connection IsNot Nothing Then Cmd.Transaction.Rollback()
             CloseTrans()

@@ -387,44 +387,44 @@ Partial Public Class Service_Jam_Selesai
             Exit Sub
         End If
         Try
-        OpenConn()
-        SQL = "select a.no_faktur,a.tanggal,a.kode_customer,b.nama,a.kode_jenis,a.kode_merk,a.kode_barang,a.kondisi,a.permintaan,a.tgl_selesai "
-        SQL = SQL & "from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_customer = b.kode_customer "
-        ' Keeps finished orders (selesai 'Y') with a down payment that are not yet fully closed,
-        ' belong to this stock owner and are not cancelled.
-        SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.selesai = 'Y' and not a.dp is null and "
-        SQL = SQL & "(a.tgl_selesai is null or a.tgl_ambil is null) and a.kode_stock_owner = '" & xKodeSO & "' and a.batal is NULL "
-        If ChkTgl.Checked Then
-            SQL = SQL & "and a.tanggal between '" & Format(Tgl1.Value, "yyyy-MM-dd") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd") & "' "
-        End If
-        If ChkParam.Checked Then
-            ' Index 1 is "Nama", the one field held on customers (b). Every other entry is a
-            ' service_jam (a) column, so the list order in Kosong must stay in step with this.
-            If CmbParam.SelectedIndex = 1 Then
-                SQL = SQL & "and b." & CmbParam.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%' "
-            Else
-                SQL = SQL & "and a." & CmbParam.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%' "
+            OpenConn()
+            SQL = "select a.no_faktur,a.tanggal,a.kode_customer,b.nama,a.kode_jenis,a.kode_merk,a.kode_barang,a.kondisi,a.permintaan,a.tgl_selesai "
+            SQL = SQL & "from service_jam as a inner join customers as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_customer = b.kode_customer "
+            ' Keeps finished orders (selesai 'Y') with a down payment that are not yet fully closed,
+            ' belong to this stock owner and are not cancelled.
+            SQL = SQL & "where a.kode_perusahaan = '" & KodePerusahaan & "' and a.selesai = 'Y' and not a.dp is null and "
+            SQL = SQL & "(a.tgl_selesai is null or a.tgl_ambil is null) and a.kode_stock_owner = '" & xKodeSO & "' and a.batal is NULL "
+            If ChkTgl.Checked Then
+                SQL = SQL & "and a.tanggal between '" & Format(Tgl1.Value, "yyyy-MM-dd") & "' and '" & Format(Tgl2.Value, "yyyy-MM-dd") & "' "
             End If
-        End If
-        ' Newest invoice numbers come first, by the column's own sort order.
-        SQL = SQL & "order by a.no_faktur desc"
-        LService.Items.Clear()
-        Using Rd As SqlDataReader = Open(SQL, False)
-            While Rd.Read
-                Lv = LService.Items.Add(Rd("no_faktur"))
-                Lv.SubItems.Add(Format(Rd("tanggal"), "yyyy-MM-dd"))
-                Lv.SubItems.Add(Rd("nama") & " [" & Rd("kode_customer") & "]")
-                Lv.SubItems.Add(Rd("kode_jenis") & "|" & Rd("kode_merk") & "|" & Rd("kode_barang"))
-                Lv.SubItems.Add(Rd("kondisi"))
-                Lv.SubItems.Add(Rd("permintaan"))
-                ' The filter keeps only rows missing tgl_selesai or tgl_ambil, so a blue row has a
-                ' finish date but no pick-up date.
-                If Not IsDBNull(Rd("tgl_selesai")) Then
-                    Lv.BackColor = Color.SkyBlue
+            If ChkParam.Checked Then
+                ' Index 1 is "Nama", the one field held on customers (b). Every other entry is a
+                ' service_jam (a) column, so the list order in Kosong must stay in step with this.
+                If CmbParam.SelectedIndex = 1 Then
+                    SQL = SQL & "and b." & CmbParam.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%' "
+                Else
+                    SQL = SQL & "and a." & CmbParam.Text & " like '%" & Replace(TxtValue.Text, "'", "''") & "%' "
                 End If
-            End While
-        End Using
-        CloseConn()
+            End If
+            ' Newest invoice numbers come first, by the column's own sort order.
+            SQL = SQL & "order by a.no_faktur desc"
+            LService.Items.Clear()
+            Using Rd As SqlDataReader = Open(SQL, False)
+                While Rd.Read
+                    Lv = LService.Items.Add(Rd("no_faktur"))
+                    Lv.SubItems.Add(Format(Rd("tanggal"), "yyyy-MM-dd"))
+                    Lv.SubItems.Add(Rd("nama") & " [" & Rd("kode_customer") & "]")
+                    Lv.SubItems.Add(Rd("kode_jenis") & "|" & Rd("kode_merk") & "|" & Rd("kode_barang"))
+                    Lv.SubItems.Add(Rd("kondisi"))
+                    Lv.SubItems.Add(Rd("permintaan"))
+                    ' The filter keeps only rows missing tgl_selesai or tgl_ambil, so a blue row has a
+                    ' finish date but no pick-up date.
+                    If Not IsDBNull(Rd("tgl_selesai")) Then
+                        Lv.BackColor = Color.SkyBlue
+                    End If
+                End While
+            End Using
+            CloseConn()
         Catch ex As Exception
             CloseConn()
             MessageBox.Show(ex.Message)
