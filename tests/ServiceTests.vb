@@ -601,14 +601,7 @@ Public Class ServiceTests
         Dim Faktur As String = FinishedOrder()
         Dim Battery As String = "BK" & Unique()
         Dim Lot As Integer = NewLot("BT", Battery, 2, 10000, 35000)
-        Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
-        Screen.ChkLain.Checked = True
-        Screen.CmbParam.SelectedIndex = 0
-        Screen.TxtValue.Text = Faktur
-        Screen.BtnCari.PerformClick()
-        PickRow(Screen.LvService, Faktur)
-        PickRow(Screen.LvDetails, "PST")
-        PickRow(Screen.LvDetailsBarang, "PST")
+        Dim Screen As Service_Jam_Klaim_Garansi = ClaimScreen(Faktur)
         Dim Klaim As String = Screen.TxtNoKlaim.Text
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
@@ -649,14 +642,7 @@ Public Class ServiceTests
         Dim Faktur As String = FinishedOrder()
         Dim Battery As String = "BS" & Unique()
         Dim Lot As Integer = NewLot("BT", Battery, 2, 10000, 35000)
-        Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
-        Screen.ChkLain.Checked = True
-        Screen.CmbParam.SelectedIndex = 0
-        Screen.TxtValue.Text = Faktur
-        Screen.BtnCari.PerformClick()
-        PickRow(Screen.LvService, Faktur)
-        PickRow(Screen.LvDetails, "PST")
-        PickRow(Screen.LvDetailsBarang, "PST")
+        Dim Screen As Service_Jam_Klaim_Garansi = ClaimScreen(Faktur)
         Dim Klaim As String = Screen.TxtNoKlaim.Text
         Dim Messages As List(Of String) = Dialogs(Sub()
                                                       Screen.TxtScanBarang.Text = CStr(Lot)
@@ -1167,6 +1153,22 @@ Public Class ServiceTests
             Dialog.AcceptButton.PerformClick()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Klaim Garansi from the menu, with the order found by its number (search by parameter) and
+    ''' its watch and its part (branch PST) picked, as a user starts a claim.
+    ''' </summary>
+    Private Shared Function ClaimScreen(ByVal Faktur As String) As Service_Jam_Klaim_Garansi
+        Dim Screen As Service_Jam_Klaim_Garansi = FromMenu(Of Service_Jam_Klaim_Garansi)("Service", "Klaim Garansi")
+        Screen.ChkLain.Checked = True
+        Screen.CmbParam.SelectedIndex = 0
+        Screen.TxtValue.Text = Faktur
+        Screen.BtnCari.PerformClick()
+        PickRow(Screen.LvService, Faktur)
+        PickRow(Screen.LvDetails, "PST")
+        PickRow(Screen.LvDetailsBarang, "PST")
+        Return Screen
+    End Function
 
     ''' <summary>
     ''' A general-service order that went the whole way, made with SQL: a DP of 20.000 paid
