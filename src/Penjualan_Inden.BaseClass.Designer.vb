@@ -1,4 +1,0 @@
-Partial Class Penjualan_Inden
-    Inherits System.Windows.Forms.Form
-
-End Class

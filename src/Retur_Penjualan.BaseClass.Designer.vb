@@ -1,4 +1,0 @@
-Partial Class Retur_Penjualan
-    Inherits System.Windows.Forms.Form
-
-End Class
