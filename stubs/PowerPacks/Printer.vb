@@ -17,7 +17,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         Private Const TwipsPerHundredth As Single = 14.4
         ' A page's Graphics draws in 1/100 inch; Mono's printing Graphics draws in points (1/72 inch)
         ' whatever its PageUnit says.
-        Private Shared ReadOnly TwipsPerUnit As Single = If(Type.GetType("Mono.Runtime") Is Nothing, 14.4F, 20.0F)
+        Private Shared ReadOnly TwipsPerUnit As Single = If(Type.GetType("Mono.Runtime") Is Nothing, TwipsPerHundredth, 20.0F)
         ' A bitmap made in memory under Mono has no resolution; VB6 takes a picture at screen resolution.
         Private Const ScreenDpi As Single = 96
 
