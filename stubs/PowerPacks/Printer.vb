@@ -100,16 +100,16 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                                 Optional ByVal width1 As Single = Single.NaN, Optional ByVal height1 As Single = Single.NaN,
                                 Optional ByVal x2 As Single = 0, Optional ByVal y2 As Single = 0,
                                 Optional ByVal width2 As Single = Single.NaN, Optional ByVal height2 As Single = Single.NaN)
-            Dim Picture2 As New Bitmap(picture)
-            Dim PixelX As Single = If(Picture2.HorizontalResolution > 0, Picture2.HorizontalResolution, ScreenDpi) / TwipsPerInch
-            Dim PixelY As Single = If(Picture2.VerticalResolution > 0, Picture2.VerticalResolution, ScreenDpi) / TwipsPerInch
+            Dim PictureCopy As New Bitmap(picture)
+            Dim PixelX As Single = If(PictureCopy.HorizontalResolution > 0, PictureCopy.HorizontalResolution, ScreenDpi) / TwipsPerInch
+            Dim PixelY As Single = If(PictureCopy.VerticalResolution > 0, PictureCopy.VerticalResolution, ScreenDpi) / TwipsPerInch
             Dim Source As New RectangleF(x2 * PixelX, y2 * PixelY,
-                                         If(Single.IsNaN(width2), Picture2.Width - x2 * PixelX, width2 * PixelX),
-                                         If(Single.IsNaN(height2), Picture2.Height - y2 * PixelY, height2 * PixelY))
+                                         If(Single.IsNaN(width2), PictureCopy.Width - x2 * PixelX, width2 * PixelX),
+                                         If(Single.IsNaN(height2), PictureCopy.Height - y2 * PixelY, height2 * PixelY))
             Dim Target As New RectangleF(x1 / TwipsPerUnit, y1 / TwipsPerUnit,
                                          If(Single.IsNaN(width1), Source.Width / PixelX, width1) / TwipsPerUnit,
                                          If(Single.IsNaN(height1), Source.Height / PixelY, height1) / TwipsPerUnit)
-            Pages(Pages.Count - 1).Add(Sub(G) G.DrawImage(Picture2, Target, Source, GraphicsUnit.Pixel))
+            Pages(Pages.Count - 1).Add(Sub(G) G.DrawImage(PictureCopy, Target, Source, GraphicsUnit.Pixel))
         End Sub
 
         ''' <summary>Ends the current page; what follows goes on a new one, from the top-left.</summary>
