@@ -637,7 +637,7 @@ Friend Class TdsConnection
                     w.I32(CInt(x))
                 End If
             Case "float", "real"
-                Dim x = CDbl(DecimalOrDouble(v))
+                Dim x = CDbl(LongOrDouble(v))
                 If b = "float" Then
                     w.U8(8)
                     w.Bytes(BitConverter.GetBytes(x))
@@ -679,13 +679,13 @@ Friend Class TdsConnection
         End Select
     End Sub
 
-    Private Shared Function DecimalOrDouble(v As Object) As Object
+    Private Shared Function LongOrDouble(v As Object) As Object
         If TypeOf v Is Long OrElse TypeOf v Is Double Then Return v
         Return Session.ConvertTo(v, "float")
     End Function
 
     Private Shared Function DecimalOf(v As Object) As Decimal
-        Return CDec(DecimalOrDouble(v))
+        Return CDec(LongOrDouble(v))
     End Function
 #End Region
 End Class
