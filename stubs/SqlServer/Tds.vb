@@ -527,7 +527,7 @@ Friend Class TdsConnection
     Private Shared Function Money(r As ByteReader, len As Integer) As Decimal
         If len = 4 Then Return CDec(r.I32()) / 10000D
         Dim hi = CLng(r.I32())
-        Dim lo = CLng(CUInt(r.I32() And &HFFFFFFFFL))
+        Dim lo = r.I32() And &HFFFFFFFFL
         Return CDec((hi << 32) Or lo) / 10000D
     End Function
 
