@@ -10,7 +10,6 @@ Public Class Service_Jam_Display_New_Foto_Dialog
     Dim iDevice As Integer = 0
     Dim hHwnd As Integer
     Dim bmap_oke As Image
-    Dim Lv As ListViewItem
 
     ''' <summary>
     ''' Each time the dialog is shown: the capture devices, the camera buttons and an empty preview.
@@ -109,7 +108,7 @@ Public Class Service_Jam_Display_New_Foto_Dialog
             MessageBox.Show(ex.Message)
             Exit Sub
         End Try
-        Lv = LvFoto.Items.Add(Nama_Foto)
+        LvFoto.Items.Add(Nama_Foto)
         BtnStart.Enabled = True
         BtnStop.Enabled = False
         BtnCapture.Enabled = False
