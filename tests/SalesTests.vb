@@ -558,12 +558,12 @@ Public Class SalesTests
         Return Screen.Controls.Find(Name, True)(0)
     End Function
 
-    ''' <summary>The journal of Ref is posted and balances at Total on each side.</summary>
     ''' <summary>The cost put back in stock by a return's journal (its PERSEDIAAN debit).</summary>
     Private Shared Function Persediaan(ByVal Retur As String) As Decimal
         Return CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Retur & "' and b.keterangan = 'PERSEDIAAN|" & Retur & "'"))
     End Function
 
+    ''' <summary>The journal of Ref is posted and balances at Total on each side.</summary>
     Private Shared Sub AssertJurnal(ByVal Ref As String, ByVal Total As Decimal)
         Dim Sums As DataTable = Rows("select sum(b.debit) as d, sum(b.kredit) as k from jurnal as a inner join detail_jurnal as b on a.kode_perusahaan = b.kode_perusahaan and a.kode_voucher = b.kode_voucher where a.ref_no = '" & Ref & "'")
         Assert.Equal(Total, CDec(Sums.Rows(0)("d")))
