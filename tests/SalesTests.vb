@@ -375,7 +375,7 @@ Public Class SalesTests
         Screen.TxtNoFaktur.Text = Faktur
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
 
-        Assert.Equal(New String() {"Faktur ini sudah lunas, batalkan dahulu pelunasannya" & Chr(13) & "setelah itu faktur baru dapat dihapus."}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
+        Assert.Equal(New String() {"Faktur ini sudah lunas, batalkan dahulu pelunasannya" & vbCr & "setelah itu faktur baru dapat dihapus."}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
         ExecuteSql("delete from auth_center where userid = 'ADMIN' and auth_name = 'HAPUS DATA PENJUALAN'")
         Try
             Assert.Equal(New String() {"Anda tidak memiliki otorisasi untuk melakukan " & vbCr & "HAPUS DATA PENJUALAN!"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
@@ -410,7 +410,7 @@ Public Class SalesTests
         Screen.LBarang.Items(0).Focused = True
         Raise(Screen.LBarang, "OnDoubleClick", EventArgs.Empty)
         Screen.TxtJlh.Text = "1"
-        Assert.Equal(New String() {"Barang yang anda input tidak ada " & Chr(13) & "di dalam faktur penjualan . . ! !"}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
+        Assert.Equal(New String() {"Barang yang anda input tidak ada " & vbCr & "di dalam faktur penjualan . . ! !"}, Dialogs(Sub() Press(Screen.TxtNominal, Chr(13))).ToArray())
 
         Screen.TxtKdCust.Text = Customer
         Raise(Screen.TxtKdCust, "OnLeave", EventArgs.Empty)
