@@ -527,34 +527,34 @@ Public Class SalesTests
     ''' person, Enter on the discount box adding the line.
     ''' </summary>
     Private Shared Sub Jual(ByVal Screen As Form, ByVal Nama As String, ByVal Kode1 As String, ByVal Lot1 As Integer, ByVal Jumlah1 As Integer, ByVal Kode2 As String, ByVal Lot2 As Integer, ByVal Jumlah2 As Integer)
-        C(Screen, "TxtNamaCust").Text = Nama
-        Press(C(Screen, "TxtNamaCust"), Chr(13))
-        C(Screen, "TxtKdBarang").Text = Kode1
-        Dim Lv As ListView = C(Screen, "LBarang")
-        Lv.Items.Cast(Of ListViewItem)().First(Function(I) I.SubItems(10).Text = CStr(Lot1)).Focused = True
-        Raise(Lv, "OnDoubleClick", EventArgs.Empty)
+        ControlNamed(Screen, "TxtNamaCust").Text = Nama
+        Press(ControlNamed(Screen, "TxtNamaCust"), Chr(13))
+        ControlNamed(Screen, "TxtKdBarang").Text = Kode1
+        Dim LotList As ListView = ControlNamed(Screen, "LBarang")
+        LotList.Items.Cast(Of ListViewItem)().First(Function(I) I.SubItems(10).Text = CStr(Lot1)).Focused = True
+        Raise(LotList, "OnDoubleClick", EventArgs.Empty)
         Baris(Screen, Jumlah1)
-        C(Screen, "TxtScan").Text = CStr(Lot2)
-        Press(C(Screen, "TxtScan"), Chr(13))
-        Assert.Equal(Kode2, C(Screen, "TxtKdBarang").Text)
+        ControlNamed(Screen, "TxtScan").Text = CStr(Lot2)
+        Press(ControlNamed(Screen, "TxtScan"), Chr(13))
+        Assert.Equal(Kode2, ControlNamed(Screen, "TxtKdBarang").Text)
         Baris(Screen, Jumlah2)
     End Sub
 
     Private Shared Sub Baris(ByVal Screen As Form, ByVal Jumlah As Integer)
-        C(Screen, "TxtJlh").Text = CStr(Jumlah)
-        DirectCast(C(Screen, "CmbSales"), ComboBox).SelectedItem = "SLS1"
-        Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(C(Screen, "ChkDisc"), Chr(13))).ToArray())
+        ControlNamed(Screen, "TxtJlh").Text = CStr(Jumlah)
+        DirectCast(ControlNamed(Screen, "CmbSales"), ComboBox).SelectedItem = "SLS1"
+        Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(ControlNamed(Screen, "ChkDisc"), Chr(13))).ToArray())
     End Sub
 
     ''' <summary>What is left to pay, paid in the first way of a payment group.</summary>
     Private Shared Sub Bayar(ByVal Screen As Form, ByVal Group As String)
-        DirectCast(C(Screen, "CmbGCB"), ComboBox).SelectedItem = Group
-        DirectCast(C(Screen, "CmbCB"), ComboBox).SelectedIndex = 0
-        Assert.Equal(New String() {"Input cara bayar lain ? ?"}, Dialogs(Sub() Press(C(Screen, "TxtCharge"), Chr(13)), {DialogResult.No}).ToArray())
+        DirectCast(ControlNamed(Screen, "CmbGCB"), ComboBox).SelectedItem = Group
+        DirectCast(ControlNamed(Screen, "CmbCB"), ComboBox).SelectedIndex = 0
+        Assert.Equal(New String() {"Input cara bayar lain ? ?"}, Dialogs(Sub() Press(ControlNamed(Screen, "TxtCharge"), Chr(13)), {DialogResult.No}).ToArray())
     End Sub
 
     ''' <summary>A control of a screen by its name.</summary>
-    Private Shared Function C(ByVal Screen As Form, ByVal Name As String) As Control
+    Private Shared Function ControlNamed(ByVal Screen As Form, ByVal Name As String) As Control
         Return Screen.Controls.Find(Name, True)(0)
     End Function
 
