@@ -656,7 +656,7 @@ Public Class PurchasingTests
         Next
     End Sub
 
-    ''' <summary>Clicks the row of List whose first column is Text.</summary>
+    ''' <summary>Selects and focuses the row of List whose first column is Text.</summary>
     Private Shared Sub Select_(ByVal List As ListView, ByVal Text As String)
         Dim Row As ListViewItem = List.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = Text)
         Row.Selected = True
