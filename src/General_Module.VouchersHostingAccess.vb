@@ -157,18 +157,13 @@ Module Hosting_Module
   Public CmdHosting As SqlCommand
   Public DAHosting As SqlDataAdapter
   Public DrHosting As SqlDataReader
-  Public HostServer As String = "db.hosting.example"
-  Public HostDatabase As String = "host_branch_a"
-  Public HostUserID As String = "host_branch_a"
-  Public HostPasword As String = "YOUR_PASSWORD_HERE"
+  Public HostServer As String = My.Settings.HostServer
+  Public HostDatabase As String = My.Settings.HostDatabase
+  Public HostUserID As String = My.Settings.HostUserID
+  Public HostPasword As String = My.Settings.HostPasword
   Sub OpenConnHosting()
     CnHosting = New SqlConnection
-    CnHosting.ConnectionString = "Data Source=db.hosting.example;" & _
-                    "Initial Catalog=host_branch_b;" & _
-                    "User Id=host_branch_b;" & _
-                    "Password=YOUR_HOSTING_PASSWORD_HERE;;" & _
-                    "Connect Timeout=30;" & _
-                    "Max Pool Size=400"
+    CnHosting.ConnectionString = My.Settings.HostingConnection
     CnHosting.Open()
     CmdHosting = New SqlCommand
     CmdHosting.Connection = CnHosting

@@ -9,16 +9,16 @@ Module Hosting_Module
     Public CmdHosting          As SqlCommand
     Public DAHosting           As SqlDataAdapter
     Public DrHosting           As SqlDataReader
-    Public HostServer          As String = "hosting.example"
-    Public HostDatabase        As String = "hostdb_a"
-    Public HostUserID          As String = "hostdb_a"
-    Public HostPasword         As String = "<hosting-password-a>"
+    Public HostServer          As String = My.Settings.HostServer
+    Public HostDatabase        As String = My.Settings.HostDatabase
+    Public HostUserID          As String = My.Settings.HostUserID
+    Public HostPasword         As String = My.Settings.HostPasword
 
     Public Sub OpenConnHosting()
         CnHosting = New SqlConnection
-        ' Connect Timeout is in seconds, and Max Pool Size caps the pooled connections for this
-        ' string at 400.
-        CnHosting.ConnectionString = "Data Source=hosting.example;Initial Catalog=hostdb_b;User Id=hostdb_b;Password=<hosting-password-b>;;Connect Timeout=30;Max Pool Size=400"
+        ' The HostingConnection setting: its Connect Timeout is in seconds, and Max Pool Size caps
+        ' the pooled connections for this string at 400.
+        CnHosting.ConnectionString = My.Settings.HostingConnection
         CnHosting.Open()
 
         CmdHosting = New SqlCommand
