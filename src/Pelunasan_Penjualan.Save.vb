@@ -83,12 +83,13 @@ Partial Public Class Pelunasan_Penjualan
                 SQL = SQL & "values('" & KodePerusahaan & "','" & TxtNoVal.Text.ToUpper & "','"
 
                 If LPembayaran.Items.Count = 0 Then
-                    SQL = SQL & Format(TglVal.Value, "yyyy-MM-dd") & "','"
+                    SQL = SQL & Format(TglVal.Value, "yyyy-MM-dd") & "',"
                 Else
-                    SQL = SQL & LPembayaran.Items(0).SubItems(1).Text & "','"
+                    SQL = SQL & LPembayaran.Items(0).SubItems(1).Text & "',"
                 End If
 
-                SQL = SQL & TxtKeterangan.Text.ToUpper & "','" & UserID & "','" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "')"
+                SQL = SQL & "@keterangan,'" & UserID & "','" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "')"
+                Cmd.Parameters.AddWithValue("@keterangan", TxtKeterangan.Text.ToUpper)
 
                 ExecuteTrans(SQL, False)
 
@@ -247,7 +248,8 @@ Partial Public Class Pelunasan_Penjualan
                     SQL = SQL & "Set Tanggal = '" & LPembayaran.Items(0).SubItems(1).Text & "',"
                 End If
 
-                SQL = SQL & "keterangan = '" & TxtKeterangan.Text.ToUpper & "',"
+                SQL = SQL & "keterangan = @keterangan,"
+                Cmd.Parameters.AddWithValue("@keterangan", TxtKeterangan.Text.ToUpper)
                 SQL = SQL & "user_validasi = '" & UserID & "',tgl_input = '" & Format(Now.Date, "yyyy-MM-dd HH:mm:ss") & "' "
                 SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & TxtNoVal.Text & "'"
                 ExecuteTrans(SQL, False)
@@ -300,7 +302,7 @@ Partial Public Class Pelunasan_Penjualan
                     If LPembayaran.Items.Count = 0 Then
                         SQL = SQL & Format(TglVal.Value, "yyyy-MM-dd") & "','"
                     Else
-                        SQL = SQL & LPembayaran.Items(0).SubItems(1).Text & "','"
+                        SQL = SQL & LPembayaran.Items(i).SubItems(1).Text & "','"
                     End If
 
                     SQL = SQL & xSplit(0).Trim & "','" & ChangeDotToNothing(LPembayaran.Items(i).SubItems(2).Text) & "','"
@@ -366,7 +368,14 @@ Partial Public Class Pelunasan_Penjualan
 
                             SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
                             SQL = SQL & "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & xSplit(3).Trim & "','"
-                            SQL = SQL & "PIUTANG : " & LFaktur.Items(i).Text & "',0,'" & ChangeDotToNothing(LFaktur.Items(i).SubItems(8).Text) - tReturFaktur & "',1,'Y')"
+                            SQL = SQL & "PIUTANG : " & LFaktur.Items(i).Text & "',0,'" & ChangeDotToNothing(LFaktur.Items(i).SubItems(8).Text) - tReturFaktur + ChangeDotToNothing(LFaktur.Items(i).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(i).SubItems(6).Text) & "',1,'Y')"
+                            ExecuteTrans(SQL, False)
+                        End If
+
+                        If ChangeDotToNothing(LFaktur.Items(i).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(i).SubItems(6).Text) <> 0 Then
+                            SQL = "Insert Into Detail_Jurnal (Kode_Perusahaan,kode_voucher,kode_account,keterangan,debit,kredit,pagenumber,flag_bayar)"
+                            SQL = SQL & "Values ('" & KodePerusahaan & "','" & KodeVoucher & "','" & KDiskonPenjualan & "','"
+                            SQL = SQL & "DISKON PENJUALAN : " & LFaktur.Items(i).Text & "','" & ChangeDotToNothing(LFaktur.Items(i).SubItems(5).Text) + ChangeDotToNothing(LFaktur.Items(i).SubItems(6).Text) & "',0,1,'Y')"
                             ExecuteTrans(SQL, False)
                         End If
                     Next

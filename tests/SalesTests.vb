@@ -218,9 +218,12 @@ Public Class SalesTests
 
     ''' <summary>
     ''' Pelunasan Penjualan: a credit invoice is collected in full in cash, with or without a
-    ''' discount; the invoice is marked paid, the settlement and its payment are posted and the
-    ''' journal takes the cash and the discount against the receivable. Deleting a cash sale's
-    ''' receipt (it has no journal of its own) afterwards on the same screen leaves that journal.
+    ''' discount and with a note holding an apostrophe; the invoice is marked paid, the settlement
+    ''' and its payment are posted and the journal takes the cash and the discount against the
+    ''' receivable. Deleting a cash sale's receipt (it has no journal of its own) afterwards on the
+    ''' same screen leaves that journal. Opened again and updated with a new note and part of the
+    ''' cash turned into a transfer of the day before, it keeps the note, the transfer's date and
+    ''' the journal's total.
     ''' </summary>
     <Theory>
     <InlineData(0)>
@@ -231,7 +234,7 @@ Public Class SalesTests
         Dim Tunai As String = Terjual(Kode & "T", True)
         Dim Screen As Pelunasan_Penjualan = FromMenu(Of Pelunasan_Penjualan)("Penjualan", "Pelunasan Penjualan")
 
-        Screen.TxtKeterangan.Text = "PELUNASAN " & Kode
+        Screen.TxtKeterangan.Text = "PELUNASAN D'ARI " & Kode
         Screen.TxtNoFaktur.Text = Faktur
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
         Assert.Equal("360.000", Screen.TxtNilai.Text)
@@ -249,6 +252,7 @@ Public Class SalesTests
         Assert.Equal("Y", Scalar("select flag_lunas from penjualan where no_faktur = '" & Faktur & "'"))
         Assert.Equal(360000D, CDec(Scalar("select bayar from pelunasan_penjualan_details where no_pelunasan = '" & Pelunasan & "' and no_faktur_jual = '" & Faktur & "'")))
         Assert.Equal("TUNAI", Scalar("select cara_bayar from pelunasan_penjualan_bayar where no_pelunasan = '" & Pelunasan & "'"))
+        Assert.Equal("PELUNASAN D'ARI " & Kode, Scalar("select keterangan from pelunasan_penjualan where no_pelunasan = '" & Pelunasan & "'"))
         AssertJurnal(Pelunasan, 360000D + Diskon)
         Assert.Equal(360000D, CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pelunasan & "' and b.kode_account = '110100'")))
         Assert.Equal(360000D + Diskon, CDec(Scalar("select b.kredit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pelunasan & "' and b.keterangan = 'PIUTANG : " & Faktur & "'")))
@@ -258,6 +262,22 @@ Public Class SalesTests
         Raise(Screen.TxtNoVal, "OnLeave", EventArgs.Empty)
         Assert.Equal(New String() {"Anda yakin akan hapus data pelunasan ini . . ! !"}, Dialogs(Sub() Screen.BtnHapus.PerformClick()).ToArray())
         Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Tunai & "'")))
+        AssertJurnal(Pelunasan, 360000D + Diskon)
+
+        Screen.TxtNoVal.Text = Pelunasan
+        Raise(Screen.TxtNoVal, "OnLeave", EventArgs.Empty)
+        Screen.TxtKeterangan.Text = "LUNAS D'ARI " & Kode
+        Screen.LPembayaran.Items(0).Focused = True
+        Raise(Screen.LPembayaran, "OnDoubleClick", EventArgs.Empty)
+        Screen.TxtJumlah.Text = "160000"
+        Dialogs(Sub() Press(Screen.TxtKet, Chr(13)), {DialogResult.Yes})
+        Screen.CmbCB.SelectedIndex = Screen.CmbCB.FindString("TRANSFER")
+        Screen.TglBayar.Value = Now.Date.AddDays(-1)
+        Screen.TxtJumlah.Text = "200000"
+        Dialogs(Sub() Press(Screen.TxtKet, Chr(13)), {DialogResult.No})
+        Assert.Equal(New String() {"Anda yakin akan simpan data pelunasan ini . . ? ?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("LUNAS D'ARI " & Kode, Scalar("select keterangan from pelunasan_penjualan where no_pelunasan = '" & Pelunasan & "'"))
+        Assert.Equal(Now.Date.AddDays(-1), CDate(Scalar("select tanggal from pelunasan_penjualan_bayar where no_pelunasan = '" & Pelunasan & "' and cara_bayar = 'TRANSFER BANK'")))
         AssertJurnal(Pelunasan, 360000D + Diskon)
         Screen.Close()
     End Sub
