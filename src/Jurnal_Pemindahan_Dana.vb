@@ -400,9 +400,14 @@ Public Class Jurnal_Pemindahan_Dana
                         SQL = SQL & "from pelunasan_penjualan_details "
                         SQL = SQL & "where kode_perusahaan = '" & KodePerusahaan & "' and no_pelunasan = '" & SqlText(.Rows(X)("no_pelunasan")) & "'"
                         Using RsDetail As DataSet = Binding(SQL, False)
+                            Lv = Nothing
                             If RsDetail.Tables("MyTable").Rows.Count <> 0 Then
                                 For Y As Integer = 0 To RsDetail.Tables("MyTable").Rows.Count - 1
                                     If Mid(RsDetail.Tables("MyTable").Rows(Y)("no_faktur_jual"), 7, 2) <> "RJ" Then
+                                        If Lv IsNot Nothing Then
+                                            Lv.Text = Lv.Text & " " & RsDetail.Tables("MyTable").Rows(Y)("no_faktur_jual")
+                                            Continue For
+                                        End If
                                         sT = 0
                                         Lv = Lv1.Items.Add(RsDetail.Tables("MyTable").Rows(Y)("no_faktur_jual"))
 
@@ -735,6 +740,7 @@ Public Class Jurnal_Pemindahan_Dana
         End If
 
         Call OpenConn()
+        xSplit = CmbAcc.Text.Split("|")
         KodeVoucher = ""
         SQL = "select kode_voucher from jurnal where kode_perusahaan = '" & KodePerusahaan & "' and ref_no = '" & Replace(TxtKdPindah.Text, "'", "''") & "'"
         Using RsCek As SqlDataReader = Open(SQL, False)

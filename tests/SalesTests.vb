@@ -326,6 +326,40 @@ Public Class SalesTests
         Assert.Equal(3600D, CDec(Debit.Rows(1)("debit")))
         Screen.Close()
     End Sub
+
+    ''' <summary>
+    ''' Jurnal Pemindahan Dana: a moved card receipt that paid two invoices opens again by its code
+    ''' as one line and is updated to another account; the journal keeps the receipt's amount and
+    ''' puts it, less the charge, in the account now chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub MovedCardReceiptOfTwoInvoicesIsUpdatedToAnotherAccount()
+        Dim Kode As String = "VJ" & Unique()
+        Exec("insert into pelunasan_penjualan (kode_perusahaan, no_pelunasan, tanggal, keterangan, user_validasi) values ('001', @p0, @p1, '', 'ADMIN')", Kode, DateTime.Today)
+        Exec("insert into pelunasan_penjualan_details (kode_perusahaan, no_pelunasan, no_faktur_jual, tgl_faktur_jual, nama, total, bayar, urutan) values ('001', @p0, @p1, @p2, 'ANI', 200000, 200000, 1), ('001', @p0, @p3, @p2, 'ANI', 160000, 160000, 2)", Kode, Kode & "A", DateTime.Today, Kode & "B")
+        Exec("insert into pelunasan_penjualan_bayar (kode_perusahaan, no_pelunasan, no_bayar, tanggal, cara_bayar, total, persen_charge, charge, kode_account, kode_stock_owner) values ('001', @p0, 1, @p1, 'EDC BANK', 360000, 1, 3600, '110600', 'PST')", Kode, DateTime.Today)
+        Izin("UPDATE DATA JURNAL PEMINDAHAN DANA")
+        ExecuteSql("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110200', 'BM01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110200')")
+        ExecuteSql("insert into bank_masuk (kode_perusahaan, kode_account, inisial) select '001', '110100', 'KS01' where not exists (select 1 from bank_masuk where kode_perusahaan = '001' and kode_account = '110100')")
+        Dim Screen As Jurnal_Pemindahan_Dana = FromMenu(Of Jurnal_Pemindahan_Dana)("Penjualan", "Jurnal Pemindahan Dana")
+        Screen.CmbSO.SelectedItem = "PST"
+        Screen.CmbGCB.SelectedItem = "EDC"
+        Screen.BtnCari.PerformClick()
+        Screen.Lv1.Items.Cast(Of ListViewItem)().Single(Function(I) I.SubItems(1).Text = Kode).Checked = True
+        Screen.CmbAcc.SelectedIndex = Screen.CmbAcc.FindString("110200")
+        Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+        Dim Pindah As String = CStr(Scalar("select kode_pindah from pelunasan_penjualan_bayar where no_pelunasan = '" & Kode & "'"))
+
+        Screen.TxtKdPindah.Text = Pindah
+        Screen.BtnCariKP.PerformClick()
+        Assert.Equal(1, Screen.Lv1.Items.Count)
+        Assert.Equal("356.400,00", Screen.TxtGT.Text)
+        Screen.CmbAcc.SelectedIndex = Screen.CmbAcc.FindString("110100")
+        Assert.Equal(New String() {"Anda yakin akan simpan jurnal ini?"}, Dialogs(Sub() Screen.BtnUpdate.PerformClick()).ToArray())
+        AssertJurnal(Pindah, 360000D)
+        Assert.Equal(356400D, CDec(Scalar("select b.debit from jurnal as a inner join detail_jurnal as b on a.kode_voucher = b.kode_voucher where a.ref_no = '" & Pindah & "' and b.kode_account = '110100'")))
+        Screen.Close()
+    End Sub
     ''' <summary>
     ''' Every screen of the Penjualan menu opens from its entry without a message, and the lists of
     ''' pre-orders and returns search the day.
