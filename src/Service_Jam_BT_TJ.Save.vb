@@ -127,6 +127,7 @@ Partial Public Class Service_Jam_BT_TJ
 
         OpenConnTrans()
         Cmd.Transaction = Cn.BeginTransaction
+        SetParameter("@no_faktur", TxtNoFaktur.Text.Trim.ToUpper)
 
         If BtnSimpan.Text = "&Simpan" Then
 
@@ -360,7 +361,7 @@ Partial Public Class Service_Jam_BT_TJ
         Else
 
             'Hapus dulu barang lama dan update stock
-            SQL = "select * from Service_Jam_Barang where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "select * from Service_Jam_Barang where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             With BindingTrans(SQL)
                 For i As Integer = 0 To .Tables("MyTable").Rows.Count - 1
                     Dim xJlh As Double = .Tables("MyTable").Rows(i).Item("jumlah")
@@ -415,10 +416,10 @@ Partial Public Class Service_Jam_BT_TJ
             End With
 
             SQL = "Delete From Service_Jam_Barang Where kode_perusahaan = '" & KodePerusahaan & "' and " _
-                & "no_faktur = '" & TxtNoFaktur.Text & "'"
+                & "no_faktur = @no_faktur"
             ExecuteTrans(SQL)
             SQL = "Delete From Service_Jam_Jasa Where kode_perusahaan = '" & KodePerusahaan & "' and " _
-                & "no_faktur = '" & TxtNoFaktur.Text & "'"
+                & "no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
             '----------------------------------------------
@@ -462,21 +463,21 @@ Partial Public Class Service_Jam_BT_TJ
             SQL &= "kode_teknisi = '" & CmbTeknisi.Text & "',keterangan = @keterangan,grand_total = '" & ChangeDotToNothing(TxtTotal.Text) & "',"
             SQL &= "dp = '" & ChangeDotToNothing(0) & "',cetak_spk = isnull(cetak_spk,0) + 1, userid_spk = '" & UserID & "',"
             SQL &= "userid_update = '" & UserID & "', id_mobile = '" & LblID.Text & "', no_faktur_mobile = '" & LblNoFak.Text & "' "
-            SQL &= "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL &= "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             SetParameter("@kode_customer", TxtKdCust.Text.Trim.ToUpper)
             SetParameter("@keterangan", TxtKet.Text.Trim.ToUpper)
             ExecuteTrans(SQL)
 
-            SQL = "Delete from Service_Jam_Details_Ket where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete from Service_Jam_Details_Ket where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
-            SQL = "Delete from Service_Jam_Details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete from Service_Jam_Details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
             For i As Integer = 0 To LvJam.Items.Count - 1
                 SQL = "Insert Into Service_Jam_Details (kode_perusahaan,no_faktur,kode_stock_owner,"
                 SQL &= "kode_jenis,kode_merk,kode_barang, "
                 SQL &= "warna_dial,jenis_tali,warna_tali,"
                 SQL &= "kondisi,permintaan,biaya_service)"
-                SQL &= "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','"
+                SQL &= "Values('" & KodePerusahaan & "',@no_faktur,'"
                 SQL &= xKodeSO & "','"
                 SQL &= LvJam.Items.Item(i).Text & "',@kode_merk,@kode_barang,"
                 SQL &= "@warna_dial,@jenis_tali,@warna_tali,"
@@ -491,7 +492,7 @@ Partial Public Class Service_Jam_BT_TJ
                 ExecuteTrans(SQL)
 
                 Dim xUrut As Integer = 0
-                SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "' and "
+                SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
                 SQL &= "kode_barang = @kode_barang "
                 SetParameter("@kode_barang", LvJam.Items.Item(i).SubItems(2).Text)
                 With OpenTrans(SQL)
@@ -502,7 +503,7 @@ Partial Public Class Service_Jam_BT_TJ
                 End With
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
-                SQL &= "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','" & xUrut & "',"
+                SQL &= "Values('" & KodePerusahaan & "',@no_faktur,'" & xUrut & "',"
                 SQL &= "@keterangan,'"
                 SQL &= ChangeDotToNothing(LvJam.Items.Item(i).SubItems(8).Text) & "')"
                 SetParameter("@keterangan", TxtKet.Text.Trim.ToUpper)
@@ -515,7 +516,7 @@ Partial Public Class Service_Jam_BT_TJ
                 Dim xSplitSS As String() = GetGalo2Trans(CInt(LJual.Items.Item(i).SubItems(6).Text)).Split("|")
 
                 Dim xUrut As Integer = 0
-                SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "' and "
+                SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
                 SQL &= "kode_barang = @kode_barang_jual "
                 SetParameter("@kode_barang_jual", LJual.Items.Item(i).SubItems(7).Text)
                 With OpenTrans(SQL)
@@ -528,7 +529,7 @@ Partial Public Class Service_Jam_BT_TJ
                 SQL = "Insert Into Service_Jam_Barang (kode_perusahaan,no_faktur,kode_stock_owner,kode_jenis,kode_merk,kode_kategori,"
                 SQL &= "kode_barang,kode_modal,kode_supplier,urut_pembelian,jumlah,harga,harga_beli,diskon_nominal,urutan,"
                 SQL &= "lama_garansi,tgl_garansi,tgl_potong_stock)"
-                SQL &= "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text & "','" _
+                SQL &= "Values('" & KodePerusahaan & "',@no_faktur,'" _
                     & xSplit(0).Trim & "','" _
                     & xSplit(1).Trim & "','" _
                     & xSplit(2).Trim & "','" _
@@ -599,7 +600,7 @@ Partial Public Class Service_Jam_BT_TJ
             Next
 
             SQL = "Insert Into Service_Jam_Jasa (kode_perusahaan,no_faktur,kode_jasa,kode_jenis,jumlah,harga,diskon_nominal)"
-            SQL &= "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text & "','JASA SERVICE','','1','"
+            SQL &= "Values('" & KodePerusahaan & "',@no_faktur,'JASA SERVICE','','1','"
             SQL &= ChangeDotToNothing(TxtSTJasa.Text) & "','0')"
             ExecuteTrans(SQL)
 
@@ -611,7 +612,7 @@ Partial Public Class Service_Jam_BT_TJ
                 For i As Integer = 0 To LvFoto.Items.Count - 1
                     xSplit = LvFoto.Items.Item(i).Text.Split(" ")
                     SQL = "Select * From Service_Jam_Foto "
-                    SQL &= "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "' and "
+                    SQL &= "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
                     SQL &= "no_urut_foto = '" & xSplit(1).Trim & "'"
                     With BindingTrans(SQL)
                         If .Tables("MyTable").Rows.Count = 0 Then
@@ -622,7 +623,7 @@ Partial Public Class Service_Jam_BT_TJ
                             fs.Read(rawData, 0, FileSize)
                             fs.Close()
                             SQL = "Insert Into Service_Jam_Foto(kode_perusahaan,no_faktur,no_urut_foto,foto) "
-                            SQL &= "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "'," & xSplit(1).Trim & ",@foto" & xSplit(1).Trim & ")"
+                            SQL &= "Values('" & KodePerusahaan & "',@no_faktur," & xSplit(1).Trim & ",@foto" & xSplit(1).Trim & ")"
 
                             Cmd.Parameters.Add("@foto" & xSplit(1).Trim, SqlDbType.Image).Value = rawData
                             ExecuteTrans(SQL)

@@ -117,7 +117,8 @@ Public Class ServiceTests
     ''' Battery/strap intake: a new customer, the service description picked from its list, a
     ''' watch, a battery from a lot for that watch and its photo; saving before the photo is
     ''' refused, then the order, watch, part (taken from the lot and the stock), labour (the rest of
-    ''' the total) and photo are written; updating it keeps one note per watch and the stock.
+    ''' the total) and photo are written; updating it keeps one note per watch and the stock, also
+    ''' when its invoice number holds an apostrophe.
     ''' </summary>
     <Fact>
     Public Sub BatteryStrapIntakeTakesPartFromLotAndSavesPhoto()
@@ -171,6 +172,17 @@ Public Class ServiceTests
                                                                           Screen.BtnSimpan.PerformClick()
                                                                       End Sub).ToArray())
         Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Battery & "'")))
+        Dim Quoted As String = Faktur.Replace("SV", "SV'")
+        For Each Table As String In New String() {"service_jam", "service_jam_details", "service_jam_details_ket", "service_jam_barang", "service_jam_jasa", "service_jam_foto"}
+            Exec("update " & Table & " set no_faktur = @p0 where no_faktur = @p1", Quoted, Faktur)
+        Next
+        Screen.TxtNoFaktur.Text = Quoted
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub()
+                                                                          Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+                                                                          Screen.BtnSimpan.PerformClick()
+                                                                      End Sub).ToArray())
+        Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Quoted.Replace("'", "''") & "'")))
         Assert.Equal(2, CInt(Scalar("select stock from barang where kode_barang = '" & Battery & "'")))
         Screen.Close()
     End Sub
