@@ -88,7 +88,7 @@ Partial Public Class Service_Jam_Ditinggal
             Call OpenConn()
             SQL = "Select top 1 * from pelunasan_penjualan_details where kode_perusahaan = '" & _
                 KodePerusahaan & "' and "
-            SQL = SQL & "no_faktur_jual = '" & TxtNoFaktur.Text & "'"
+            SQL = SQL & "no_faktur_jual = '" & TxtNoFaktur.Text.Replace("'", "''") & "'"
             Using Dr As SqlClient.SqlDataReader = Open(SQL)
                 If Dr.Read Then
                     MessageBox.Show("Faktur service ini sudah dibayar, tidak bisa update!", "Perhatian", _
@@ -152,6 +152,7 @@ Partial Public Class Service_Jam_Ditinggal
 
         Call OpenConnTrans()
         Cmd.Transaction = Cn.BeginTransaction
+        Cmd.Parameters.AddWithValue("@no_faktur", TxtNoFaktur.Text.Trim.ToUpper)
 
         'DITINGGAL, SIMPAN HEADER DIMATIIN DAN DETAIL JAM TANGAN
         If BtnSimpan.Text = "&Simpan" Then
@@ -190,14 +191,14 @@ Partial Public Class Service_Jam_Ditinggal
                 '-----------------
                 SQL = "Select kode_merk from merk_barang where kode_perusahaan = '" & _
                     KodePerusahaan & "' and kode_jenis = '" & LvJam.Items(x).Text & "' and "
-                SQL = SQL & "kode_merk = '" & LvJam.Items(x).SubItems(1).Text & "'"
+                SQL = SQL & "kode_merk = '" & LvJam.Items(x).SubItems(1).Text.Replace("'", "''") & "'"
                 Using DtSet3 As DataSet = BindingTrans(SQL)
                     With DtSet3.Tables("MyTable")
                         If .Rows.Count = 0 Then
                             SQL = "Insert Into Merk_Barang (kode_perusahaan,kode_jenis,kode_merk,keterangan) "
                             SQL = SQL & "Values('" & KodePerusahaan & "','" & LvJam.Items(x).Text & "','"
-                            SQL = SQL & LvJam.Items(x).SubItems(1).Text.Trim.ToUpper & "','"
-                            SQL = SQL & LvJam.Items(x).SubItems(1).Text.Trim.ToUpper & "')"
+                            SQL = SQL & LvJam.Items(x).SubItems(1).Text.Trim.ToUpper.Replace("'", "''") & "','"
+                            SQL = SQL & LvJam.Items(x).SubItems(1).Text.Trim.ToUpper.Replace("'", "''") & "')"
                             ExecuteTrans(SQL)
                         End If
                     End With
@@ -227,9 +228,9 @@ Partial Public Class Service_Jam_Ditinggal
                 SQL = SQL & "kondisi,permintaan,biaya_service)"
                 SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','"
                 SQL = SQL & xKodeSO & "','"
-                SQL = SQL & LvJam.Items(a).Text & "','" & LvJam.Items(a).SubItems(1).Text & "','" & LvJam.Items(a).SubItems(2).Text & "','"
-                SQL = SQL & LvJam.Items(a).SubItems(3).Text & "','" & LvJam.Items(a).SubItems(4).Text & "','" & LvJam.Items(a).SubItems(5).Text & "','"
-                SQL = SQL & LvJam.Items(a).SubItems(6).Text & "','" & LvJam.Items(a).SubItems(7).Text & "','" & ChangeDotToNothing(TxtNilai.Text) & "')"
+                SQL = SQL & LvJam.Items(a).Text & "','" & LvJam.Items(a).SubItems(1).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(2).Text.Replace("'", "''") & "','"
+                SQL = SQL & LvJam.Items(a).SubItems(3).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(4).Text & "','" & LvJam.Items(a).SubItems(5).Text.Replace("'", "''") & "','"
+                SQL = SQL & LvJam.Items(a).SubItems(6).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(7).Text.Replace("'", "''") & "','" & ChangeDotToNothing(TxtNilai.Text) & "')"
                 ExecuteTrans(SQL)
             Next
 
@@ -258,7 +259,7 @@ Partial Public Class Service_Jam_Ditinggal
             '* RE EDIT 
             '****************
             '*MENGEMBALIKAN QTY ITEM 
-            SQL = "select * from Service_Jam_Barang where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "select * from Service_Jam_Barang where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             Using DtSet6 As DataSet = BindingTrans(SQL)
 
                 With DtSet6.Tables("MyTable")
@@ -313,10 +314,10 @@ Partial Public Class Service_Jam_Ditinggal
             End Using
 
 
-            SQL = "Delete From Service_Jam_Barang Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete From Service_Jam_Barang Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
-            SQL = "Delete From Service_Jam_Jasa Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete From Service_Jam_Jasa Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
             '***************************    
@@ -330,13 +331,13 @@ Partial Public Class Service_Jam_Ditinggal
             SQL = SQL & "dp = '" & ChangeDotToNothing(TxtDP.Text) & "',cetak_spk = isnull(cetak_spk,0) + 1, userid_spk = '" & UserID & "',"
             SQL = SQL & "userid_update = '" & UserID & "',est_tgl_selesai = '" & Format(TglEstimasi.Value, "yyyy-MM-dd") & "', "
             SQL = SQL & "id_mobile = '" & LblID.Text & "', no_faktur_mobile = '" & LblNoFak.Text & "',pre_order = '" & Po & "' "
-            SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
             '---------------------
             '-- HARGA BARANG JAM --
             '---------------------
-            SQL = "Delete from Service_Jam_Details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete from Service_Jam_Details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
             For a As Integer = 0 To LvJam.Items.Count - 1
@@ -344,23 +345,23 @@ Partial Public Class Service_Jam_Ditinggal
                 SQL = SQL & "kode_jenis,kode_merk,kode_barang, "
                 SQL = SQL & "warna_dial,jenis_tali,warna_tali,"
                 SQL = SQL & "kondisi,permintaan,biaya_service)"
-                SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','"
+                SQL = SQL & "Values('" & KodePerusahaan & "',@no_faktur,'"
                 SQL = SQL & xKodeSO & "','"
-                SQL = SQL & LvJam.Items(a).Text & "','" & LvJam.Items(a).SubItems(1).Text & "','" & LvJam.Items(a).SubItems(2).Text & "','"
-                SQL = SQL & LvJam.Items(a).SubItems(3).Text & "','" & LvJam.Items(a).SubItems(4).Text & "','" & LvJam.Items(a).SubItems(5).Text & "','"
-                SQL = SQL & LvJam.Items(a).SubItems(6).Text & "','" & LvJam.Items(a).SubItems(7).Text & "','" & ChangeDotToNothing(LvJam.Items(a).SubItems(8).Text) & "')"
+                SQL = SQL & LvJam.Items(a).Text & "','" & LvJam.Items(a).SubItems(1).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(2).Text.Replace("'", "''") & "','"
+                SQL = SQL & LvJam.Items(a).SubItems(3).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(4).Text & "','" & LvJam.Items(a).SubItems(5).Text.Replace("'", "''") & "','"
+                SQL = SQL & LvJam.Items(a).SubItems(6).Text.Replace("'", "''") & "','" & LvJam.Items(a).SubItems(7).Text.Replace("'", "''") & "','" & ChangeDotToNothing(If(LvJam.Items(a).SubItems.Count > 8, LvJam.Items(a).SubItems(8).Text, TxtNilai.Text)) & "')"
                 ExecuteTrans(SQL)
             Next
 
             '---------------------
             '-- HARGA BARANG --
             '---------------------
-            SQL = "Delete from Service_Jam_Details_Ket where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Delete from Service_Jam_Details_Ket where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             ExecuteTrans(SQL)
 
             Dim xNo As Integer = 0
             'cari urutan
-            SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "'"
+            SQL = "Select urutan from service_jam_details where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur"
             Using Dr As SqlClient.SqlDataReader = OpenTrans(SQL)
                 If Dr.Read Then xNo = CInt(Dr.Item("urutan"))
             End Using
@@ -368,7 +369,7 @@ Partial Public Class Service_Jam_Ditinggal
             For a As Integer = 0 To LKetBesar.Items.Count - 1
 
                 SQL = "Insert Into Service_Jam_Details_Ket (kode_perusahaan,no_faktur,urutan,keterangan,harga)"
-                SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "','" & xNo & "','"
+                SQL = SQL & "Values('" & KodePerusahaan & "',@no_faktur,'" & xNo & "','"
                 SQL = SQL & LKetBesar.Items(a).Text.Replace("'", "''") & "','" & ChangeDotToNothing(LKetBesar.Items(a).SubItems(1).Text) & "')"
                 ExecuteTrans(SQL)
             Next
@@ -385,7 +386,7 @@ Partial Public Class Service_Jam_Ditinggal
                     xSplit = LvFoto.Items(Size).Text.Split(" ")
 
                     SQL = "Select * From Service_Jam_Foto "
-                    SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = '" & TxtNoFaktur.Text & "' and "
+                    SQL = SQL & "Where kode_perusahaan = '" & KodePerusahaan & "' and no_faktur = @no_faktur and "
                     SQL = SQL & "no_urut_foto = '" & xSplit(1).Trim & "'"
                     Using DtSet As DataSet = BindingTrans(SQL)
                         With DtSet.Tables("MyTable")
@@ -397,7 +398,7 @@ Partial Public Class Service_Jam_Ditinggal
                                 fs.Close()
 
                                 SQL = "Insert Into Service_Jam_Foto(kode_perusahaan,no_faktur,no_urut_foto,foto) "
-                                SQL = SQL & "Values('" & KodePerusahaan & "','" & TxtNoFaktur.Text.Trim.ToUpper & "'," & xSplit(1).Trim & ",@foto" & xSplit(1).Trim & ")"
+                                SQL = SQL & "Values('" & KodePerusahaan & "',@no_faktur," & xSplit(1).Trim & ",@foto" & xSplit(1).Trim & ")"
 
                                 Cmd.Parameters.Add("@foto" & xSplit(1).Trim, SqlDbType.Image).Value = rawData
                                 ExecuteTrans(SQL)
@@ -414,7 +415,7 @@ Partial Public Class Service_Jam_Ditinggal
         '###########################################
         '###### CEK STOCK ANTI SELISIH
         '##########################################
-        SQL = "Select * from service_jam_barang where no_faktur = '" & TxtNoFaktur.Text & "'"
+        SQL = "Select * from service_jam_barang where no_faktur = @no_faktur"
         Using Dset7 As DataSet = BindingTrans(SQL)
 
             With Dset7.Tables("MyTable")

@@ -284,7 +284,8 @@ Public Class ServiceTests
 
     ''' <summary>
     ''' A drop-off intake for a new customer whose name holds an apostrophe, with a typed service
-    ''' line holding one too: the customer, the order's description and its line are saved as typed.
+    ''' line and a watch request holding one too: the customer, the order's description, its line
+    ''' and the watch's request are saved as typed.
     ''' </summary>
     <Fact>
     Public Sub DropOffIntakeSavesNameAndServiceLineWithApostrophe()
@@ -300,6 +301,7 @@ Public Class ServiceTests
                                                       Screen.CmbJenis.SelectedItem = "JAM"
                                                       Screen.CmbMerk.SelectedItem = "CASIO"
                                                       Screen.TxtKdBarang.Text = "D" & Unique()
+                                                      Screen.TxtPermintaan.Text = "SELESAI HARI JUM'AT"
                                                       Press(Screen.TxtPermintaan, Chr(13))
                                                       Screen.TxtKet.Text = "AMBIL HARI JUM'AT"
                                                       Screen.TxtHarga.Text = "50000"
@@ -311,12 +313,14 @@ Public Class ServiceTests
         Dim Order As DataRow = OrderOf(Name.Replace("'", "''"))
         Assert.Equal("AMBIL HARI JUM'AT", Order("keterangan"))
         Assert.Equal("AMBIL HARI JUM'AT", Scalar("select keterangan from service_jam_details_ket where no_faktur = '" & CStr(Order("no_faktur")) & "'"))
+        Assert.Equal("SELESAI HARI JUM'AT", Scalar("select permintaan from service_jam_details where no_faktur = '" & CStr(Order("no_faktur")) & "'"))
         Screen.Close()
     End Sub
 
     ''' <summary>
     ''' Updating a saved drop-off order: leaving the invoice number loads it with its total (the sum
-    ''' of its service lines), and the update keeps that total.
+    ''' of its service lines), and the update keeps that total, also when the watch was taken back
+    ''' to change its condition.
     ''' </summary>
     <Fact>
     Public Sub DropOffUpdateKeepsTheOrderTotal()
@@ -331,6 +335,38 @@ Public Class ServiceTests
 
         Assert.Equal(New String() {"Simpan data service jam?"}, Messages.ToArray())
         Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur & "'")))
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        DoubleClick(Screen.LvJam, Screen.LvJam.Items(0))
+        Screen.TxtKondisi.Text = "KACA RETAK"
+        Press(Screen.TxtPermintaan, Chr(13))
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal("KACA RETAK", Scalar("select kondisi from service_jam_details where no_faktur = '" & Faktur & "'"))
+        Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur & "'")))
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A drop-off order whose invoice number holds an apostrophe is loaded and updated like any
+    ''' other: the update keeps its total and its service line.
+    ''' </summary>
+    <Fact>
+    Public Sub DropOffUpdateTakesAnInvoiceNumberWithApostrophe()
+        Masters()
+        Grant("UPDATE DATA SERVICE JAM")
+        Dim Saved As String = NewOrder("3", 80000, 0)
+        Dim Faktur As String = Saved.Replace("SVT", "SV'")
+        For Each Table As String In New String() {"service_jam", "service_jam_details", "service_jam_details_ket"}
+            Exec("update " & Table & " set no_faktur = @p0 where no_faktur = @p1", Faktur, Saved)
+        Next
+        Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
+        Screen.TxtNoFaktur.Text = Faktur
+        Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
+        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
+
+        Assert.Equal(New String() {"Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur.Replace("'", "''") & "'")))
+        Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Faktur.Replace("'", "''") & "'")))
         Screen.Close()
     End Sub
 
