@@ -383,14 +383,12 @@ Partial Public Class Service_Jam_AAAA
                     MessageBox.Show("Merk barang harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     CmbMerk.Focus()
                     Exit Sub
-                ElseIf CmbMerk.SelectedIndex = 0 Then
-                    If TxtMerkLain.Text.Trim.Length = 0 Then
-                        MessageBox.Show("Merk lain harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                        TxtMerkLain.Focus()
-                        Exit Sub
-                    End If
+                ElseIf CmbMerk.SelectedIndex = 0 And TxtMerkLain.Text.Trim.Length = 0 Then
+                    MessageBox.Show("Merk lain harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    TxtMerkLain.Focus()
+                    Exit Sub
                 Else
-                    If TxtKdBarang.Text.Trim.Length = 0 Then
+                    If CmbMerk.SelectedIndex <> 0 And TxtKdBarang.Text.Trim.Length = 0 Then
                         MessageBox.Show("Kode barang harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         TxtKdBarang.Focus()
                         Exit Sub

@@ -914,6 +914,31 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
+    ''' A watch of another brand (Merk Lain) left for service on the older multi-watch order: with
+    ''' only the brand typed it is refused for its dial colour and not listed; with its dial, strap,
+    ''' condition and request (its item code left empty) it is listed.
+    ''' </summary>
+    <Fact>
+    Public Sub OlderMultiWatchOrderOtherBrandNeedsItsDetails()
+        Masters()
+        Dim Screen As Service_Jam_AAAA = FromMenu(Of Service_Jam_AAAA)("Service", "Service Jam Lama")
+        Screen.CmbJT.SelectedIndex = 2
+        Screen.CmbJenis.SelectedItem = "JAM"
+        Screen.CmbMerk.SelectedIndex = 0
+        Screen.TxtMerkLain.Text = "seiko"
+        Assert.Equal(New String() {"Warna dial harus diisi!"}, Dialogs(Sub() Press(Screen.TxtPermintaan, Chr(13))).ToArray())
+        Assert.Equal(0, Screen.LvJam.Items.Count)
+        Screen.TxtWarnaDial.Text = "PUTIH"
+        Screen.CmbJenisTali.SelectedItem = "KULIT"
+        Screen.TxtWarnaTali.Text = "HITAM"
+        Screen.TxtKondisi.Text = "mati"
+        Screen.TxtPermintaan.Text = "ganti mesin"
+        Assert.Equal(New String() {"Input data jam lain?"}, Dialogs(Sub() Press(Screen.TxtPermintaan, Chr(13))).ToArray())
+        Assert.Equal("SEIKO", Screen.LvJam.Items(0).SubItems(1).Text)
+        Screen.Close()
+    End Sub
+
+    ''' <summary>
     ''' Finishing an order of the older screen (Service Jam Selesai): the open order with its DP is
     ''' found by customer name; saving with neither finish nor pickup is refused; then the rest is
     ''' paid by transfer with finish and pickup: the order gets its dates, the settlement is
