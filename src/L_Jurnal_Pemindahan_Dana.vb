@@ -136,7 +136,7 @@ Public Class L_Jurnal_Pemindahan_Dana
         Else
             SQL = SQL & "and b.kode_pindah <> '' "
         End If
-        If CmbSO.SelectedIndex > 0 Then
+        If CmbSO.SelectedIndex >= 0 Then
             SQL = SQL & "and b.kode_stock_owner = '" & CmbSO.Text.Replace("'", "''") & "'"
         End If
         ' Index 0 is "GABUNGAN" and adds no account filter. Otherwise the account code is the text

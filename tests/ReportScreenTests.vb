@@ -535,6 +535,11 @@ Public Class ReportScreenTests
         Assert.Equal(ReportName, Rpt.GetType().Name)
         Dim Lines As DataTable = Rows("select no_pelunasan, kode_pindah from laporan_jurnal_pemindahan_dana where userid = '" & UserID & "'")
         Assert.Equal(New String() {Y & Receipt}, Lines.Rows.Cast(Of DataRow)().Select(Function(R) CStr(R(0))).ToArray())
+
+        Screen.CmbSO.SelectedIndex = 0
+        Assert.Equal("CBG", Screen.CmbSO.Text)
+        Assert.Null(Print(Screen.BtnCetak))
+        Assert.Equal(New String() {"Data tidak ditemukan . . ! !"}, Messages.ToArray())
         Screen.Close()
     End Sub
 
