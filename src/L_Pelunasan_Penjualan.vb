@@ -483,9 +483,9 @@ Public Class L_Pelunasan_Penjualan
                                 For y = 0 To MyTable1.Rows.Count - 1
                                     SQL = "Select * From pelunasan_Penjualan_bayar Where kode_perusahaan = '" & KodePerusahaan & "' and "
                                     SQL = SQL + "no_pelunasan = '" & SqlText(MyTable.Rows(i).Item("no_pelunasan")) & "'"
-                                    ' Here the owner filter follows the index, not the text, so
-                                    ' for level 3 users index 0 adds no owner filter.
-                                    If CmbSO.SelectedIndex > 0 Then
+                                    ' As in the summary branches, this tests the text, so the
+                                    ' owner filter also applies to level 3 users' index 0.
+                                    If Not CmbSO.Text.Trim.ToUpper = "GABUNGAN" Then
                                         SQL = SQL + "and kode_stock_owner = '" & SqlText(CmbSO.Text) & "'"
                                     End If
                                     If CmbCB.SelectedIndex > 0 Then

@@ -420,6 +420,27 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
+    ''' <summary>A level 3 user's list holds only their own branch; the detail then shows no other branch's receipts.</summary>
+    <Fact>
+    Public Sub ReceiptDetailOfABranchUserKeepsToTheirBranch()
+        Dim Y As Integer = NewYear()
+        ReceiptSetup(Y, SalesSetup(Y))
+        Dim Branch As String = xKodeSO
+        Dim Level As String = UserLevel
+        xKodeSO = "CBG" : UserLevel = "3"
+        Try
+            Dim Screen As L_Pelunasan_Penjualan = FromMenu(Of L_Pelunasan_Penjualan)("Laporan", "Laporan Pelunasan Penjualan")
+            Screen.Tgl1.Value = New Date(Y, 3, 1)
+            Screen.Tgl2.Value = New Date(Y, 3, 31)
+            Screen.CmbJenis.SelectedIndex = 2
+            Assert.Null(Print(Screen.BtnCetak))
+            Assert.Equal(New String() {"Data tidak ditemukan . . ! !"}, Messages.ToArray())
+            Screen.Close()
+        Finally
+            xKodeSO = Branch : UserLevel = Level
+        End Try
+    End Sub
+
     ''' <summary>
     ''' The receipts report wants a branch (the user's is preselected) and waits while service
     ''' orders taken on the phone for the user's branch are still to be entered.
