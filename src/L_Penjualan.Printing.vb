@@ -508,8 +508,8 @@ Partial Public Class L_Penjualan
                     End With
                 End Using
 
-                ' The whole table is read here, with no UserID condition.
-                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Sales", False)
+                ' Reads back only this user's rows, as the per-sales report does.
+                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Sales where userid = '" & SqlText(UserID) & "'", False)
                     If Ds.Tables("MyTable").Rows.Count <> 0 Then
                         Dim Judul As String
                         Dim LapName As L_Penjualan_Per_Sales_Per_Jenis
@@ -648,9 +648,9 @@ Partial Public Class L_Penjualan
                         End If
                     End With
                 End Using
-                ' The whole table is read here, with no UserID condition, and the selection
-                ' formula below is empty.
-                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Tanggal", False)
+                ' Reads back only this user's rows, so the empty selection formula below
+                ' leaves only them in the report.
+                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Tanggal where userid = '" & SqlText(UserID) & "'", False)
                     If Ds.Tables("MyTable").Rows.Count <> 0 Then
                         Dim Judul As String
                         Dim LapName As L_Penjualan_Per_Tanggal
@@ -790,9 +790,9 @@ Partial Public Class L_Penjualan
                         End If
                     End With
                 End Using
-                ' The whole table is read here, with no UserID condition, and the selection
-                ' formula below is empty.
-                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Customer", False)
+                ' Reads back only this user's rows, so the empty selection formula below
+                ' leaves only them in the report.
+                Using Ds As DataSet = Binding("Select * from Laporan_Penjualan_Per_Customer where userid = '" & SqlText(UserID) & "'", False)
                     If Ds.Tables("MyTable").Rows.Count <> 0 Then
                         Dim Judul As String
                         Dim LapName As L_Penjualan_Per_Customer

@@ -252,6 +252,9 @@ Public Class ReportScreenTests
     Public Sub SalesReportTotalsThePeriodsInvoices(ByVal Kind As Integer, ByVal ReportName As String, ByVal Key As String, ByVal Value As String, ByVal Jumlah As Integer, ByVal Total As Integer, ByVal Modal As Integer)
         Dim Y As Integer = NewYear()
         SalesSetup(Y)
+        For Each Work As String In New String() {"sales", "tanggal", "customer", "supplier"}
+            Exec("insert into laporan_penjualan_per_" & Work & " (kode_perusahaan, userid, jumlah) values (@p0, @p1, 1)", KodePerusahaan, "LAIN" & Y)
+        Next
         Dim Screen As L_Penjualan = SalesScreen(Y, Kind)
         Dim Rpt As ReportDocument = Print(Screen.BtnCetak)
 
