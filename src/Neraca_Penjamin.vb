@@ -228,7 +228,11 @@ Partial Public Class Neraca
         'Mulai Memproses Neraca
 
         'Menghapus Data Pada Tabel Neraca
-        Execute("Truncate Table Neraca", False)
+        Using Command As New SqlCommand("Delete From Neraca Where Kode_Perusahaan = @kode_perusahaan and UserID = @userid", Cn)
+            Command.Parameters.AddWithValue("@kode_perusahaan", KodePerusahaan)
+            Command.Parameters.AddWithValue("@userid", UserID)
+            Command.ExecuteNonQuery()
+        End Using
         TotalAktiva = 0
         TotalPasiva = 0
 
@@ -427,7 +431,11 @@ Lanjut3:
         'Proses Hutang Lancar
         SaldoAkhir = 0
         First = True
-        Urutan = 3
+        Using Command As New SqlCommand("Select Min(nourut) + 2 From Neraca Where Kode_Perusahaan = @kode_perusahaan and UserID = @userid", Cn)
+            Command.Parameters.AddWithValue("@kode_perusahaan", KodePerusahaan)
+            Command.Parameters.AddWithValue("@userid", UserID)
+            Urutan = CInt(Command.ExecuteScalar())
+        End Using
         Saldo = 0
         KodeAwal = ""
         Code = ""

@@ -135,6 +135,8 @@ Public Class ReportScreenTests
         Jurnal(Y & "HP", New Date(Y, 3, 10), "510100", 600000, 0, "110400", 0, 600000)
         Jurnal(Y & "PL", New Date(Y, 4, 2), "110100", 7, 0, "410100", 0, 7)
 
+        Exec("insert into neraca (kode_perusahaan, kode_account_kiri, userid) values (@p0, 'JUDUL', @p1)", KodePerusahaan, "LAIN" & Y)
+
         Dim Screen As Neraca = FromMenu(Of Neraca)("Laporan", "Neraca")
         Screen.Tgl2.Value = New Date(Y, 3, 31)
         Assert.Equal(New Date(Y, 1, 1), Screen.Tgl1.Value)
@@ -150,6 +152,8 @@ Public Class ReportScreenTests
         Assert.Equal(900000D, Amount(Lines, "keterangan_kanan", "TOTAL MODAL", "jumlah_kanan"))
         Assert.Equal(1700000D, Amount(Lines, "keterangan_kiri", "TOTAL AKTIVA", "jumlah_kiri"))
         Assert.Equal(1700000D, Amount(Lines, "keterangan_kanan", "TOTAL PASIVA", "jumlah_kanan"))
+        Assert.Equal("110100", Lines.Select("kode_account_kanan = '210100'").Single()("kode_account_kiri"))
+        Assert.Equal(1, Scalar("select count(*) from neraca where userid = 'LAIN" & Y & "'"))
         Assert.Contains("Periode : " & Format(New Date(Y, 3, 31), "dd-MMM-yyyy"), Rpt.SummaryInfo.ReportTitle)
         Screen.Close()
     End Sub
