@@ -752,7 +752,9 @@ Public Class Jurnal_New
             With DS.Tables("MyTable")
                 If .Rows.Count <> 0 Then
                     OldKV = .Rows(0)("kode_voucher")
+                    RemoveHandler Tgl.ValueChanged, AddressOf Tgl_ValueChanged
                     Tgl.Value = .Rows(0)("tanggal")
+                    AddHandler Tgl.ValueChanged, AddressOf Tgl_ValueChanged
                     RefNo = CekNULL(.Rows(0)("ref_no"))
 
                     Select Case Microsoft.VisualBasic.Left(.Rows(0)("kode_voucher"), 2)

@@ -306,6 +306,19 @@ Public Class AccountingTests
     End Sub
 
     <Fact>
+    Public Sub JournalOfAnEarlierMonthIsOpenedAndUpdatedOnItsOwnDate()
+        Dim Cash As CashBook = NewCashBook("Kas_Keluar", "KK")
+        Dim Voucher As String = Cash.Initial & "2001010001"
+        PostJournal(Voucher, #1/5/2001#, "610100", 5000, Cash.Account)
+        Dim Screen As Jurnal_New = FromMenu(Of Jurnal_New)("Akuntansi", "Jurnal")
+        OpenVoucher(Screen, Voucher)
+        Assert.Equal(#1/5/2001#, Screen.Tgl.Value.Date)
+        Assert.Equal(New String() {"Simpan data voucher . . ? ?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(#1/5/2001#, CDate(Scalar("select tanggal from jurnal where kode_perusahaan = '001' and kode_voucher = '" & Voucher & "'")).Date)
+        Screen.Close()
+    End Sub
+
+    <Fact>
     Public Sub JournalRefusesUnbalancedOrWrongSidedLinesNumbersOnAndDeletesOnlyWithPermission()
         Dim Screen As Jurnal_New = FromMenu(Of Jurnal_New)("Akuntansi", "Jurnal")
         Screen.CmbJT.SelectedIndex = 4
