@@ -761,7 +761,7 @@ Public Class Setting_Account
         strx = ComboBox5.Text.Split(CChar("|"))
         For i = 0 To ListView5.Items.Count - 1
             StrCekX = ListView5.Items(i).Text.Split(CChar("|"))
-            If strx(0).Trim = StrCekX(0).Trim Then
+            If Ganti(strx(0).Trim) = Ganti(StrCekX(0).Trim) Then
                 MessageBox.Show("Kode account sudah anda masukkan . . ", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ComboBox5.SelectedIndex = -1
                 ComboBox5.Focus()

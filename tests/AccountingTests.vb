@@ -162,6 +162,8 @@ Public Class AccountingTests
         Screen.TabControl1.SelectedIndex = 4
         Screen.ComboBox5.SelectedIndex = IndexOf(Screen.ComboBox5, Cash)
         Screen.Button1.PerformClick()
+        Screen.ComboBox5.SelectedIndex = IndexOf(Screen.ComboBox5, Cash)
+        Assert.Equal(New String() {"Kode account sudah anda masukkan . . "}, Dialogs(Sub() Screen.Button1.PerformClick()).ToArray())
         Assert.Equal(1, CInt(Scalar("select count(*) from KA_Piutang where kode_perusahaan = '001' and kode_account = '" & Cash & "'")))
 
         Screen.TabControl1.SelectedIndex = 0
