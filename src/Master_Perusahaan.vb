@@ -441,7 +441,7 @@ Public Class Master_Perusahaan
         Dim Jawab As String = MessageBox.Show("Anda yakin data ini akan dihapus . . ? ?", Judul, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Jawab = vbYes Then
             OpenConn()
-            If Ketemu("Perusahaan", TxtKode.Text) Then
+            If Ketemu("Users", TxtKode.Text) Then
                 ' This path leaves the form as it is and skips the reload.
                 CloseConn()
                 Exit Sub
