@@ -322,7 +322,7 @@ Public Class Master_Customers
 
         Else
             ' The update leaves tgl_input unchanged. The WHERE uses the code as loaded into
-            ' TxtKode by the lookup.
+            ' KdCust by the lookup.
             SQL = "Update customers Set " _
                 & "kode_kategori = '" & SqlText(xSplit(0).Trim) & "'," _
                 & "kode_customer = '" & SqlText(TxtKode.Text.Trim.ToUpper) & "'," _
@@ -335,7 +335,7 @@ Public Class Master_Customers
                 & "Limit_Kredit = '" & SqlText(TxtLimit.Text.ToUpper) & "'," _
                 & "lama_jt = '" & SqlText(TxtJT.Text) & "'," _
                 & "kode_account_piutang = '" & SqlText(KAP) & "', " _
-                & "blacklist = '" & S & "' where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & SqlText(TxtKode.Text) & "'"
+                & "blacklist = '" & S & "' where kode_perusahaan = '" & KodePerusahaan & "' and kode_customer = '" & SqlText(KdCust) & "'"
         End If
         Execute(SQL, False)
         CloseConn()
