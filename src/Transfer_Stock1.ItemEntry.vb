@@ -334,6 +334,10 @@ Partial Public Class Transfer_Stock1
         TxtHBeli.Text = ChangeDotToNothing(L1.FocusedItem.SubItems.Item(5).Text)
         TxtNFP.Text = L1.FocusedItem.SubItems.Item(6).Text
         TxtUrut.Text = L1.FocusedItem.SubItems.Item(7).Text
+        ' The code lookup above refilled LBarang; its row of this lot gives the stock back.
+        For i As Integer = 0 To LBarang.Items.Count - 1
+            If LBarang.Items(i).SubItems(7).Text = TxtUrut.Text Then TxtStock.Text = LBarang.Items(i).SubItems(2).Text
+        Next
         TxtTglBeli.Text = L1.FocusedItem.SubItems.Item(8).Text
         L1.FocusedItem.Remove()
         LBarang.Visible = False

@@ -60,7 +60,7 @@ Public Class StockTests
     ''' Transfer Stock: two items of branch CBG, one picked by its code and one by scanning its lot,
     ''' go to PST through TRANSIT: the branch's lots and stock go down, transit holds them as a lot
     ''' of the transfer, the receiving branch gets an empty lot awaiting them, and the slip shows.
-    ''' A quantity above the lot's stock is cut back first.
+    ''' A quantity above the lot's stock is cut back first, and a line opened again to edit is taken back.
     ''' </summary>
     <Fact>
     Public Sub TransferBetweenBranchesGoesThroughTransitAndPrints()
@@ -81,6 +81,8 @@ Public Class StockTests
         Assert.Equal("3", Screen.TxtJlh.Text)
         Screen.TxtJlh.Text = "2"
         Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.Yes})
+        Pick(Screen.L1, 0)
+        Assert.Equal(New String() {"Input data item lain . . ? ?"}, Dialogs(Sub() Press(Screen.TxtJlh, ChrW(13)), {DialogResult.Yes}).ToArray())
         Screen.TxtScan.Text = LotB
         Press(Screen.TxtScan, ChrW(13))
         Assert.Equal(ItemB, Screen.TxtKdBarang.Text)
