@@ -320,7 +320,7 @@ Public Class ServiceTests
     ''' <summary>
     ''' Updating a saved drop-off order: leaving the invoice number loads it with its total (the sum
     ''' of its service lines), and the update keeps that total, also when the watch was taken back
-    ''' to change its condition.
+    ''' to change its condition and when the invoice number holds an apostrophe.
     ''' </summary>
     <Fact>
     Public Sub DropOffUpdateKeepsTheOrderTotal()
@@ -343,30 +343,16 @@ Public Class ServiceTests
         Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
         Assert.Equal("KACA RETAK", Scalar("select kondisi from service_jam_details where no_faktur = '" & Faktur & "'"))
         Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur & "'")))
-        Screen.Close()
-    End Sub
 
-    ''' <summary>
-    ''' A drop-off order whose invoice number holds an apostrophe is loaded and updated like any
-    ''' other: the update keeps its total and its service line.
-    ''' </summary>
-    <Fact>
-    Public Sub DropOffUpdateTakesAnInvoiceNumberWithApostrophe()
-        Masters()
-        Grant("UPDATE DATA SERVICE JAM")
-        Dim Saved As String = NewOrder("3", 80000, 0)
-        Dim Faktur As String = Saved.Replace("SVT", "SV'")
-        For Each Table As String In New String() {"service_jam", "service_jam_details", "service_jam_details_ket"}
-            Exec("update " & Table & " set no_faktur = @p0 where no_faktur = @p1", Faktur, Saved)
+        Dim Quoted As String = Faktur.Replace("SVT", "SV'")
+        For Each Table As String In New String() {"service_jam", "service_jam_details", "service_jam_details_ket", "service_jam_barang", "service_jam_jasa"}
+            Exec("update " & Table & " set no_faktur = @p0 where no_faktur = @p1", Quoted, Faktur)
         Next
-        Dim Screen As Service_Jam_Ditinggal = FromMenu(Of Service_Jam_Ditinggal)("Service", "Service Ditinggal")
-        Screen.TxtNoFaktur.Text = Faktur
+        Screen.TxtNoFaktur.Text = Quoted
         Raise(Screen.TxtNoFaktur, "OnLeave", EventArgs.Empty)
-        Dim Messages As List(Of String) = Dialogs(Sub() Screen.BtnSimpan.PerformClick())
-
-        Assert.Equal(New String() {"Simpan data service jam?"}, Messages.ToArray())
-        Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Faktur.Replace("'", "''") & "'")))
-        Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Faktur.Replace("'", "''") & "'")))
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Assert.Equal(80000D, CDec(Scalar("select grand_total from service_jam where no_faktur = '" & Quoted.Replace("'", "''") & "'")))
+        Assert.Equal(1, CInt(Scalar("select count(*) from service_jam_details_ket where no_faktur = '" & Quoted.Replace("'", "''") & "'")))
         Screen.Close()
     End Sub
 
