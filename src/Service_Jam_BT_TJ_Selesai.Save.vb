@@ -148,7 +148,7 @@ Partial Public Class Service_Jam_BT_TJ_Selesai
             Exit Sub
         End If
 
-        If LCB.Items.Count = 0 Then
+        If ChkAmbil.Checked = True And LCB.Items.Count = 0 Then
             MessageBox.Show("Cara bayar harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TabControl1.SelectedTab = TabPage2
             CmbGCB.Focus()

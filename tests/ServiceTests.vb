@@ -188,8 +188,9 @@ Public Class ServiceTests
     End Sub
 
     ''' <summary>
-    ''' Finishing a battery/strap service picked up by someone else: saving without a payment is
-    ''' refused; then the cash payment with pickup and "nota hilang" closes the order with the
+    ''' Finishing a battery/strap service picked up by someone else: finishing without pickup saves
+    ''' the finish date alone, no payment, and the order stays listed; picking it up without a payment
+    ''' is refused; then the cash payment with pickup and "nota hilang" closes the order with the
     ''' receiver, books the settlement, prints both receipts, hands the battery warranty card (one
     ''' QR card per battery) and the statement for the lost receipt to the report viewers. Cancelling
     ''' the finish takes the order back to step 1 and its settlement away.
@@ -203,11 +204,18 @@ Public Class ServiceTests
                    New SqlParameter("@f", Faktur))
         Dim Screen As Service_Jam_BT_TJ_Selesai = FromMenu(Of Service_Jam_BT_TJ_Selesai)("Service", "Service Baterai dan Tali Selesai")
         PickFromList(Screen.LvService, Faktur)
+        Assert.Equal(New String() {"Simpan data service jam?"}, Dialogs(Sub() Screen.BtnSimpan.PerformClick()).ToArray())
+        Dim Finished As DataRow = Rows("select * from service_jam_details where no_faktur = '" & Faktur & "'").Rows(0)
+        Assert.False(IsDBNull(Finished("tgl_selesai")))
+        Assert.True(IsDBNull(Finished("tgl_ambil")))
+        Assert.Equal(1, CInt(Scalar("select step_ke from service_jam where no_faktur = '" & Faktur & "'")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from pelunasan_penjualan_details where no_faktur_jual = '" & Faktur & "'")))
+        PickFromList(Screen.LvService, Faktur)
         Dim Before As String() = PdfFiles()
         Dim Messages As List(Of String) = Dialogs(Sub()
+                                                      Screen.ChkAmbil.Checked = True
                                                       Screen.BtnSimpan.PerformClick()
                                                       AddPayment(Screen.CmbGCB, Screen.CmbCB, Screen.TxtNoTrace, Screen.TxtCBJlh, "TUNAI")
-                                                      Screen.ChkAmbil.Checked = True
                                                       Screen.CmbHilang.SelectedIndex = 1
                                                       Screen.TxtPenerima.Text = "adik pemilik"
                                                       Screen.BtnSimpan.PerformClick()
