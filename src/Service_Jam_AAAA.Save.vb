@@ -72,9 +72,9 @@ Partial Public Class Service_Jam_AAAA
         Dim NoDP, Var, Merk, NomorVoucher, NomorPelunasan As String
         Dim JenisWaktu As DateTime
 
-        ' These checks run only for a nonzero down payment. Otherwise TbhDP stays 0 and the
-        ' settlement records the whole total as unpaid.
-        If Val(TxtTDP.Text) <> 0 Then
+        ' These checks run for a nonzero down payment or any payment row, so the settlement's
+        ' bayar (TbhDP) always equals both the DP and the payment rows.
+        If Val(TxtTDP.Text) <> 0 Or LCB.Items.Count <> 0 Then
             If LCB.Items.Count = 0 Then
                 MessageBox.Show("Cara bayar harus diisi!", "Perhatian", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TabControl1.SelectedTab = TabPage2 : CmbGCB.Focus() : Return

@@ -847,7 +847,8 @@ Public Class ServiceTests
     ''' watches are saved as typed and the DP's journal credits the new customer's receivable
     ''' account. Opened by its number it shows the total and DP, and after one watch's request is
     ''' changed, Update saves the new request and keeps the total, the DP, the DP's settlement
-    ''' (sisa 60.000, bayar 20.000, cash 20.000) and its journal.
+    ''' (sisa 60.000, bayar 20.000, cash 20.000) and its journal. A first save with the DP cleared
+    ''' to 0 after the payment is entered is refused.
     ''' </summary>
     <Fact>
     Public Sub OlderMultiWatchOrderSavesConditionAndRequest()
@@ -879,10 +880,13 @@ Public Class ServiceTests
                                                       Screen.TxtTDP.Text = "20000"
                                                       AddPayment(Screen.CmbGCB, Screen.CmbCB, Nothing, Screen.TxtCBJlh, "TUNAI")
                                                       TakePhoto(Screen.TxtNoFaktur.Text & " 1", Screen.BtnAdd)
+                                                      Screen.TxtTDP.Text = "0"
+                                                      Screen.BtnSimpan.PerformClick()
+                                                      Screen.TxtTDP.Text = "20000"
                                                       Screen.BtnSimpan.PerformClick()
                                                   End Sub, New DialogResult() {DialogResult.Yes, DialogResult.No, DialogResult.No})
 
-        Assert.Equal(New String() {"Input data jam lain?", "Input data jam lain?", "Input cara bayar lain ? ?", "Simpan data service jam?"}, Messages.ToArray())
+        Assert.Equal(New String() {"Input data jam lain?", "Input data jam lain?", "Input cara bayar lain ? ?", "DP tidak boleh beda dari total bayar!", "Simpan data service jam?"}, Messages.ToArray())
         Dim Faktur As String = CStr(OrderOf(Name)("no_faktur"))
         Dim Watch As Func(Of String) = Function() String.Join(", ", Rows("select kondisi, permintaan from service_jam_details where no_faktur = '" & Faktur & "' order by permintaan").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "/" & r(1)))
         Assert.Equal("MATI/GANTI BATERAI, MATI/GANTI MESIN", Watch())
