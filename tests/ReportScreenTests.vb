@@ -271,6 +271,21 @@ Public Class ReportScreenTests
         Assert.Equal(If(Kind = 6, 1, 2), Rpt.DataSource.Tables(0).Rows.Count)
         If Kind = 4 Then Assert.Equal(50000, CInt(Scalar("select total_jual from laporan_penjualan_per_sales1 where kode_sales = 'S2" & Y & "' and kode_jenis = 'JAM'")))
 
+        ' Discounts with a fraction, totalled under id-ID (decimal comma, as the program sets at login).
+        Exec("update penjualan set nominal_diskon = @p0 where no_faktur = @p1", 0.25D, Y & "F1")
+        Exec("update penjualan set nominal_diskon = @p0 where no_faktur = @p1", 0.5D, Y & "F2")
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
+            Rpt = Print(Screen.BtnCetak)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Found = Rpt.DataSource.Tables(0).Rows.Cast(Of DataRow)().Single(Function(R) If(TypeOf R(Key) Is Date, Format(R(Key), "yyyy-MM-dd"), R(Key).ToString()) = Wanted)
+        Dim Potongan As Decimal = If(Kind = 3, 0.25D, If(Kind = 6, 0.75D, 0.5D))
+        Assert.Equal(Potongan, CDec(Found("Nominal_Diskon")))
+        Assert.Equal(If(Kind = 9, Total, Total - Potongan), CDec(Found("Total_Jual")))
+
         Screen.Tgl1.Value = New Date(Y, 5, 1)
         Screen.Tgl2.Value = New Date(Y, 5, 31)
         Assert.Null(Print(Screen.BtnCetak))
