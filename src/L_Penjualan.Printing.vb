@@ -329,8 +329,8 @@ Partial Public Class L_Penjualan
                                         ' Total_Jual, TotalHg1 to Nominal_Diskon, NomD to
                                         ' Diskon_Nominal and TotModal to Total_Modal. The numbers
                                         ' are joined into the statement as quoted text.
-                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                                        SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                                        SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                                         Execute(SQL, False)
                                     End If
                                     FirstR = False
@@ -356,8 +356,8 @@ Partial Public Class L_Penjualan
                             ' written here. This runs only when rows exist, so SalesX always holds
                             ' the last key.
                             SQL = "Insert Into Laporan_Penjualan_Per_Sales(Kode_Perusahaan,UserID,Kode_Sales,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                            SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                            SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                             Execute(SQL, False)
                         End If
                     End With
@@ -473,8 +473,8 @@ Partial Public Class L_Penjualan
                                 If SalesX <> .Rows(i).Item("kode_sales") Then
                                     If FirstR = False Then
                                         SQL = "Insert Into Laporan_Penjualan_Per_Sales(Kode_Perusahaan,UserID,Kode_Sales,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                                        SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                                        SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                                         Execute(SQL, False)
                                         ' Called once per sales code, right after that code's
                                         ' summary row is inserted, with the code whose totals were
@@ -498,8 +498,8 @@ Partial Public Class L_Penjualan
                                 End If
                             Next
                             SQL = "Insert Into Laporan_Penjualan_Per_Sales(Kode_Perusahaan,UserID,Kode_Sales,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                            SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                            SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                             Execute(SQL, False)
                             ' Handles the last sales code, which never reaches a key change inside
                             ' the loop.
@@ -621,8 +621,8 @@ Partial Public Class L_Penjualan
                                 If SalesX <> .Rows(i).Item("Tanggal") Then
                                     If FirstR = False Then
                                         SQL = "Insert Into Laporan_Penjualan_Per_Tanggal(Kode_Perusahaan,UserID,Tanggal,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                                        SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                                        SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                                         Execute(SQL, False)
                                     End If
                                     FirstR = False
@@ -642,8 +642,8 @@ Partial Public Class L_Penjualan
                                 End If
                             Next
                             SQL = "Insert Into Laporan_Penjualan_Per_Tanggal(Kode_Perusahaan,UserID,Tanggal,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                            SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                            SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                             Execute(SQL, False)
                         End If
                     End With
@@ -760,8 +760,8 @@ Partial Public Class L_Penjualan
                                 If SalesX <> .Rows(i).Item("kode_customer") Then
                                     If FirstR = False Then
                                         SQL = "Insert Into Laporan_Penjualan_Per_Customer(Kode_Perusahaan,UserID,Kode_Kategori,Kode_Customer,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(Kat) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                                        SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(Kat) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                                        SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                                         Execute(SQL, False)
                                     End If
                                     FirstR = False
@@ -784,8 +784,8 @@ Partial Public Class L_Penjualan
                                 End If
                             Next
                             SQL = "Insert Into Laporan_Penjualan_Per_Customer(Kode_Perusahaan,UserID,Kode_Kategori,Kode_Customer,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(Kat) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                            SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(Kat) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                            SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                             Execute(SQL, False)
                         End If
                     End With
@@ -899,8 +899,8 @@ Partial Public Class L_Penjualan
                                 If SalesX <> .Rows(i).Item("kode_supplier") Then
                                     If FirstR = False Then
                                         SQL = "Insert Into Laporan_Penjualan_Per_Supplier(Kode_Perusahaan,UserID,Kode_Supplier,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                                        SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                                        SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                                        SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                                         Execute(SQL, False)
                                     End If
                                     FirstR = False
@@ -923,8 +923,8 @@ Partial Public Class L_Penjualan
                                 End If
                             Next
                             SQL = "Insert Into Laporan_Penjualan_Per_Supplier(Kode_Perusahaan,UserID,Kode_Supplier,Jumlah,Total_Jual,Nominal_Diskon,Diskon_Nominal,Total_Modal)"
-                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & Convert.ToString(TotalHg, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(Diskon, Globalization.CultureInfo.InvariantCulture) & "','"
-                            SQL += Convert.ToString(TotalHg1, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(NomD, Globalization.CultureInfo.InvariantCulture) & "','" & Convert.ToString(TotModal, Globalization.CultureInfo.InvariantCulture) & "')"
+                            SQL += "Values('" & SqlText(KodePerusahaan) & "','" & SqlText(UserID) & "','" & SqlText(SalesX) & "','" & NUM(TotalHg) & "','" & NUM(Diskon) & "','"
+                            SQL += NUM(TotalHg1) & "','" & NUM(NomD) & "','" & NUM(TotModal) & "')"
                             Execute(SQL, False)
                         End If
                     End With
